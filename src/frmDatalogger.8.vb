@@ -1,0 +1,439 @@
+Partial Public Class frmDatalogger
+    Inherits WeifenLuo.WinFormsUI.Docking.DockContent
+
+    Private Sub createChartData(Optional ByVal itype As String = "")
+        Dim iRowNum As Integer
+        Dim iColNum As Integer
+        Dim iRowIdx As Integer
+        Dim iColIdx As Integer
+        Dim iIndex As Integer
+        Dim sData As String
+        Dim i As Integer
+        Dim iDig As Integer
+        Dim dVal As Double
+        Dim sVal() As String
+        Dim tVal() As Object
+        Dim rVal() As Object
+        Dim cVal() As Object
+        Dim JTable As Integer
+
+        Dim sDataPoint() As String
+        Dim dataArray() As Object
+
+        Dim pointStart As Integer
+        Dim pointEnd As Integer
+
+        Dim xValue As Double
+
+        Dim ySquare As Double
+        Dim yStdev As Double
+
+        Dim pointCount As Integer
+
+        'Init Trace name
+        Dim traceName As String
+
+        If currentChart = -1 Then
+            'No current chart exists!
+        ElseIf chartTemplate(currentChart, 0) = "" Or chartTemplate(currentChart, 0) = Nothing Then
+            If frmDebug.Visible Then frmDebug.debug("createChartData - Exit", "Data", "Overwrite")
+        Else
+
+            'Split template to get data to find points in Table Manager
+            sDataPoint = Split(chartTemplate(currentChart, 0), ";")
+
+            ' Fields of the template's first entry are split on ";". Index 1 is the trace name,
+            ' index 2 the table number and index 4 (when present) the target table.
+            JTable = sDataPoint(2)
+
+            'Find trace name for table command
+            traceName = sDataPoint(1)
+
+            'Purpose: Setups up column header and row header for data mining process
+
+            TargetTable = "{none}"
+
+            iColNum = frmMain.TableColumn(JTable) - 1
+            iRowNum = frmMain.TableRow(JTable) - 1
+
+            'Get Target Table for Evaluation if Configured
+            If sDataPoint.Length > 4 Then TargetTable = sDataPoint(4)
+
+            ' ReDim without Preserve resets every array to Nothing on each call. The statistics
+            ' therefore cover only the points processed in this call, and all arrays share one
+            ' (column, row) shape.
+            ReDim countArray(iColNum, iRowNum)
+            ReDim avgArray(iColNum, iRowNum)
+            ReDim minArray(iColNum, iRowNum)
+            ReDim maxArray(iColNum, iRowNum)
+            ReDim squareArray(iColNum, iRowNum)
+            ReDim stdevArray(iColNum, iRowNum)
+            ReDim calcArray(iColNum, iRowNum)
+            ReDim targetArray(iColNum, iRowNum)
+            ReDim existingArray(iColNum, iRowNum)
+            ReDim overlayArray(iColNum, iRowNum)
+
+            Try
+                For i = 0 To iColNum
+                    sData = frmMain.ScriptControl1.Run("DisplayData", traceName, -1, i)
+                    sVal = Split(sData, ";")
+                    colValues(i) = sVal(0)
+                Next
+
+                For i = 0 To iRowNum
+                    sData = frmMain.ScriptControl1.Run("DisplayData", traceName, i, -1)
+                    sVal = Split(sData, ";")
+                    rowValues(i) = sVal(0)
+                Next
+
+                For i = 0 To iColNum
+                    For j = 0 To iRowNum
+                        'Obtain Existing Table
+                        sData = frmMain.ScriptControl1.Run("DisplayData", traceName, j, i)
+                        sVal = Split(sData, ";")
+                        existingArray(i, j) = sVal(0)
+
+                        'Obtain Target Table
+                        If Not TargetTable = "{none}" Then
+                            sData = frmMain.ScriptControl1.Run("DisplayData", TargetTable, j, i)
+                            tVal = Split(sData, ";")
+                            targetArray(i, j) = tVal(0)
+                        End If
+                    Next
+                Next
+            Catch ex As Exception
+                If frmDebug.Visible Then frmDebug.debug("createChartData Error1" & Chr(13) & ex.ToString, "Data", "Overwrite")
+            End Try
+
+            Try
+                tablearray = Split(chartTemplate(currentChart, 0), ";")
+                rowarray = Split(chartTemplate(currentChart, 1), ";")
+                colarray = Split(chartTemplate(currentChart, 2), ";")
+                valuearray = Split(chartTemplate(currentChart, 3), ";")
+
+                ' Only a five-field value entry carries filter bounds, at indexes 3 and 4.
+                ' Otherwise both become "Value", which fails IsNumeric and turns the filter off.
+                If valuearray.Length = 5 Then
+                    minOverlay = valuearray(3)
+                    maxOverlay = valuearray(4)
+                Else
+                    minOverlay = "Value"
+                    maxOverlay = "Value"
+                End If
+
+
+                'Make sure you are not trying to read a value of a trace not defined\configured for this datalogger
+
+                For i = 0 To DataGridViewLiveData.Rows.Count - 1
+
+                    ' A channel matches only when both hardware and channel name agree. The
+                    ' Integer index is stored as a String and converted back where "+ 1" is
+                    ' applied.
+                    If channelName(i) = rowarray(1) And hardwareName(i) = rowarray(0) Then rowLocation = i
+                    If channelName(i) = colarray(1) And hardwareName(i) = colarray(0) Then colLocation = i
+                    If channelName(i) = valuearray(1) And hardwareName(i) = valuearray(0) Then dataLocation = i
+
+                Next i
+
+                ' These checks catch a missing channel only if the location already held
+                ' "Undefined!" before the loop, which never sets that text. Exiting here leaves
+                ' the grids' previous tables in place.
+                If rowLocation = "Undefined!" Then
+                    MsgBox("Row Data Undefined, please review Overlay and Trace definitions!")
+                    Exit Sub
+                End If
+                If colLocation = "Undefined!" Then
+                    MsgBox("Column Data Undefined, please review Overlay and Trace definitions!")
+                    Exit Sub
+                End If
+                If dataLocation = "Undefined!" Then
+                    MsgBox("Overlay Data Undefined, please review Overlay and Trace definitions!")
+                    Exit Sub
+                End If
+
+                If IsNumeric(minOverlay) And IsNumeric(maxOverlay) Then
+                    DataLabel.Text = valuearray(1) & "  {" & valuearray(0) & "}" & "       Filtered: " & minOverlay & "-" & maxOverlay
+                Else
+                    DataLabel.Text = valuearray(1) & "  {" & valuearray(0) & "}"
+                End If
+
+                'If selection changes corresponding indices need to be found for data selection
+                Select Case itype
+                    Case "Selection Type Changed", "Selection Range Changed"
+                        Select Case OverlaySelectToolStripButton.Tag
+                            Case "Selected"
+                                pointStart = selectionStart
+                                pointEnd = selectionEnd
+                                ' A zero-width selection is widened so that at least two logged
+                                ' points are read.
+                                If pointStart = pointEnd Then
+                                    pointEnd = pointStart + 1
+                                End If
+                            Case "All"
+                                pointStart = 0
+                                pointEnd = dTable.Rows.Count - 1
+                        End Select
+                    Case "Clear Values"
+                        ' The length of countArray is valid for every array because all were
+                        ' dimensioned identically above. Jumping to skipmath then publishes empty
+                        ' tables.
+                        Array.Clear(countArray, 0, countArray.Length)
+                        Array.Clear(avgArray, 0, countArray.Length)
+                        Array.Clear(minArray, 0, countArray.Length)
+                        Array.Clear(maxArray, 0, countArray.Length)
+                        Array.Clear(squareArray, 0, countArray.Length)
+                        Array.Clear(stdevArray, 0, countArray.Length)
+                        Array.Clear(calcArray, 0, countArray.Length)
+                        GoTo skipmath
+                    Case Else
+                        Select Case OverlaySelectToolStripButton.Tag
+                            Case "Selected"
+                                pointStart = selectionStart
+                                pointEnd = selectionEnd
+                                If pointStart = pointEnd Then
+                                    pointEnd = pointStart + 1
+                                End If
+                            Case "All"
+                                pointStart = 0
+                                pointEnd = dTable.Rows.Count - 1
+                        End Select
+                End Select
+
+                For iIndex = pointStart To pointEnd
+                    ' iIndex addresses both the chart points and the dTable rows, so the two must
+                    ' stay aligned one to one.
+                    If Chart1.Series("S0").Points(iIndex).IsEmpty Then
+                        GoTo skipmath1
+                    End If
+                    ' Channel i sits in column i + 1 of the logged row. Cells hold text split on
+                    ' "$", and only the part before the first "$" is used.
+                    dataArray = dTable.Rows(iIndex).ItemArray
+                    cVal = Split(dataArray(colLocation + 1), "$")
+                    rVal = Split(dataArray(rowLocation + 1), "$")
+                    ' A null reading becomes "". With the filter on it is dropped; with the filter
+                    ' off it counts as 1 in the average.
+                    If IsDBNull(dataArray(dataLocation + 1)) Then
+                        Dim defaultValue(1) As Object
+                        defaultValue(0) = ""
+                        defaultValue(1) = ""
+                        tVal = defaultValue
+                    Else
+                        tVal = Split(dataArray(dataLocation + 1), "$")
+                    End If
+                    'Add Quantity to existing cell
+                    'Determine Average grid location
+                    Try
+                        'Filter Logic
+                        If IsNumeric(minOverlay) And IsNumeric(maxOverlay) Then
+                            ' Both filter bounds are inclusive.
+                            If Not IsNumeric(tVal(0)) OrElse CDbl(tVal(0)) > CDbl(maxOverlay) OrElse CDbl(tVal(0)) < CDbl(minOverlay) Then GoTo skipmath1
+                        End If
+
+                        ' "Increment" treats the logged value as the index itself. Otherwise the
+                        ' scan stops at the first header at or above the value. With headers 500,
+                        ' 1000, 1500, a value of 1200 lands in index 2.
+                        If colarray(3) = "Increment" Then
+                            iColIdx = CInt(cVal(0))
+                        Else
+                            iColIdx = 0
+                            For iDig = 0 To avgTable.Columns.Count - 1
+                                'Note - Original code here was ">" changed to ">="
+                                If colValues(iDig) >= CDbl(cVal(0)) Then Exit For
+                                iColIdx = iColIdx + 1
+                            Next
+                        End If
+
+                        If rowarray(3) = "Increment" Then
+                            iRowIdx = CInt(rVal(0))
+                        Else
+                            iRowIdx = 0
+                            For iDig = 0 To avgTable.Rows.Count - 1
+                                'Note - Original code here was ">" changed to ">="
+                                If rowValues(iDig) >= CDbl(rVal(0)) Then Exit For
+                                iRowIdx = iRowIdx + 1
+                            Next
+                        End If
+
+                        ' When either index overruns, both are forced to the last cell. A point
+                        ' beyond the last column therefore lands in the bottom-right corner even
+                        ' if its row was in range.
+                        If iRowIdx > frmMain.TableRow(JTable) - 1 Or iColIdx > frmMain.TableColumn(JTable) - 1 Then
+                            iRowIdx = frmMain.TableRow(JTable) - 1
+                            iColIdx = frmMain.TableColumn(JTable) - 1
+                        End If
+
+                        ' Counts are stored as text. An unset cell converts to 0, so the first hit
+                        ' stores "1", and pointCount below already includes the current point.
+                        countArray(iColIdx, iRowIdx) = CStr(CInt(countArray(iColIdx, iRowIdx)) + 1)
+                        'Update Average Table
+                        If InStr(tVal(0), ".") = 0 Then
+                            iDig = 0
+                        Else
+                            ' Results keep the decimals of the raw reading: "14.70" gives 5 - 3 =
+                            ' 2 places.
+                            iDig = Len(tVal(0)) - InStr(tVal(0), ".")
+                        End If
+                        'Get From Existing Data Types
+                        dVal = avgArray(iColIdx, iRowIdx)
+                        pointCount = countArray(iColIdx, iRowIdx)
+                        If tVal(0) = "" Or Not IsNumeric(tVal(0)) Then
+                            xValue = 1
+                        Else
+                            xValue = tVal(0)
+                        End If
+                        ' The running mean is (old * (n - 1) + x) / n. With old 14.0, n = 3 and x
+                        ' = 15.5, this gives (28 + 15.5) / 3 = 14.5. ySquare is read before this
+                        ' point is added.
+                        ySquare = squareArray(iColIdx, iRowIdx)
+                        'Find average
+                        dVal = ((dVal * (pointCount - 1) + xValue) / pointCount)
+                        'Update Table and find StDev
+                        avgArray(iColIdx, iRowIdx) = FormatNumber(dVal, iDig)
+                        ' The squared deviation is taken from the updated mean and accumulated.
+                        ' The standard deviation below uses the sum from before this point.
+                        squareArray(iColIdx, iRowIdx) = ySquare + ((xValue - dVal) ^ 2)
+                        If pointCount < 2 Then
+                            ' The first point gives 0 / 1, so its deviation is 0. Later points use
+                            ' the sample form dividing by n - 1.
+                            yStdev = Math.Sqrt(ySquare / pointCount)
+                        Else
+                            yStdev = Math.Sqrt((ySquare) / (pointCount - 1))
+                        End If
+                        stdevArray(iColIdx, iRowIdx) = FormatNumber(yStdev, iDig)
+
+                        'Update Max & Min Tables
+                        If maxArray(iColIdx, iRowIdx) = Nothing Then
+                            ' Max and min keep the raw reading text. The first point in a cell
+                            ' sets both.
+                            maxArray(iColIdx, iRowIdx) = tVal(0)
+                        ElseIf CDbl(tVal(0)) > CDbl(maxArray(iColIdx, iRowIdx)) Then
+                            maxArray(iColIdx, iRowIdx) = tVal(0)
+                        End If
+
+                        If minArray(iColIdx, iRowIdx) = Nothing Then
+                            minArray(iColIdx, iRowIdx) = tVal(0)
+                        ElseIf CDbl(tVal(0)) < CDbl(minArray(iColIdx, iRowIdx)) Then
+                            minArray(iColIdx, iRowIdx) = tVal(0)
+                        End If
+
+                        If Not TargetTable = "{none}" Then
+                            Dim qtyRatio As Double
+                            ' Ratio of measured average to target, applied to the existing table
+                            ' value. With average 13.2 and target 12.0, the ratio is 1.1, so an
+                            ' existing 50 becomes 55.
+                            qtyRatio = avgArray(iColIdx, iRowIdx) / targetArray(iColIdx, iRowIdx)
+                            'Apply Ratio to Existing Target Table
+                            calcArray(iColIdx, iRowIdx) = FormatNumber((existingArray(iColIdx, iRowIdx) * qtyRatio), iDig)
+                        End If
+                    Catch ex As Exception
+                        ' A failing point is only logged and the loop moves on. Its cell count has
+                        ' already been incremented if the failure came after that step.
+                        If frmDebug.Visible Then frmDebug.debug("createChartData Error2" & Chr(13) & ex.ToString, "Data", "Overwrite")
+                    End Try
+
+skipmath1:
+                Next ' Cycle through overlays to create table here
+
+skipmath:
+                'Create Data Tables for Grid Based on Data Array
+                Dim qtyTable As New DataTable
+                ' Header text becomes the column name in every table, so repeated header values
+                ' make Columns.Add throw. The catch below then leaves the previous tables in
+                ' place.
+                Dim cntTable As New DataTable
+                Dim minTable As New DataTable
+                Dim maxTable As New DataTable
+                Dim stdevTable As New DataTable
+                Dim calcTable As New DataTable
+                Dim drV As DataRow
+                Dim drQ As DataRow
+                Dim drA As DataRow
+                Dim drS As DataRow
+                Dim drC As DataRow
+                Dim drM As DataRow
+                For i = 0 To iColNum
+                    qtyTable.Columns.Add(colValues(i))
+                    cntTable.Columns.Add(colValues(i))
+                    minTable.Columns.Add(colValues(i))
+                    maxTable.Columns.Add(colValues(i))
+                    stdevTable.Columns.Add(colValues(i))
+                    calcTable.Columns.Add(colValues(i))
+                Next
+                For j = 0 To iRowNum
+                    drV = qtyTable.NewRow
+                    drQ = cntTable.NewRow
+                    drM = minTable.NewRow
+                    drA = maxTable.NewRow
+                    drS = stdevTable.NewRow
+                    drC = calcTable.NewRow
+                    For i = 0 To iColNum
+                        drV(i) = avgArray(i, j)
+                        drQ(i) = countArray(i, j)
+                        drM(i) = minArray(i, j)
+                        drA(i) = maxArray(i, j)
+                        drS(i) = stdevArray(i, j)
+                        drC(i) = calcArray(i, j)
+                    Next
+                    qtyTable.Rows.Add(drV)
+                    cntTable.Rows.Add(drQ)
+                    minTable.Rows.Add(drM)
+                    maxTable.Rows.Add(drA)
+                    stdevTable.Rows.Add(drS)
+                    calcTable.Rows.Add(drC)
+                Next
+
+                ' Members are replaced only after all six tables are fully built, so the grids
+                ' never see a half-filled set.
+                Me.avgTable = qtyTable
+                Me.countTable = cntTable
+                Me.minTable = minTable
+                Me.maxTable = maxTable
+                Me.stdevTable = stdevTable
+                Me.calcTable = calcTable
+            Catch ex As Exception
+                If frmDebug.Visible Then frmDebug.debug("createChartData Error3" & Chr(13) & ex.ToString, "Data", "Overwrite")
+            End Try
+        End If
+    End Sub
+
+    Private Sub AvgDataGridView_CellPainting(sender As Object, e As DataGridViewCellPaintingEventArgs) Handles AvgDataGridView.CellPainting
+        Try
+            Dim brush As SolidBrush
+            Dim format As New StringFormat
+            format.Alignment = StringAlignment.Center
+            brush = New SolidBrush(My.Settings.GDataGridFontColor)
+
+            ' Only row-header cells are painted here, using the row axis values. The bound on
+            ' avgTable's row count keeps rowValues from being indexed past the rows shown.
+            If e.ColumnIndex < 0 AndAlso e.RowIndex >= 0 AndAlso e.RowIndex < avgTable.Rows.Count() Then
+                e.PaintBackground(e.ClipBounds, True)
+                e.Graphics.DrawString(rowValues(e.RowIndex), My.Settings.GDataGridFontStyle, brush, e.CellBounds, format)
+                e.Handled = True
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub AvgDataGridView_MouseClick(sender As Object, e As MouseEventArgs) Handles AvgDataGridView.MouseClick
+
+        Try
+            If e.Button = Windows.Forms.MouseButtons.Right And OverlayToolStripComboBox.Text = "Calculated Values" Then
+
+                Overlay_ContextMenuStrip.Show(AvgDataGridView, e.Location)
+
+                ' Adjust is enabled only when the table open in frmTables is the one linked to
+                ' this overlay.
+                If Not (LinkedTable = frmTables.CurrentTable) Then
+                    AdjustToolStripMenuItem.Enabled = False
+                Else
+                    AdjustToolStripMenuItem.Enabled = True
+                End If
+
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+End Class
