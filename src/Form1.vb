@@ -373,8 +373,8 @@ Partial Public Class frmMain
 
                             For c = 0 To 4
 
-                                If Not LineArray4(c + 4) = "" Then
-                                    frmBelrivo.Belrivo_COM_Array(c) = LineArray4(c + 4)
+                                If Not LineArray4(i + c + 3) = "" Then
+                                    frmBelrivo.Belrivo_COM_Array(c) = LineArray4(i + c + 3)
                                     ' The override flag is set once any port is given. It is never
                                     ' cleared here.
                                     frmBelrivo.Belrivo_COM_Override = True

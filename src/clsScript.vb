@@ -395,7 +395,38 @@ Public Class clsScript
         End Try
 
     End Function
+    ''' <summary>
+    ''' Called by a plugin's Identify_Plugin while loadPluginScript loads it: records the plugin at
+    ''' index PluginsLoaded (loadPluginScript has set its language and code there) and adds its
+    ''' item to the Plugins menu.
+    ''' </summary>
+    Public Function addPlugin(ByVal pName As String, ByVal pCatagory As String) As Integer
+        frmMain.PluginName(frmMain.PluginsLoaded) = pName
+        frmMain.PluginLocation(frmMain.PluginsLoaded) = frmMain.addPluginFilePath
+        frmMain.ScriptsToolStripMenuItem.DropDownItems.Add(pName)
+        frmMain.PluginsLoaded += 1
+        Return 1
+    End Function
+    ''' <summary>
+    ''' Undoes addPlugin: the plugin's menu item goes and the later plugins move down one index.
+    ''' Returns 0 when no plugin has that name.
+    ''' </summary>
     Public Function removePlugin(ByVal pName As String, ByVal pCatagory As String) As Integer
+        For i As Integer = 0 To frmMain.PluginsLoaded - 1
+            If frmMain.PluginName(i) = pName Then
+                For j As Integer = frmMain.ScriptsToolStripMenuItem.DropDownItems.Count - 1 To 0 Step -1
+                    If frmMain.ScriptsToolStripMenuItem.DropDownItems(j).Text = pName Then frmMain.ScriptsToolStripMenuItem.DropDownItems.RemoveAt(j) : Exit For
+                Next
+                For j As Integer = i To frmMain.PluginsLoaded - 2
+                    frmMain.PluginName(j) = frmMain.PluginName(j + 1)
+                    frmMain.PluginLocation(j) = frmMain.PluginLocation(j + 1)
+                    frmMain.PluginLanguage(j) = frmMain.PluginLanguage(j + 1)
+                    frmMain.PluginCode(j) = frmMain.PluginCode(j + 1)
+                Next
+                frmMain.PluginsLoaded -= 1
+                Return 1
+            End If
+        Next
         Return 0
     End Function
 

@@ -21,7 +21,7 @@ Public NotInheritable Class frmAboutBox
             ' the parent folder without its trailing backslash. For example, "C:\App\Bin" has its
             ' last backslash at 6 and gives "C:\App". With no backslash the length is -1, Mid
             ' throws, and the Catch below reports it.
-            Me.TextBoxInstallation.Text = Mid(frmMain.deploymentFolder, 1, frmMain.deploymentFolder.LastIndexOf("\"))
+            Me.TextBoxInstallation.Text = Mid(frmMain.deploymentFolder, 1, frmMain.deploymentFolder.LastIndexOf(IO.Path.DirectorySeparatorChar))
         Catch ex As Exception
             ' Any failure in the block ends up here, and fields that had not been assigned yet
             ' keep their designer text.

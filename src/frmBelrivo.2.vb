@@ -1,8 +1,6 @@
 Partial Public Class frmBelrivo
     Inherits WeifenLuo.WinFormsUI.Docking.DockContent
 
-    Private Property cvAddr As String
-
     Private Sub frmBelrivo_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
     End Sub

@@ -128,7 +128,7 @@ Partial Public Class frmBelrivo
                                                     ' Three bytes form one address, b0 * 65536 + b1 *
                                                     ' 256 + b2. For example, 1, 2, 3 gives 0x010203. The
                                                     ' second column is that address minus Belrivo_Offset.
-                                                    Dim transaction As String = Dec2Hex(Asc(Mid(ostrichtracetmp, i, 1)) * 65536 + Asc(Mid(ostrichtracetmp, i + 1, 1)) * 256 + Asc(Mid(ostrichtracetmp, i + 2, 1)), 6) & "," & Dec2Hex(Asc(Mid(ostrichtracetmp, i, 1)) * 65536 + Asc(Mid(ostrichtracetmp, i + 1, 1)) * 256 + Asc(Mid(ostrichtracetmp, i + 2, 1)) - Belrivo_Offset, 6)
+                                                    Dim transaction As String = cls.Dec2Hex(Asc(Mid(ostrichtracetmp, i, 1)) * 65536 + Asc(Mid(ostrichtracetmp, i + 1, 1)) * 256 + Asc(Mid(ostrichtracetmp, i + 2, 1)), 6) & "," & cls.Dec2Hex(Asc(Mid(ostrichtracetmp, i, 1)) * 65536 + Asc(Mid(ostrichtracetmp, i + 1, 1)) * 256 + Asc(Mid(ostrichtracetmp, i + 2, 1)) - Belrivo_Offset, 6)
                                                     ' Only the first record of a packet carries the
                                                     ' timestamp. Later rows start with a comma so their
                                                     ' columns line up under it.
@@ -140,7 +140,7 @@ Partial Public Class frmBelrivo
                                                 Else
                                                     ' Two bytes form one address, b0 * 256 + b1. For
                                                     ' example, 0x12, 0x34 gives 0x1234.
-                                                    Dim transaction2 As String = Dec2Hex(Asc(Mid(ostrichtracetmp, i, 1)) * 256 + Asc(Mid(ostrichtracetmp, i + 1, 1)), 6) & "," & Dec2Hex(Asc(Mid(ostrichtracetmp, i, 1)) * 256 + Asc(Mid(ostrichtracetmp, i + 1, 1)) - Belrivo_Offset, 6)
+                                                    Dim transaction2 As String = cls.Dec2Hex(Asc(Mid(ostrichtracetmp, i, 1)) * 256 + Asc(Mid(ostrichtracetmp, i + 1, 1)), 6) & "," & cls.Dec2Hex(Asc(Mid(ostrichtracetmp, i, 1)) * 256 + Asc(Mid(ostrichtracetmp, i + 1, 1)) - Belrivo_Offset, 6)
                                                     If i = 1 Then
                                                         traceoutptstr = DateTime.Now.ToString & "," & Asc(Mid(ostrichtracetmp, i, 1)) & "," & Asc(Mid(ostrichtracetmp, i + 1, 1)) & "," & transaction2
                                                     Else
@@ -170,7 +170,7 @@ Partial Public Class frmBelrivo
                                             End Select
                                             For i As Integer = 1 To Len(rxstring) - 2 Step traceskipconfig2
                                                 If traceskipconfig2 = 3 Then
-                                                    Dim transaction As String = Dec2Hex(rx_data_byte(i) * 65536 + rx_data_byte(i + 1) * 256 + rx_data_byte(i + 2), 6) & "," & Dec2Hex(rx_data_byte(i) * 65536 + rx_data_byte(i + 1) * 256 + rx_data_byte(i + 2) - Belrivo_Offset, 6)
+                                                    Dim transaction As String = cls.Dec2Hex(rx_data_byte(i) * 65536 + rx_data_byte(i + 1) * 256 + rx_data_byte(i + 2), 6) & "," & cls.Dec2Hex(rx_data_byte(i) * 65536 + rx_data_byte(i + 1) * 256 + rx_data_byte(i + 2) - Belrivo_Offset, 6)
                                                     If i = 1 Then
                                                         blankline = DateTime.Now.ToString & "," & rx_data_byte(i) & "," & rx_data_byte(i + 1) & "," & rx_data_byte(i + 2) & "," & transaction
                                                     Else
@@ -179,7 +179,7 @@ Partial Public Class frmBelrivo
                                                 Else
                                                     ' Two-byte records here are formatted with width 4,
                                                     ' while the hex branch uses width 6.
-                                                    Dim transaction2 As String = Dec2Hex(rx_data_byte(i) * 256 + rx_data_byte(i + 1), 4) & "," & Dec2Hex(rx_data_byte(i) * 256 + rx_data_byte(i + 1) - Belrivo_Offset, 4)
+                                                    Dim transaction2 As String = cls.Dec2Hex(rx_data_byte(i) * 256 + rx_data_byte(i + 1), 4) & "," & cls.Dec2Hex(rx_data_byte(i) * 256 + rx_data_byte(i + 1) - Belrivo_Offset, 4)
                                                     If i = 1 Then
                                                         blankline = DateTime.Now.ToString & "," & rx_data_byte(i) & "," & rx_data_byte(i + 1) & "," & transaction2
                                                     Else
@@ -437,7 +437,7 @@ Partial Public Class frmBelrivo
                             If rx_data_byte(j) <> frmMain.ROMData(j) Then
                                 ' Each mismatch becomes one CSV row: the offset in hex, then the
                                 ' device byte and the file byte in decimal.
-                                log = log & Dec2Hex(j, 0) & "," & rx_data_byte(j) & "," & frmMain.ROMData(j) & vbCrLf
+                                log = log & cls.Dec2Hex(j, 0) & "," & rx_data_byte(j) & "," & frmMain.ROMData(j) & vbCrLf
                             End If
                         Next
                         ' A log longer than its header line means at least one byte differed.

@@ -360,7 +360,6 @@ Partial Public Class frmBelrivo
 
 #End Region
 #Region "Toolsmenu code"
-    Private Delegate Sub DoTraceDelegate()
     Private Sub Demon_MenuItem_Click(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles DemonToolStripDropDownButton.DropDownItemClicked
 
         ' Menu items do nothing while the port is closed.

@@ -31,7 +31,7 @@ Partial Class frmDatalogger
     Friend WithEvents SelectToolStripButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents ZoomToolStripButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents OpenTrendDefinitionDialog As System.Windows.Forms.OpenFileDialog
-    Friend WithEvents Color As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColorColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Channel As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Value As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents SaveTemplateDialog As System.Windows.Forms.SaveFileDialog

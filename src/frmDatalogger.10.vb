@@ -398,7 +398,7 @@ Partial Public Class frmDatalogger
                 comparisonData(2) = "0"
                 MoveToolStripButton.Enabled = False
                 ' Move is disabled above, so the chart is switched to pan.
-                PanToolStripButton.PerformClick()
+                PerformToolClick(PanToolStripButton)
                 RemoveOverlayToolStripMenuItem.Enabled = False
             Case "Open Comparison File..."
                 ' This will open a dialog box instructing you to find the data file (should be csv or textfile) that you wish to compare your results to.

@@ -232,7 +232,7 @@ Partial Public Class frmDatalogger
                         ' PerformClick does nothing on an item that is not available, so the pan
                         ' button is shown just for the call and then hidden again. The Scroll case
                         ' it triggers unchecks Zoom.
-                        PanToolStripButton.PerformClick()
+                        PerformToolClick(PanToolStripButton)
                         PanToolStripButton.Visible = False
                         ToolStrip1.ResumeLayout()
                     End If
@@ -318,7 +318,7 @@ Partial Public Class frmDatalogger
                     ' successful save.
                     If My.Settings.DataloggerAutoSave = True Then
                         autoSave = True
-                        SaveToolStripButton.PerformClick()
+                        PerformToolClick(SaveToolStripButton)
                     End If
 
                     ' "None" means no log file has been saved or opened in this session.
@@ -338,7 +338,7 @@ Partial Public Class frmDatalogger
                 End If
 
             Case "Stop"
-                RecordToolStripButton.PerformClick()
+                PerformToolClick(RecordToolStripButton)
 
 
             Case "Connect", "Scan"
@@ -391,7 +391,7 @@ Partial Public Class frmDatalogger
                         ' Stop triggers writes dTable while that thread is suspended. The thread
                         ' is kept alive so the next connect can resume it.
                         If addGridDataRunner.IsAlive Then addGridDataRunner.Suspend()
-                        If RecordToolStripButton.Checked = True Then StopToolStripButton.PerformClick()
+                        If RecordToolStripButton.Checked = True Then PerformToolClick(StopToolStripButton)
 
                         RecordToolStripButton.Enabled = False
                         StopToolStripButton.Enabled = False
@@ -547,7 +547,7 @@ Partial Public Class frmDatalogger
                     If MSV = MsgBoxResult.Yes Then
                         ' Save runs through this same handler and can return early when saving is
                         ' not allowed or there is no data. Close continues either way.
-                        SaveToolStripButton.PerformClick()
+                        PerformToolClick(SaveToolStripButton)
                     Else
                         SaveToolStripButton.Tag = ""
                     End If

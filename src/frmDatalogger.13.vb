@@ -22,7 +22,7 @@ Partial Public Class frmDatalogger
             ' Offers to save pending edits before the current data is replaced.
             If CStr(SaveToolStripButton.Tag) = "edited" Then
                 If MsgBox("Data Trending File has been modified, would you like to save the file?", MsgBoxStyle.YesNo, "Save Edits") = MsgBoxResult.Yes Then
-                    SaveToolStripButton.PerformClick()
+                    PerformToolClick(SaveToolStripButton)
                 Else
                 End If
             End If

@@ -100,7 +100,7 @@ Partial Public Class frmDatalogger
                 Next
                 SaveToolStripButton.Enabled = True
                 SaveToolStripButton.Tag = "edited"
-                PanToolStripButton.PerformClick()
+                PerformToolClick(PanToolStripButton)
             Catch ex As Exception
             End Try
         Else

@@ -62,13 +62,13 @@ Partial Public Class frmDatalogger
             If iString = "False" Then               ' Fix if no color available
                 iRed = 255 : iGreen = 255 : iBlue = 255
             ElseIf InStr(iString, "x") > 0 Then      ' Old format with 0xFF00
-                iRed = Hex2Dec(Mid(iString, 1, 4))
-                iGreen = Hex2Dec(Mid(iString, 5, 4))
-                iBlue = Hex2Dec(Mid(iString, 9, 4))
+                iRed = cls.Hex2Dec(Mid(iString, 1, 4))
+                iGreen = cls.Hex2Dec(Mid(iString, 5, 4))
+                iBlue = cls.Hex2Dec(Mid(iString, 9, 4))
             Else                                      ' New format with FF00 00
-                iRed = Hex2Dec(Mid(iString, 1, 2))
-                iGreen = Hex2Dec(Mid(iString, 3, 2))
-                iBlue = Hex2Dec(Mid(iString, 5, 2))
+                iRed = cls.Hex2Dec(Mid(iString, 1, 2))
+                iGreen = cls.Hex2Dec(Mid(iString, 3, 2))
+                iBlue = cls.Hex2Dec(Mid(iString, 5, 2))
             End If
 
             ' Return a Drawing.Color

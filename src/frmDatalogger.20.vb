@@ -226,13 +226,13 @@ Partial Public Class frmDatalogger
 
         CreateXYGraph2()
 
-        ' When the hardware file is missing it is created and the method returns, leaving the
+        ' When the XY template file is missing it is created and the method returns, leaving the
         ' template menu as it was.
-        If System.IO.File.Exists(frmDataloggerSearch.iHardwareFile) Then
+        If System.IO.File.Exists(frmXYManager.iXYFile) Then
         Else
             Try
 
-                System.IO.File.Create(frmDataloggerSearch.iHardwareFile)
+                System.IO.File.Create(frmXYManager.iXYFile).Close()
                 Exit Sub
             Catch ex As Exception
                 Exit Try

@@ -316,7 +316,7 @@ Partial Public Class frmDatalogger
             DataGridView2.DataSource = filldataTable(-1, -1)
             ' This raises the Pan button's Click handler as if the user had clicked it, so the
             ' form opens in that mode.
-            PanToolStripButton.PerformClick()
+            PerformToolClick(PanToolStripButton)
 
             ' ResumeLayout is inside the Try, so when an exception occurs the form's layout stays
             ' suspended.

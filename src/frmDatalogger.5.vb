@@ -22,7 +22,7 @@ Partial Public Class frmDatalogger
         Else
             'If file doesn't exist then create an empty file
             Try
-                File.Create(My.Forms.frmDataloggerSearch.iHardwareFile)
+                File.Create(My.Forms.frmDataloggerSearch.iHardwareFile).Close()
                 ' A newly created file is empty, so there is nothing to load and the existing menu
                 ' items are left as they are.
                 Exit Sub
@@ -178,7 +178,7 @@ Partial Public Class frmDatalogger
             If MessageBox.Show("Data File has been modified, " &
                                "would you like to save the file?", "Save Edits", MessageBoxButtons.YesNo, MessageBoxIcon.Question _
                 ) = Windows.Forms.DialogResult.Yes Then
-                SaveToolStripButton.PerformClick()
+                PerformToolClick(SaveToolStripButton)
             End If
         End If
         If CStr(SaveOverlayToolStripMenuItem.Tag) = "edited" Then

@@ -164,7 +164,7 @@ Partial Class frmDatalogger
         Me.Column4 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Chart1 = New System.Windows.Forms.DataVisualization.Charting.Chart()
         Me.DataGridViewLiveData = New System.Windows.Forms.DataGridView()
-        Me.Color = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.ColorColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Channel = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Value = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.OpenMathDialog = New System.Windows.Forms.OpenFileDialog()
@@ -1573,7 +1573,7 @@ Partial Class frmDatalogger
         Me.DataGridViewLiveData.BackgroundColor = My.MySettings.Default.GDataGridBackColor
         Me.DataGridViewLiveData.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.DataGridViewLiveData.ColumnHeadersVisible = False
-        Me.DataGridViewLiveData.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Color, Me.Channel, Me.Value})
+        Me.DataGridViewLiveData.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ColorColumn, Me.Channel, Me.Value})
         Me.DataGridViewLiveData.DataBindings.Add(New System.Windows.Forms.Binding("GridColor", My.MySettings.Default, "GDataGridColor", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.DataGridViewLiveData.DataBindings.Add(New System.Windows.Forms.Binding("Font", My.MySettings.Default, "GDataGridFontStyle", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.DataGridViewLiveData.DataBindings.Add(New System.Windows.Forms.Binding("BackgroundColor", My.MySettings.Default, "GDataGridBackColor", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
@@ -1592,12 +1592,12 @@ Partial Class frmDatalogger
         '
         'Color
         '
-        Me.Color.HeaderText = ""
-        Me.Color.MinimumWidth = 20
-        Me.Color.Name = "Color"
-        Me.Color.ReadOnly = True
-        Me.Color.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
-        Me.Color.Width = 20
+        Me.ColorColumn.HeaderText = ""
+        Me.ColorColumn.MinimumWidth = 20
+        Me.ColorColumn.Name = "Color"
+        Me.ColorColumn.ReadOnly = True
+        Me.ColorColumn.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
+        Me.ColorColumn.Width = 20
         '
         'Channel
         '

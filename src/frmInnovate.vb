@@ -80,6 +80,7 @@ Public Class frmInnovate
             DataGridView1.Rows.Add(myNewRow)
         Next
 
+        setup_Port_List()
     End Sub
     Private Sub frmInnovate_VisibleChanged1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         If Me.Visible Then

@@ -400,12 +400,6 @@ skipme:
 
     End Sub
 
-#Region "Lockout Inputs"
-    ''' <summary>
-    ''' Win32 call used by the save cases to test for queued input.
-    ''' </summary>
-    Private Declare Function GetInputState Lib "user32" () As Integer
-#End Region
 
 
 End Class

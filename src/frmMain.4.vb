@@ -626,7 +626,7 @@ Save_Recent_Files:
                         ' Passes the plugin's folder with its trailing backslash, e.g.
                         ' "Plugins\Gauge\run.vbs" gives "Plugins\Gauge\". A path with no backslash
                         ' gives "". Errors raised by the plugin are not caught here.
-                        PluginScript.Run("Run_Plugin", Mid(PluginLocation(I), 1, PluginLocation(I).LastIndexOf("\") + 1))
+                        PluginScript.Run("Run_Plugin", Mid(PluginLocation(I), 1, PluginLocation(I).LastIndexOf(System.IO.Path.DirectorySeparatorChar) + 1))
                         ' Ends the loop after the first plugin whose name matches.
                         I = PluginsLoaded
 

@@ -68,7 +68,7 @@ Partial Public Class frmMain
             ' LastIndexOf is 0-based and Mid is 1-based, so +2 starts just after the last
             ' backslash. Example: "C:\h\x.vdh" gives 4 + 2 = 6, so "x.vdh". With no backslash the
             ' whole string is kept.
-            HandlerTitle = Mid$(HandlerLocation, HandlerLocation.LastIndexOf("\") + 2)
+            HandlerTitle = Mid$(HandlerLocation, HandlerLocation.LastIndexOf(Path.DirectorySeparatorChar) + 2)
 
             cls.Identified = False
             ' Clears the first 60 entries, so both arrays must hold at least 60 elements.
@@ -77,7 +77,7 @@ Partial Public Class frmMain
             cls.ParentNum = 0
             cls.ChildNum = 0
             ' Folder without its trailing backslash. Example: "C:\h\x.vdh" gives "C:\h".
-            cls.CurrentHandlerPath = Mid$(HandlerFileName, 1, HandlerFileName.LastIndexOf("\"))
+            cls.CurrentHandlerPath = Mid$(HandlerFileName, 1, HandlerFileName.LastIndexOf(Path.DirectorySeparatorChar))
             currentScript = HandlerFileName
 
             'Now adjust the list of recent handlers in the settings file
@@ -140,7 +140,7 @@ SaveRecent:
             frmSCREditor.RichTextBox1.Text = System.IO.File.ReadAllText(HandlerFileName)  'load to editor
 
             'Now Show new filename in project panel
-            frmNavigation.TreeView1.Nodes("NodeFiles").Nodes("NodeHandlerFile").Text = "Handler File: " & Mid(HandlerFileName, HandlerFileName.LastIndexOf("\") + 2)
+            frmNavigation.TreeView1.Nodes("NodeFiles").Nodes("NodeHandlerFile").Text = "Handler File: " & Mid(HandlerFileName, HandlerFileName.LastIndexOf(Path.DirectorySeparatorChar) + 2)
             frmNavigation.TreeView1.Nodes("NodeFiles").Nodes("NodeHandlerFile").Tag = HandlerFileName
             ' The notify sound plays only when a data file is already open, muting is off and the
             ' caller asked for it.
@@ -196,7 +196,7 @@ SaveRecent:
         ' The result is 1 whether or not the plugin loaded.
         Return 1
     End Function
-    Private Sub frmMain_DragDrop(ByVal sender As Object, ByVal e As _
+    Public Sub frmMain_DragDrop(ByVal sender As Object, ByVal e As _
                              System.Windows.Forms.DragEventArgs) _
                              Handles Me.DragDrop
         'If a file is dropped onto the form this event (and draGenter) will handle to 
@@ -342,7 +342,7 @@ SaveRecent:
         Try
             deploymentFolder = Application.StartupPath
             ' Drops the last folder of the startup path. Example: "C:\App\bin" becomes "C:\App".
-            deploymentFolder = Mid(deploymentFolder, 1, deploymentFolder.LastIndexOf("\"))
+            deploymentFolder = Mid(deploymentFolder, 1, deploymentFolder.LastIndexOf(Path.DirectorySeparatorChar))
             userFolder = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Tuner Express Files"
         Catch err As Exception
             deploymentFolder = ""

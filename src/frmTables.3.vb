@@ -16,7 +16,7 @@ Partial Public Class frmTables
     ''' <summary>
     ''' -1 means no trace location has been set yet.
     ''' </summary>
-    Public TraceRow As Double = -1, TraceCol As Double = -1, TraceType As String = "Selection" 'current active trace location
+    Public TraceRow As Integer = -1, TraceCol As Integer = -1, TraceType As String = "Selection" 'current active trace location
     Public TableID As Integer = 0 'cssm table active
     Public CurrentTable As String = "" 'Name of current active table
     ''' <summary>

@@ -52,8 +52,6 @@ Partial Public Class frmTables : Inherits DockContent
 #Region " Variables Declaration "
 
     'selection variables
-    Private tableMax As Double
-
     Private selectedDataPoint As DataPoint
 
     'graph variables
@@ -62,11 +60,6 @@ Partial Public Class frmTables : Inherits DockContent
     'Table Data variables
     Private CurrentVal As String
     Private Cell_Data As String
-    Public CurrentCol As Integer
-    Public SelectedRows As Integer
-    Public SelectedCols As Integer
-    Public TraceCol As Integer
-    Public TraceType As String
     Public tempTraceRow As Integer
     Public tempTraceCol As Integer
 
@@ -77,8 +70,6 @@ Partial Public Class frmTables : Inherits DockContent
     Public TableGrid As DataGridView()
 
     'Event axis variables
-    Public tblYAxis As String
-    Public tblZAxis As String
 
     'DataTable
     Private dTableToolText As String()

@@ -1,0 +1,13 @@
+''' <summary>
+''' Shows frmMain.ROMDataTable, 16 bytes a row as two-digit hex. An edited cell is read as hex and
+''' written back through clsScript.WriteByte, which stores the byte and sets the modified mark.
+''' </summary>
+Public Class frmHexEditor
+    Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
+        Dim iAddress As Integer = e.RowIndex * 16 + e.ColumnIndex
+        Dim iValue As String = frmMain.cls.Hex2Dec(CStr(DataGridView1.Item(e.ColumnIndex, e.RowIndex).Value))
+        ' Leaving a cell unchanged writes nothing, so the data is not marked modified.
+        If CInt(iValue) <> frmMain.ROMData(iAddress) Then frmMain.cls.WriteByte(CStr(iAddress), iValue)
+        DataGridView1.Item(e.ColumnIndex, e.RowIndex).Value = frmMain.ROMData(iAddress).ToString("X2")
+    End Sub
+End Class

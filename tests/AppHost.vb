@@ -1,0 +1,133 @@
+Imports System.IO
+Imports System.Threading
+
+''' <summary>
+''' Runs the program once for all tests, as its start does, on a UI thread of its own, and lets
+''' the tests act on it there.
+''' </summary>
+Public Module AppHost
+    Private uiThread As Thread
+    Private started As New ManualResetEvent(False)
+    Private startError As Exception
+    Public Main As frmMain
+    Public LastMessage As String = ""
+
+    Public Sub Start()
+        SyncLock started
+            If uiThread Is Nothing Then
+                uiThread = New Thread(AddressOf RunProgram)
+                uiThread.SetApartmentState(ApartmentState.STA)
+                uiThread.IsBackground = True
+                uiThread.Start()
+            End If
+        End SyncLock
+        If Not started.WaitOne(120000) Then Throw New TimeoutException("The main window did not show.")
+        If startError IsNot Nothing Then Throw New Exception("The program did not start.", startError)
+    End Sub
+
+    Private Sub RunProgram()
+        Try
+            Dim app As New Tuner_Express.My.MyApplication()
+            AddHandler Application.Idle, AddressOf FirstIdle
+            app.Run(New String() {})
+        Catch ex As Exception
+            startError = ex
+            started.Set()
+        End Try
+    End Sub
+
+    Private Sub FirstIdle(sender As Object, e As EventArgs)
+        RemoveHandler Application.Idle, AddressOf FirstIdle
+        Main = Tuner_Express.My.MyProject.Forms.frmMain
+        started.Set()
+    End Sub
+
+    Public Sub UI(action As Action)
+        Start()
+        Dim failure As Exception = Nothing
+        Main.Invoke(New Action(Sub()
+                                   Try
+                                       action()
+                                   Catch ex As Exception
+                                       failure = ex
+                                   End Try
+                               End Sub))
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    Public Function UI(Of T)(fn As Func(Of T)) As T
+        Dim result As T
+        UI(Sub() result = fn())
+        Return result
+    End Function
+
+    ''' <summary>
+    ''' Runs opener, which shows a modal dialog or message box; respond acts on it on the UI thread.
+    ''' Each further dialog that opens before opener returns goes to respond too.
+    ''' </summary>
+    Public Sub Modal(opener As Action, respond As Action(Of Form))
+        Start()
+        Dim before As New HashSet(Of Form)(UI(Function() Application.OpenForms.Cast(Of Form).ToList()))
+        Dim failure As Exception = Nothing
+        Dim done = Main.BeginInvoke(New Action(Sub()
+                                                   Try
+                                                       opener()
+                                                   Catch ex As Exception
+                                                       failure = ex
+                                                   End Try
+                                               End Sub))
+        Dim limit = Date.Now.AddSeconds(60)
+        While Not done.IsCompleted
+            If Date.Now > limit Then Throw New TimeoutException("The dialog was not answered.")
+            Thread.Sleep(100)
+            Dim dlg As Form = Nothing
+            Try
+                dlg = UI(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso Not before.Contains(f)))
+            Catch ex As Exception
+            End Try
+            If dlg IsNot Nothing Then
+                before.Add(dlg)
+                UI(Sub()
+                       Dim text = dlg.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                       If text IsNot Nothing Then LastMessage = CStr(text.GetValue(dlg))
+                       respond(dlg)
+                   End Sub)
+            End If
+        End While
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    Private ReadOnly Property ExamplesFolder As String
+        Get
+            Return Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "examples"))
+        End Get
+    End Property
+
+    Public Function Example(name As String) As String
+        Return Path.Combine(ExamplesFolder, name)
+    End Function
+
+    ''' <summary>A copy of the examples folder in a new temporary folder; the path of name in it.</summary>
+    Public Function TempCopy(name As String) As String
+        Dim folder = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(folder)
+        For Each f In Directory.GetFiles(ExamplesFolder)
+            File.Copy(f, Path.Combine(folder, Path.GetFileName(f)))
+        Next
+        Return Path.Combine(folder, name)
+    End Function
+
+    ''' <summary>Opens Example.bin with Example.vdh as File › Open Data Handler and File › Open Data File do after their dialogs.</summary>
+    Public Sub OpenExample(Optional folderFile As String = Nothing)
+        Dim bin = If(folderFile, TempCopy("Example.bin"))
+        Dim handler = Path.Combine(Path.GetDirectoryName(bin), "Example.vdh")
+        UI(Sub()
+               If Main.ROM_Open Then
+                   Main.ROM_Modified = False
+                   Main.File_Operations("Close File")
+               End If
+               Main.LoadHandler(handler, False)
+               Main.File_Operations("Open File", bin, handler)
+           End Sub)
+    End Sub
+End Module
