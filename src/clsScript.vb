@@ -224,7 +224,7 @@ Public Class clsScript
         Dim Path As String = ""
         If iRelative = 0 Then Path = iPath
         If iRelative = 1 Then
-            Path = Mid(frmMain.HandlerLocation, 1, (frmMain.HandlerLocation.LastIndexOf("\"))) & "\" & iPath
+            Path = Mid(frmMain.HandlerLocation, 1, (frmMain.HandlerLocation.LastIndexOf(System.IO.Path.DirectorySeparatorChar))) & "\" & iPath
         End If
         If File.Exists(Path) Then
             Dim st As String = Mid(iPath, 1, Len(iPath) - 4)

@@ -108,44 +108,42 @@ Partial Public Class frmDatalogger
                         Dim timeValue As Date
                         Dim checkOK As Boolean
 
-                        ' Only checkOK is reset per row. checkAll carries over from the previous
-                        ' row and the previous condition.
-                        checkOK = True      'reset
+                        ' checkAll carries over from the previous row and the previous condition.
                         r = dTable.Rows(i).ItemArray   ' use the row at the cursor as template
 
                         For ii = 0 To UBound(channelList) - 1
                             ' Column 0 holds the row time, so channel ii is read from column
                             ' channelList(ii)+1. Only the text before the first "$" is compared.
                             R1 = Split(r(channelList(ii) + 1), "$")  ' search portion of r
+                            checkOK = True      'reset
                             '======if search equation matches break out of for and exit....
 
                             Select Case found(ii * 4 + 3)   ' conditional inside each added condition
-                                ' checkOK is cleared when "saved value OP row value" holds. The
-                                ' saved value is on the left. With ">" and 50, a row value of 40
-                                ' clears it and 60 leaves it True.
+                                ' checkOK is cleared when "row value OP saved value" does not hold.
+                                ' With ">" and 50, a row value of 50 clears it and 60 leaves it True.
                                 Case "equals =", "="
                                     ' "8" (equal to eight)
-                                    If CDbl(found(ii * 4 + 4)) = CDbl(R1(0)) Then
+                                    If CDbl(found(ii * 4 + 4)) <> CDbl(R1(0)) Then
                                         checkOK = False
                                     End If
                                 Case "does not equal <>", "<>"
-                                    If Not (CDbl(found(ii * 4 + 4)) = CDbl(R1(0))) Then
+                                    If CDbl(found(ii * 4 + 4)) = CDbl(R1(0)) Then
                                         checkOK = False
                                     End If
                                 Case "is greater than >", ">"
-                                    If CDbl(found(ii * 4 + 4)) > CDbl(R1(0)) Then
-                                        checkOK = False
-                                    End If
-                                Case "is greater than or equal to >=", ">="
                                     If CDbl(found(ii * 4 + 4)) >= CDbl(R1(0)) Then
                                         checkOK = False
                                     End If
+                                Case "is greater than or equal to >=", ">="
+                                    If CDbl(found(ii * 4 + 4)) > CDbl(R1(0)) Then
+                                        checkOK = False
+                                    End If
                                 Case "is less than <", "<"
-                                    If CDbl(found(ii * 4 + 4)) < CDbl(R1(0)) Then
+                                    If CDbl(found(ii * 4 + 4)) <= CDbl(R1(0)) Then
                                         checkOK = False
                                     End If
                                 Case "is less than or equal to <=", "<="
-                                    If CDbl(found(ii * 4 + 4)) <= CDbl(R1(0)) Then
+                                    If CDbl(found(ii * 4 + 4)) < CDbl(R1(0)) Then
                                         checkOK = False
                                     End If
                                 ' An operator text not listed here always clears checkOK.
@@ -160,7 +158,7 @@ Partial Public Class frmDatalogger
                                     If checkAll And checkOK Then checkAll = checkAll Else checkAll = False
                                     ' and logic
                                 Case "or"
-                                    If checkAll Or checkOK Then checkAll = checkAll Else checkAll = False
+                                    If checkAll Or checkOK Then checkAll = True Else checkAll = False
                                     ' or logic
                                 Case "???"
                                     checkAll = checkAll
@@ -171,11 +169,8 @@ Partial Public Class frmDatalogger
 
                             tick = i
 
-                            ' The first time checkAll is True, the remaining conditions for this
-                            ' row are skipped and the search ends on this row.
                             If checkAll Then     ' grab time value and scroll chart to that location
                                 timeValue = CDate(r(0))
-                                Exit For
                             End If
                         Next ii
 
@@ -248,37 +243,37 @@ Partial Public Class frmDatalogger
                         Dim timeValue As Date
                         Dim checkOK As Boolean
 
-                        checkOK = True      'reset
                         r = dTable.Rows(i).ItemArray   ' use the row at the cursor as template
 
                         For ii = 0 To UBound(channelList) - 1
                             R1 = Split(r(channelList(ii) + 1), "$")  ' search portion of r
+                            checkOK = True      'reset
                             '======if search equation matches break out of for and exit....
 
                             Select Case found(ii * 4 + 3)   ' conditional inside each added condition
                                 Case "equals =", "="
                                     ' "8" (equal to eight)
-                                    If CDbl(found(ii * 4 + 4)) = CDbl(R1(0)) Then
+                                    If CDbl(found(ii * 4 + 4)) <> CDbl(R1(0)) Then
                                         checkOK = False
                                     End If
                                 Case "does not equal <>", "<>"
-                                    If Not (CDbl(found(ii * 4 + 4)) = CDbl(R1(0))) Then
+                                    If CDbl(found(ii * 4 + 4)) = CDbl(R1(0)) Then
                                         checkOK = False
                                     End If
                                 Case "is greater than >", ">"
-                                    If CDbl(found(ii * 4 + 4)) > CDbl(R1(0)) Then
-                                        checkOK = False
-                                    End If
-                                Case "is greater than or equal to >=", ">="
                                     If CDbl(found(ii * 4 + 4)) >= CDbl(R1(0)) Then
                                         checkOK = False
                                     End If
+                                Case "is greater than or equal to >=", ">="
+                                    If CDbl(found(ii * 4 + 4)) > CDbl(R1(0)) Then
+                                        checkOK = False
+                                    End If
                                 Case "is less than <", "<"
-                                    If CDbl(found(ii * 4 + 4)) < CDbl(R1(0)) Then
+                                    If CDbl(found(ii * 4 + 4)) <= CDbl(R1(0)) Then
                                         checkOK = False
                                     End If
                                 Case "is less than or equal to <=", "<="
-                                    If CDbl(found(ii * 4 + 4)) <= CDbl(R1(0)) Then
+                                    If CDbl(found(ii * 4 + 4)) < CDbl(R1(0)) Then
                                         checkOK = False
                                     End If
                                 Case Else : checkOK = False ' unknown operator
@@ -289,7 +284,7 @@ Partial Public Class frmDatalogger
                                     If checkAll And checkOK Then checkAll = checkAll Else checkAll = False
                                     ' and logic
                                 Case "or"
-                                    If checkAll Or checkOK Then checkAll = checkAll Else checkAll = False
+                                    If checkAll Or checkOK Then checkAll = True Else checkAll = False
                                     ' or logic
                                 Case "???"
                                     checkAll = checkAll
@@ -305,7 +300,6 @@ Partial Public Class frmDatalogger
                                 ' The cursor lands 5 seconds before the matched row's time, not on
                                 ' the row itself.
                                 timeValue = timeValue.AddSeconds(-5)
-                                Exit For
                             End If
                         Next ii
 

@@ -388,40 +388,39 @@ Partial Public Class frmDatalogger
                     Dim m() As Object
                     m = Split(ItemList(channelList(channels) + 1), "$")
                     logic = logicFilter1((channels * 4) + 3)
+                    Result = True
                     Select Case logic
-                        ' The saved value is the left operand. Result is cleared when "saved op
-                        ' sample" holds; e.g. ">" with 100 saved and a sample of 80 clears it.
-                        ' Unknown operators always clear it.
+                        ' Result is cleared when "sample op saved value" does not hold; e.g. ">"
+                        ' with 100 saved and a sample of 100 clears it. Unknown operators always
+                        ' clear it.
                         Case "equals =", "="
-                            If CDbl(logicFilter1((channels * 4) + 4)) = CDbl(m(0)) Then
-                                Result = False
-                            End If
-                        Case "does not equal <>", "<>"
                             If CDbl(logicFilter1((channels * 4) + 4)) <> CDbl(m(0)) Then
                                 Result = False
                             End If
-                        Case "is greater than >", ">"
-                            If CDbl(logicFilter1((channels * 4) + 4)) > CDbl(m(0)) Then
+                        Case "does not equal <>", "<>"
+                            If CDbl(logicFilter1((channels * 4) + 4)) = CDbl(m(0)) Then
                                 Result = False
                             End If
-                        Case "is greater than or equal to >=", ">="
+                        Case "is greater than >", ">"
                             If CDbl(logicFilter1((channels * 4) + 4)) >= CDbl(m(0)) Then
                                 Result = False
                             End If
+                        Case "is greater than or equal to >=", ">="
+                            If CDbl(logicFilter1((channels * 4) + 4)) > CDbl(m(0)) Then
+                                Result = False
+                            End If
                         Case "is less than <", "<"
-                            If CDbl(logicFilter1((channels * 4) + 4)) < CDbl(m(0)) Then
+                            If CDbl(logicFilter1((channels * 4) + 4)) <= CDbl(m(0)) Then
                                 Result = False
                             End If
                         Case "is less than or equal to <=", "<="
-                            If CDbl(logicFilter1((channels * 4) + 4)) <= CDbl(m(0)) Then
+                            If CDbl(logicFilter1((channels * 4) + 4)) < CDbl(m(0)) Then
                                 Result = False
                             End If
                         Case Else
                             Result = False
                     End Select
                     logic1 = logicFilter1((channels * 4) + 1)
-                    ' Filter starts True and the loop exits at its first False, so the "or" branch
-                    ' never changes Filter.
                     If logic1 = "and" Then
                         If Filter And Result = True Then
                             Filter = Filter
@@ -430,7 +429,7 @@ Partial Public Class frmDatalogger
                         End If
                     ElseIf logic1 = "or" Then
                         If Filter Or Result = True Then
-                            Filter = Filter
+                            Filter = True
                         Else
                             Filter = False
                         End If
@@ -439,7 +438,6 @@ Partial Public Class frmDatalogger
                             Filter = False
                         End If
                     End If
-                    If Filter = False Then Exit For
                 Next channels
 
                 ' A row that fails the filter is hidden by emptying its point at the same index in

@@ -167,11 +167,11 @@ Partial Public Class frmTables
             ' PerformClick runs the view menu handlers while changingTables is still True from its
             ' initializer. A setting that matches no case clicks nothing.
             Select Case My.Settings.TableGraphView
-                Case "All"
+                Case "View All"
                     ViewAllToolStripMenuItem.PerformClick()
-                Case "Graph"
+                Case "View Graph"
                     ViewGraphToolStripMenuItem1.PerformClick()
-                Case "Table"
+                Case "View Table"
                     ViewTableToolStripMenuItem1.PerformClick()
             End Select
             ' Cleared only after the saved view has been applied, so updates are held back during

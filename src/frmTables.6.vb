@@ -262,7 +262,51 @@ Partial Public Class frmTables
             Try
                 DataGridView1.DataSource = Nothing
                 Chart1.Series.Clear()
+                changingTables = True
+                RichTextBox1.Clear()
+                Me.Text = "Tables: " & TablesComboBox.Text
+
+                ' The file holds a header line of column labels, then one line per row with its
+                ' label first; the header's first field names the row axis.
+                Dim csvLines() As String = IO.File.ReadAllLines(frmMain.TablePath(TableID))
+                Dim csvValues() As String = Split(csvLines(0), ",")
+                Dim dr As DataRow
+                dtable = New DataTable
+                For col As Integer = 1 To UBound(csvValues)
+                    dtable.Columns.Add(csvValues(col))
+                    colValues(col - 1) = csvValues(col)
+                Next
+                tblXAxis = csvValues(0)
+                tblYAxis = ""
+                tblZAxis = ""
+                For row As Integer = 1 To UBound(csvLines)
+                    csvValues = Split(csvLines(row), ",")
+                    rowValues(row - 1) = csvValues(0)
+                    dr = dtable.NewRow()
+                    For col As Integer = 1 To dtable.Columns.Count
+                        dr(col - 1) = csvValues(col)
+                    Next
+                    dtable.Rows.Add(dr)
+                Next
+                ReDim dTableToolText(dtable.Rows.Count * dtable.Columns.Count)
+                DataGridView1.DataSource = dtable
+
+                For Each col As DataGridViewColumn In DataGridView1.Columns
+                    col.SortMode = DataGridViewColumnSortMode.NotSortable
+                Next
+                XAxisLabel.Text = tblXAxis
+                XAxisLabel2.Text = tblXAxis
+                YAxisLabel.Text = tblYAxis
+                YAxisLabel2.Text = tblYAxis
+                ZAxisLabel.Text = tblZAxis
+                ZAxisLabel2.Text = "x  " & tblZAxis
+
+                ColorDataGridViewCells(-10, -10, -10, -10)
+                CreateGraph2()
+                DataGridView1.AutoResizeColumns()
+                changingTables = False
             Catch ex As Exception
+                frmMain.WriteErrorLog("frmTables-Error Create CSVTable", ex.Message, ex.StackTrace)
             End Try
 
         End If

@@ -252,9 +252,9 @@ Partial Public Class frmTables
                 ' Make sure this is the main table we are updating...
                 If iTable = "" Then
                     Cell_Data = iVal
-                    ' The tooltip index is row * (TableColumn - 1) + col. For example, row 2, col
-                    ' 3 with TableColumn 10 gives 2 * 9 + 3 = 21.
-                    If Not GetTableID(fileLine, 1) = "" Then dTableToolText((CurrentRow * (frmMain.TableColumn(TableID) - 1) + CurrentCol)) = GetTableID(fileLine, 1)
+                    ' The tooltip index is row * TableColumn + col, as filldataTable stores it. For
+                    ' example, row 2, col 3 with TableColumn 10 gives 2 * 10 + 3 = 23.
+                    If Not GetTableID(fileLine, 1) = "" Then dTableToolText((CurrentRow * frmMain.TableColumn(TableID) + CurrentCol)) = GetTableID(fileLine, 1)
 
                     ' Cell_Changed is True only while the grid is written from code.
                     Cell_Changed = True

@@ -212,10 +212,10 @@ Partial Public Class frmTables
 
     Public Sub clearUndoRedo()
         RedoToolStripMenuItem.DropDownItems.Clear()
-        RedoToolStripMenuItem.ToolTipText = "Redo, Ctrl+Z"
+        RedoToolStripMenuItem.ToolTipText = "Redo, Ctrl+Y"
         RedoToolStripMenuItem.Enabled = False
         UndoToolStripMenuItem.DropDownItems.Clear()
-        UndoToolStripMenuItem.ToolTipText = "Undo, Ctrl+Y"
+        UndoToolStripMenuItem.ToolTipText = "Undo, Ctrl+Z"
         UndoToolStripMenuItem.Enabled = False
     End Sub
 

@@ -1,0 +1,102 @@
+Imports System.IO
+Imports System.Reflection
+Imports Tuner_Express
+
+''' <summary>
+''' The Data module's jobs (frmDatalogger and its dialogs), driven as a user's clicks would.
+''' </summary>
+<Collection("App")>
+Public Class DataTests
+
+#Region "Helpers"
+    Private Shared ReadOnly Property Frm As Global.Tuner_Express.My.MyProject.MyForms
+        Get
+            Return Global.Tuner_Express.My.MyProject.Forms
+        End Get
+    End Property
+
+    Private Shared ReadOnly Property DL As frmDatalogger
+        Get
+            Return Global.Tuner_Express.My.MyProject.Forms.frmDatalogger
+        End Get
+    End Property
+
+    ''' <summary>Clicks a tool strip item as Mono does for a mouse click (ItemClicked, then Click).</summary>
+    Private Shared Sub Click(item As ToolStripItem)
+        GetType(ToolStripItem).GetMethod("HandleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(item, New Object() {1, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Clicks a drop-down menu item by its text, as the user picks it from the menu.</summary>
+    Private Shared Sub Pick(menu As ToolStripDropDownItem, text As String)
+        Click(menu.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = text))
+    End Sub
+
+    Private Shared Function Field(Of T)(name As String) As T
+        Return CType(GetType(frmDatalogger).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(DL), T)
+    End Function
+
+    Private Shared Sub CallPrivate(name As String, ParamArray args() As Object)
+        GetType(frmDatalogger).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(DL, args)
+    End Sub
+
+    ''' <summary>Opens the Data module from View › Data Module with no file loaded.</summary>
+    Private Shared Sub OpenModule()
+        AppHost.Start()
+        UI(Sub()
+               AppHost.Main.DataloggingWindowToolStripMenuItem.PerformClick()
+               If DL.CloseToolStripButton.Enabled Then
+                   DL.SaveToolStripButton.Tag = ""
+                   Click(DL.CloseToolStripButton)
+               End If
+           End Sub)
+    End Sub
+
+    Private Shared Sub OpenLog(Optional name As String = "Example.tsv")
+        OpenModule()
+        Dim tsv = TempCopy(name)
+        UI(Sub() DL.openTSVfile(tsv))
+    End Sub
+#End Region
+
+    <Fact>
+    Public Sub DataModuleOpensFromTheViewMenu()
+        OpenModule()
+        Assert.True(UI(Function() DL.Visible))
+        Assert.Equal("Data & Analysis", UI(Function() DL.Text))
+        Assert.Equal("Time", UI(Function() CStr(DL.DataGridViewLiveData(1, DL.DataGridViewLiveData.RowCount - 1).Value)))
+    End Sub
+
+    <Fact>
+    Public Sub LoadTemplateFillsTheChannelGridsAndNavigation()
+        OpenModule()
+        Dim tdt = TempCopy("Example.tdt")
+        UI(Sub() DL.openTDTFile(tdt))
+        Assert.Equal(2, UI(Function() DL.channelCount))
+        Assert.Equal(3, UI(Function() DL.DataGridViewLiveData.RowCount))
+        Assert.Equal(2, UI(Function() DL.DataGridViewTabStats.RowCount))
+        Assert.Equal("LM-2 Aux 1", UI(Function() DL.channelName(1)))
+        Assert.Equal("Trending Template: Example.tdt", UI(Function() Frm.frmNavigation.TreeView1.Nodes("NodeFiles").Nodes("NodeTrending").Text))
+        Assert.Equal(2, UI(Function() DL.X_ToolStripComboBox.Items.Count))
+    End Sub
+
+    <Fact>
+    Public Sub OpenLogFillsGridsChartStatsAndXY()
+        OpenLog()
+        Assert.Equal("Log File", UI(Function() DL.frmDataloggerViewType))
+        Dim rows = UI(Function() Field(Of DataTable)("dTable").Rows.Count)
+        Assert.Equal(50, rows)
+        Assert.Equal(rows, UI(Function() DL.Chart1.Series("S0").Points.Count))
+        Assert.Equal(rows, UI(Function() DL.Chart1.Series("Series0").Points.Count))
+        ' Stats tab: the lambda channel's minimum and maximum over all samples.
+        UI(Sub() Click(DL.TabStats))
+        Assert.Contains("Samples", UI(Function() DL.LabelStats.Text))
+        Assert.NotEqual("", UI(Function() CStr(DL.DataGridViewTabStats(2, 0).Value)))
+        ' X-Y tab: Aux on X, lambda on Y.
+        UI(Sub()
+               Click(DL.TabXY)
+               DL.X_ToolStripComboBox.SelectedIndex = 1
+               CType(DL.YAxisDataToolStripMenuItem.DropDownItems(0), ToolStripMenuItem).Checked = True
+           End Sub)
+        Assert.True(UI(Function() DL.Chart3.Series(0).Points.Count) > 0)
+    End Sub
+End Class
