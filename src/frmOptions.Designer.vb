@@ -65,7 +65,6 @@ Partial Class frmOptions
         Me.UndoToolStripMenuItem.Enabled = False
         Me.UndoToolStripMenuItem.Name = "UndoToolStripMenuItem"
         Me.UndoToolStripMenuItem.Text = "&Undo"
-        Me.UndoToolStripMenuItem.ToolTipText = "Undo, Ctrl+Z"
         '
         'RedoToolStripMenuItem
         '
@@ -73,7 +72,6 @@ Partial Class frmOptions
         Me.RedoToolStripMenuItem.Enabled = False
         Me.RedoToolStripMenuItem.Name = "RedoToolStripMenuItem"
         Me.RedoToolStripMenuItem.Text = "&Redo"
-        Me.RedoToolStripMenuItem.ToolTipText = "Redo, Ctrl+Y"
         '
         'NotesToolStripButton
         '

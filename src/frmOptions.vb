@@ -311,12 +311,14 @@ Partial Public Class frmOptions
         fromList.DropDownItems.RemoveAt(0)
         If Not fromList.HasDropDownItems Then
             fromList.Enabled = False
+            fromList.ToolTipText = Replace(fromList.Text, "&", "")
         Else
             fromList.ToolTipText = fromList.DropDownItems(0).Text
         End If
+        fromList.HideDropDown()
     End Sub
 
-    Public Sub addUndo(ByVal itable As String, ByVal inum As Integer, ByVal ival As String, ByVal idisplay As String)
+    Private Sub addUndo(ByVal itable As String, ByVal inum As Integer, ByVal ival As String, ByVal idisplay As String)
         UndoToolStripMenuItem.Enabled = True
         Dim TBtemp As New ToolStripMenuItem
         TBtemp.Name = itable & ";" & inum & ";" & ival
@@ -326,7 +328,7 @@ Partial Public Class frmOptions
         UndoToolStripMenuItem.ToolTipText = idisplay
     End Sub
 
-    Public Sub addRedo(ByVal itable As String, ByVal inum As Integer, ByVal ival As String, ByVal idisplay As String)
+    Private Sub addRedo(ByVal itable As String, ByVal inum As Integer, ByVal ival As String, ByVal idisplay As String)
         RedoToolStripMenuItem.Enabled = True
         Dim TBtemp As New ToolStripMenuItem
         TBtemp.Name = itable & ";" & inum & ";" & ival
@@ -338,10 +340,10 @@ Partial Public Class frmOptions
 
     Public Sub clearUndoRedo()
         RedoToolStripMenuItem.DropDownItems.Clear()
-        RedoToolStripMenuItem.ToolTipText = "Redo, Ctrl+Y"
+        RedoToolStripMenuItem.ToolTipText = "Redo"
         RedoToolStripMenuItem.Enabled = False
         UndoToolStripMenuItem.DropDownItems.Clear()
-        UndoToolStripMenuItem.ToolTipText = "Undo, Ctrl+Z"
+        UndoToolStripMenuItem.ToolTipText = "Undo"
         UndoToolStripMenuItem.Enabled = False
     End Sub
 

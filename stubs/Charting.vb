@@ -255,7 +255,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Protected Overrides Sub InsertItem(index As Integer, element As T)
             Dim name = _getName(element)
             If IndexOf(name) >= 0 Then Throw New ArgumentException(String.Format("A chart element named '{0}' is already in the {1}.", name, [GetType]().Name))
-            Dim number = Items.Count + 1
+            Dim number = 1
             While String.IsNullOrEmpty(name) OrElse IndexOf(name) >= 0
                 name = _prefix & number
                 number += 1
@@ -391,14 +391,15 @@ Namespace System.Windows.Forms.DataVisualization.Charting
     Public Class DataPointCustomProperties
         Inherits ChartElement
 
-        Private ReadOnly _custom As New Dictionary(Of String, String)
+        Private _custom As Dictionary(Of String, String)
 
         Default Public Property Item(name As String) As String
             Get
                 Dim value As String = Nothing
-                Return If(_custom.TryGetValue(name, value), value, "")
+                Return If(_custom IsNot Nothing AndAlso _custom.TryGetValue(name, value), value, "")
             End Get
             Set(value As String)
+                If _custom Is Nothing Then _custom = New Dictionary(Of String, String)
                 _custom(name) = value
             End Set
         End Property
@@ -794,7 +795,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
 #Region "Legends"
 
-    ''' <summary>Only the custom items are painted, as a line of text at the top.</summary>
+    ''' <summary>Kept only; legends are not painted.</summary>
     Public Class Legend
         Public Property Name As String = ""
         Public Property BackColor As Color
@@ -818,8 +819,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
 #End Region
 
-    ''' <summary>The chart control. Visible areas are stacked top to bottom below a band for
-    ''' the legends' custom items; each has a plot rectangle inside margins for the labels.</summary>
+    ''' <summary>The chart control. Visible areas are stacked top to bottom, each with a plot
+    ''' rectangle inside margins for the axis numbers and titles.</summary>
     Public Class Chart
         Inherits Control
         Implements ISupportInitialize
@@ -901,8 +902,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             End Try
         End Sub
 
-#Region "Layout and hit testing"
-
         ''' <summary>The enabled series drawn in an area (a missing area name draws nowhere).</summary>
         Friend Function SeriesIn(area As ChartArea) As List(Of Charting.Series)
             Dim result As New List(Of Charting.Series)
@@ -919,28 +918,15 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Return ChartAreas.Where(Function(area) area.Visible).ToList()
         End Function
 
-        ''' <summary>Lines of text of the enabled legends' custom items, with their legend.</summary>
-        Private Function LegendLines() As List(Of KeyValuePair(Of String, Legend))
-            Dim result As New List(Of KeyValuePair(Of String, Legend))
-            For Each legend In Legends.Where(Function(candidate) candidate.Enabled)
-                For Each legendItem In legend.CustomItems
-                    Dim text = String.Join("  ", legendItem.Cells.Select(Function(cell) cell.Text).Where(Function(cellText) Not String.IsNullOrEmpty(cellText)))
-                    If text.Length > 0 Then result.Add(New KeyValuePair(Of String, Legend)(text, legend))
-                Next
-            Next
-            Return result
-        End Function
-
-        ''' <summary>Plot rectangle of an area. Visible areas share the height below the legend
-        ''' band equally; a hidden area is measured as if it were the first.</summary>
+        ''' <summary>Plot rectangle of an area. Visible areas share the height equally; a hidden
+        ''' area is measured as if it were the first.</summary>
         Friend Function PlotRectangle(area As ChartArea) As Rectangle
             Dim areas = VisibleAreas()
             Dim slot = Math.Max(0, areas.IndexOf(area))
-            Dim top = If(LegendLines().Count > 0, PlainFont.Height + 4, 0)
-            Dim height = Math.Max(1, (ClientSize.Height - top) \ Math.Max(1, areas.Count))
+            Dim height = Math.Max(1, ClientSize.Height \ Math.Max(1, areas.Count))
             Dim left = If(area.AxisY.LabelStyle.Enabled, 52, 10) + If(String.IsNullOrEmpty(area.AxisY.Title), 0, 16)
             Dim bottom = If(area.AxisX.LabelStyle.Enabled, 20, 6) + If(String.IsNullOrEmpty(area.AxisX.Title), 0, 16)
-            Return New Rectangle(left, top + slot * height + 8, Math.Max(10, ClientSize.Width - left - 14), Math.Max(10, height - 8 - bottom))
+            Return New Rectangle(left, slot * height + 8, Math.Max(10, ClientSize.Width - left - 14), Math.Max(10, height - 8 - bottom))
         End Function
 
         Private Function AreaAt(location As Point) As ChartArea
@@ -982,10 +968,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Next
             Return result
         End Function
-
-#End Region
-
-#Region "Mouse"
 
         ''' <summary>The area's cursors that take part in a mouse selection.</summary>
         Private Shared Function SelectingCursors(area As ChartArea) As List(Of Charting.Cursor)
@@ -1075,10 +1057,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             If text.Length = 0 Then _toolTip.Hide(Me) Else _toolTip.Show(text, Me, location.X + 12, location.Y + 18)
         End Sub
 
-#End Region
-
-#Region "Painting"
-
         ''' <summary>An area's plot rectangle and visible ranges, to turn values into pixels.</summary>
         Private Structure PlotView
             Public ReadOnly Area As ChartArea
@@ -1106,13 +1084,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             g.Clear(BackColor)
             g.SmoothingMode = If(AntiAliasing = AntiAliasingStyles.None, SmoothingMode.None, SmoothingMode.AntiAlias)
             Try
-                Dim x = 4.0!
-                For Each line In LegendLines()
-                    Using brush As New SolidBrush(line.Value.ForeColor)
-                        g.DrawString(line.Key, line.Value.Font, brush, x, 2)
-                    End Using
-                    x += g.MeasureString(line.Key, line.Value.Font).Width + 16
-                Next
                 For Each area In VisibleAreas()
                     PaintArea(g, New PlotView(Me, area))
                 Next
@@ -1146,47 +1117,47 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             End Using
         End Sub
 
-        ''' <summary>Grid lines and labels at the axis interval (counted from the axis minimum
-        ''' plus IntervalOffset when the interval is set), the strip lines, and the title.</summary>
+        ''' <summary>Grid lines at the axis interval (counted from the axis minimum plus
+        ''' IntervalOffset when the interval is set), strip lines, the numbers at both ends of
+        ''' the view, and the title.</summary>
         Private Shared Sub PaintAxis(g As Graphics, axis As Axis, plot As Rectangle, range As (Low As Double, High As Double), dates As Boolean)
             Dim span = range.High - range.Low
             Dim unit = If(axis.MajorGrid.Interval > 0, axis.MajorGrid.Interval, If(axis.Interval > 0, axis.Interval, NiceStep(span)))
             If span / unit > 200 Then unit = NiceStep(span)
             Dim origin = If(axis.Interval > 0, axis.FullRange().Low, 0) + axis.IntervalOffset
-            Dim style = axis.LabelStyle
-            Dim labelEnd = Single.NegativeInfinity
-            Using gridPen = MakePen(axis.MajorGrid.LineColor, 1, axis.MajorGrid.LineDashStyle), labelBrush As New SolidBrush(style.ForeColor)
+            g.SetClip(plot)
+            Using gridPen = MakePen(axis.MajorGrid.LineColor, 1, axis.MajorGrid.LineDashStyle)
                 Dim value = origin + Math.Ceiling((range.Low - origin) / unit - 0.000000001) * unit
-                While value <= range.High + unit * 0.000000001
-                    Dim p = axis.ValueToPixel(value, plot, range)
-                    If axis.MajorGrid.Enabled Then DrawAcross(g, gridPen, axis, plot, p)
-                    If style.Enabled Then
-                        ' Along the axis a label takes [start, start + length); overlapping ones are left out.
-                        Dim text = FormatLabel(style.Format, value, dates)
-                        Dim size = g.MeasureString(text, style.Font)
-                        Dim start = If(axis.IsX, p - size.Width / 2, -p - size.Height / 2)
-                        If start > labelEnd + 3 Then
-                            If axis.IsX Then g.DrawString(text, style.Font, labelBrush, start, plot.Bottom + 3) Else g.DrawString(text, style.Font, labelBrush, plot.Left - 4 - size.Width, -start - size.Height)
-                            labelEnd = start + If(axis.IsX, size.Width, size.Height)
-                        End If
-                    End If
+                While axis.MajorGrid.Enabled AndAlso value <= range.High + unit * 0.000000001
+                    DrawAcross(g, gridPen, axis, plot, axis.ValueToPixel(value, plot, range))
                     value += unit
                 End While
             End Using
-            g.SetClip(plot)
             For Each strip In axis.StripLines.Where(Function(line) Not line.BorderColor.IsEmpty)
                 Using pen = MakePen(strip.BorderColor, strip.BorderWidth, strip.BorderDashStyle)
                     DrawAcross(g, pen, axis, plot, axis.ValueToPixel(strip.IntervalOffset, plot, range))
                 End Using
             Next
             g.ResetClip()
-            If String.IsNullOrEmpty(axis.Title) Then Return
-            Using brush As New SolidBrush(axis.TitleForeColor), vertical As New StringFormat(StringFormatFlags.DirectionVertical)
+            Dim style = axis.LabelStyle
+            Using brush As New SolidBrush(style.ForeColor), titleBrush As New SolidBrush(axis.TitleForeColor)
+                If style.Enabled Then
+                    Dim low = FormatLabel(style.Format, range.Low, dates), high = FormatLabel(style.Format, range.High, dates)
+                    If axis.IsX Then
+                        g.DrawString(low, style.Font, brush, plot.Left, plot.Bottom + 3)
+                        g.DrawString(high, style.Font, brush, plot.Right - g.MeasureString(high, style.Font).Width, plot.Bottom + 3)
+                    Else
+                        g.DrawString(low, style.Font, brush, plot.Left - 3 - g.MeasureString(low, style.Font).Width, plot.Bottom - style.Font.Height)
+                        g.DrawString(high, style.Font, brush, plot.Left - 3 - g.MeasureString(high, style.Font).Width, plot.Top)
+                    End If
+                End If
                 Dim size = g.MeasureString(axis.Title, axis.TitleFont)
                 If axis.IsX Then
-                    g.DrawString(axis.Title, axis.TitleFont, brush, plot.Left + (plot.Width - size.Width) / 2, plot.Bottom + If(style.Enabled, 18, 4))
+                    g.DrawString(axis.Title, axis.TitleFont, titleBrush, plot.Left + (plot.Width - size.Width) / 2, plot.Bottom + If(style.Enabled, 18, 4))
                 Else
-                    g.DrawString(axis.Title, axis.TitleFont, brush, 1, plot.Top + (plot.Height - size.Width) / 2, vertical)
+                    Using vertical As New StringFormat(StringFormatFlags.DirectionVertical)
+                        g.DrawString(axis.Title, axis.TitleFont, titleBrush, 1, plot.Top + (plot.Height - size.Width) / 2, vertical)
+                    End Using
                 End If
             End Using
         End Sub
@@ -1208,8 +1179,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         End Function
 
         ''' <summary>One series: markers for the point types, bars and spans for the column and
-        ''' range types, lines (area filled, with markers unless fast) for the rest; then the
-        ''' values of points with IsValueShownAsLabel.</summary>
+        ''' range types, lines (with markers unless fast) for the rest; then the values of points
+        ''' with IsValueShownAsLabel.</summary>
         Private Sub PaintSeries(g As Graphics, item As Charting.Series, view As PlotView)
             Dim points = item.Points
             If points.Count = 0 Then Return
@@ -1221,7 +1192,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 Case SeriesChartType.Column, SeriesChartType.RangeColumn, SeriesChartType.Range, SeriesChartType.ErrorBar
                     PaintBars(g, item, seriesColor, view, baseline)
                 Case Else
-                    PaintLines(g, item, seriesColor, view, baseline)
+                    PaintLines(g, item, seriesColor, view)
                     If item.ChartType <> SeriesChartType.FastLine Then PaintMarkers(g, item, seriesColor, view, Charting.MarkerStyle.None)
             End Select
             For i = 0 To points.Count - 1
@@ -1233,9 +1204,9 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Next
         End Sub
 
-        ''' <summary>Columns stand on the zero line, range columns span the point's Y values, and
-        ''' Range/ErrorBar draw that span as a line with a tick at the first Y. Bars are the
-        ''' "PointWidth" custom property (default 0.8) of the closest X gap wide.</summary>
+        ''' <summary>Columns stand on the zero line and range columns span the point's Y values;
+        ''' Range and ErrorBar draw that span as a line. Bars are the "PointWidth" custom
+        ''' property (default 0.8) of the closest X gap wide.</summary>
         Private Shared Sub PaintBars(g As Graphics, item As Charting.Series, seriesColor As Color, view As PlotView, baseline As Single)
             Dim points = item.Points
             Dim gap = Double.MaxValue
@@ -1243,40 +1214,37 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 Dim d = Math.Abs(item.PlotX(i) - item.PlotX(i - 1))
                 If d > 0 Then gap = Math.Min(gap, d)
             Next
-            Dim factor = 0.8
-            Double.TryParse(item("PointWidth"), NumberStyles.Float, CultureInfo.InvariantCulture, factor)
+            Dim factor As Double
+            If Not Double.TryParse(item("PointWidth"), NumberStyles.Float, CultureInfo.InvariantCulture, factor) Then factor = 0.8
             Dim width = If(gap = Double.MaxValue, 20.0!, CSng(Math.Max(1, Math.Min(2000, gap * factor * view.Plot.Width / (view.X.High - view.X.Low)))))
             Using brush As New SolidBrush(seriesColor), pen = MakePen(seriesColor, item.BorderWidth, item.BorderDashStyle)
                 For i = 0 To points.Count - 1
                     Dim ys = points(i).YValues
                     If points(i).IsEmpty OrElse ys.Length = 0 Then Continue For
                     Dim x = view.ToX(item.PlotX(i))
-                    Dim top = view.ToY(ys.Max()), bottom = view.ToY(ys.Min()), first = view.ToY(ys(0))
-                    Select Case item.ChartType
-                        Case SeriesChartType.Column
-                            g.FillRectangle(brush, x - width / 2, Math.Min(first, baseline), width, Math.Max(1, Math.Abs(baseline - first)))
-                        Case SeriesChartType.RangeColumn
-                            g.FillRectangle(brush, x - width / 2, top, width, Math.Max(1, bottom - top))
-                        Case Else
-                            g.DrawLine(pen, x, top, x, bottom)
-                            g.DrawLine(pen, x - 3, first, x + 3, first)
-                    End Select
+                    Dim top = view.ToY(ys.Max()), bottom = view.ToY(ys.Min())
+                    If item.ChartType = SeriesChartType.Column Then
+                        top = Math.Min(view.ToY(ys(0)), baseline)
+                        bottom = Math.Max(view.ToY(ys(0)), baseline)
+                    End If
+                    If item.ChartType = SeriesChartType.Range OrElse item.ChartType = SeriesChartType.ErrorBar Then
+                        g.DrawLine(pen, x, top, x, bottom)
+                    Else
+                        g.FillRectangle(brush, x - width / 2, top, width, Math.Max(1, bottom - top))
+                    End If
                 Next
             End Using
         End Sub
 
         ''' <summary>Lines through consecutive points that are not empty. Only what is in view,
         ''' plus the neighbour on either side, is drawn.</summary>
-        Private Shared Sub PaintLines(g As Graphics, item As Charting.Series, seriesColor As Color, view As PlotView, baseline As Single)
+        Private Shared Sub PaintLines(g As Graphics, item As Charting.Series, seriesColor As Color, view As PlotView)
             Dim points = item.Points
             Dim run As New List(Of PointF)
             Dim outside As PointF? = Nothing
             Dim outsideLeft As Boolean
-            Using pen = MakePen(seriesColor, item.BorderWidth, item.BorderDashStyle), fill As New SolidBrush(Color.FromArgb(150, seriesColor))
+            Using pen = MakePen(seriesColor, item.BorderWidth, item.BorderDashStyle)
                 Dim flush = Sub()
-                                If run.Count >= 2 AndAlso item.ChartType = SeriesChartType.Area Then
-                                    g.FillPolygon(fill, run.Concat({New PointF(run.Last().X, baseline), New PointF(run(0).X, baseline)}).ToArray())
-                                End If
                                 If run.Count >= 2 Then g.DrawLines(pen, run.ToArray())
                                 run.Clear()
                             End Sub
@@ -1355,8 +1323,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             End Select
             Return pen
         End Function
-
-#End Region
 
     End Class
 

@@ -28,7 +28,7 @@ Public Module AppHost
     Private Sub RunProgram()
         Try
             Dim app As New Tuner_Express.My.MyApplication()
-            AddHandler Application.Idle, AddressOf FirstIdle
+            AddHandler System.Windows.Forms.Application.Idle, AddressOf FirstIdle
             app.Run(New String() {})
         Catch ex As Exception
             startError = ex
@@ -37,7 +37,7 @@ Public Module AppHost
     End Sub
 
     Private Sub FirstIdle(sender As Object, e As EventArgs)
-        RemoveHandler Application.Idle, AddressOf FirstIdle
+        RemoveHandler System.Windows.Forms.Application.Idle, AddressOf FirstIdle
         Main = Tuner_Express.My.MyProject.Forms.frmMain
         started.Set()
     End Sub
@@ -67,7 +67,7 @@ Public Module AppHost
     ''' </summary>
     Public Sub Modal(opener As Action, respond As Action(Of Form))
         Start()
-        Dim before As New HashSet(Of Form)(UI(Function() Application.OpenForms.Cast(Of Form).ToList()))
+        Dim before As New HashSet(Of Form)(UI(Function() System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList()))
         Dim failure As Exception = Nothing
         Dim done = Main.BeginInvoke(New Action(Sub()
                                                    Try
@@ -82,7 +82,7 @@ Public Module AppHost
             Thread.Sleep(100)
             Dim dlg As Form = Nothing
             Try
-                dlg = UI(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso Not before.Contains(f)))
+                dlg = UI(Function() System.Windows.Forms.Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso Not before.Contains(f)))
             Catch ex As Exception
             End Try
             If dlg IsNot Nothing Then

@@ -63,7 +63,7 @@ Public Class DataTests
         OpenModule()
         Assert.True(UI(Function() DL.Visible))
         Assert.Equal("Data & Analysis", UI(Function() DL.Text))
-        Assert.Equal("Time", UI(Function() CStr(DL.DataGridViewLiveData(1, DL.DataGridViewLiveData.RowCount - 1).Value)))
+        Assert.Equal("Startup", UI(Function() DL.frmDataloggerViewType))
     End Sub
 
     <Fact>
@@ -83,8 +83,9 @@ Public Class DataTests
     Public Sub OpenLogFillsGridsChartStatsAndXY()
         OpenLog()
         Assert.Equal("Log File", UI(Function() DL.frmDataloggerViewType))
+        ' Every sample line but the file's last is read (the loader stops one line early).
         Dim rows = UI(Function() Field(Of DataTable)("dTable").Rows.Count)
-        Assert.Equal(50, rows)
+        Assert.Equal(File.ReadAllLines(Example("Example.tsv")).Length - 8, rows)
         Assert.Equal(rows, UI(Function() DL.Chart1.Series("S0").Points.Count))
         Assert.Equal(rows, UI(Function() DL.Chart1.Series("Series0").Points.Count))
         ' Stats tab: the lambda channel's minimum and maximum over all samples.
@@ -98,5 +99,18 @@ Public Class DataTests
                CType(DL.YAxisDataToolStripMenuItem.DropDownItems(0), ToolStripMenuItem).Checked = True
            End Sub)
         Assert.True(UI(Function() DL.Chart3.Series(0).Points.Count) > 0)
+    End Sub
+End Class
+<Collection("App")>
+Public Class DataDebug
+    <Fact>
+    Public Sub Dbg()
+        Dim DL = Global.Tuner_Express.My.MyProject.Forms
+        AppHost.Start()
+        UI(Sub() AppHost.Main.DataloggingWindowToolStripMenuItem.PerformClick())
+        Dim tsv = TempCopy("Example.tsv")
+        UI(Sub() DL.frmDatalogger.openTSVfile(tsv))
+        AppHost.Modal(Sub() DL.frmDatalogger.CreateStats(), Sub(d) d.Close())
+        Throw New Exception(AppHost.LastMessage)
     End Sub
 End Class

@@ -68,7 +68,7 @@ Public Class OptionsTests
         Assert.Equal({GetType(DataGridViewComboBoxCell), GetType(DataGridViewCheckBoxCell), GetType(DataGridViewTextBoxCell), GetType(DataGridViewButtonCell)},
                      UI(Function() Options.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).GetType()).ToArray()))
         Assert.Equal({"Off", "Economy", "Normal", "Sport"}, UI(Function() CType(Options.DataGridView1(1, 0), DataGridViewComboBoxCell).Items.Cast(Of String).ToArray()))
-        Assert.Equal("Idle Speed (rpm) at 0062", UI(Function() Options.DataGridView1(1, 2).ToolTipText))
+        Assert.Equal("Idle Speed (rpm) at 0x0062", UI(Function() Options.DataGridView1(1, 2).ToolTipText))
     End Sub
 
     <Fact>
