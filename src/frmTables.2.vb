@@ -45,9 +45,9 @@ Partial Public Class frmTables
                     ' set together.
                     frmMain.CurrentTable = CurrentTable
                 Case "Reload"
-                    ' The saved table from frmMain.lastTable is restored only while TableID is
-                    ' below the last index; otherwise the first table is selected.
-                    If TableID < TablesComboBox.Items.Count - 1 Then
+                    ' The saved table from frmMain.lastTable is restored only while that index is
+                    ' still in the list; otherwise the first table is selected.
+                    If frmMain.lastTable < TablesComboBox.Items.Count Then
                         TablesComboBox.SelectedIndex = frmMain.lastTable
                     Else
                         TablesComboBox.SelectedIndex = 0

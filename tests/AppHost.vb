@@ -99,7 +99,7 @@ Public Module AppHost
 
     Private ReadOnly Property ExamplesFolder As String
         Get
-            Return Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "examples"))
+            Return Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(AppHost).Assembly.Location), "..", "..", "..", "..", "examples"))
         End Get
     End Property
 

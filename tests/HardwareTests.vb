@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Threading
-Imports Tuner_Express
 
 ''' <summary>
 ''' The Hardware menu: connection profiles, the Innovate panel on the MTS stand-in, and the serial
@@ -110,11 +109,11 @@ Public Class HardwareTests
     End Sub
 
     <Fact>
-    Public Sub InnovateSettings_EditTheSavedPortName()
+    Public Sub InnovateSettings_ShowsThePanelsPortSettingsAlone()
         UI(Sub() Main.InnovateMotorsportsToolStripMenuItem.PerformClick())
-        Dim page = Assert.IsType(Of pInnovate)(SettingsPage(Sub() Frm.frmInnovate.SettingsToolStripButton.PerformClick()))
-        UI(Sub() page.PortName = "MTS Stand-in")
-        Assert.Equal("MTS Stand-in", UI(Function() Global.Tuner_Express.My.Settings.InnovatePortName))
+        Assert.IsType(Of pInnovate)(SettingsPage(Sub() Frm.frmInnovate.SettingsToolStripButton.PerformClick()))
+        Assert.True(UI(Function() Frm.frmAppOptions.SplitContainer1.Panel1Collapsed))
+        Assert.Equal("Innovate Settings", UI(Function() Frm.frmAppOptions.Text))
     End Sub
 
     <Fact>

@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Reflection
-Imports Tuner_Express
 
 ''' <summary>
 ''' The main window's jobs, driven through its menus and dialogs as a user's clicks would.
@@ -187,6 +186,23 @@ Public Class MainWindowTests
         UI(Sub() Main.cls.WriteByte("16", "5"))
         Assert.Contains("WriteByte - Addr: 16 - Value: 5", UI(Function() Frm.frmDebug.BelrivoTextBox.Text))
         UI(Sub() Frm.frmDebug.Close())
+        CloseDataFile()
+    End Sub
+
+    <Fact>
+    Public Sub ScriptEditor_SavesTheHandlerText_AndLoadsItAgain()
+        Dim bin = OpenThroughMenu()
+        Dim vdh = Path.Combine(Path.GetDirectoryName(bin), "Example.vdh")
+        AppHost.Modal(Sub() Raise(Main.ToolsToolStripMenuItem, "OnDropDownItemClicked", New ToolStripItemClickedEventArgs(Main.ScriptEditorToolStripMenuItem)),
+                      Sub(d)
+                          If d Is Frm.frmSCREditor Then
+                              Frm.frmSCREditor.RichTextBox1.Text = Frm.frmSCREditor.RichTextBox1.Text.Replace("""Fuel Map""", """Fuel Table""")
+                              Frm.frmSCREditor.bSave.PerformClick()
+                          End If
+                          d.Close()
+                      End Sub)
+        Assert.Contains("""Fuel Table""", File.ReadAllText(vdh))
+        Assert.Contains("Fuel Table", UI(Function() Frm.frmTables.TablesComboBox.Items.Cast(Of Object).Select(Function(i) CStr(i)).ToList()))
         CloseDataFile()
     End Sub
 
@@ -392,14 +408,16 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub WindowMenu_ListsTheOpenWindows()
-        UI(Sub() Main.RefreshWindowList())
-        Dim listed = UI(Function() Main.WindowToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToList())
+    Public Sub WindowMenu_ListsTheOpenWindowsBelowItsFixedItems()
+        Dim listed = UI(Function()
+                            Main.WindowToolStripMenuItem.ShowDropDown()
+                            Dim texts = Main.WindowToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToList()
+                            Main.WindowToolStripMenuItem.HideDropDown()
+                            Return texts
+                        End Function)
         Dim children = UI(Function() Main.MdiChildren.Where(Function(f) f.Visible).Select(Function(f) f.Text).ToList())
-        For Each c In children
-            Assert.Contains(c, listed)
-        Next
-        UI(Sub() Main.CascadeToolStripMenuItem.PerformClick())
+        Assert.Equal({"Cascade", "Tile Horizontally", "Tile Vertically"}, listed.Take(3))
+        Assert.Equal(children, listed.Skip(4))
     End Sub
 
     <Fact>
