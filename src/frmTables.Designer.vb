@@ -124,6 +124,7 @@ Partial Class frmTables
         'TableToolStrip
         '
         Me.TableToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TablesComboBox, Me.ToolStripSeparator1, Me.UndoToolStripMenuItem, Me.RedoToolStripMenuItem, Me.ToolStripSeparator2, Me.ToolStripLabel1, Me.MathToolStripComboBox1, Me.ToolStripLabel2, Me.MathToolStripTextBox1, Me.ToolStripButton1, Me.ApplyToolStripButton1, Me.ToolStripSeparator21, Me.IncreaseToolStripMenuItem1, Me.DecreaseToolStripMenuItem1, Me.ToolStripSeparator22, Me.SelectToolStripButton, Me.ZoomToolStripButton, Me.SwitchToolStripButton, Me.ToolStripMenuItem1})
+        Me.TableToolStrip.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.Flow
         Me.TableToolStrip.Location = New System.Drawing.Point(0, 0)
         Me.TableToolStrip.Name = "TableToolStrip"
         Me.TableToolStrip.Size = New System.Drawing.Size(640, 25)
@@ -185,6 +186,7 @@ Partial Class frmTables
         '
         'MathToolStripTextBox1
         '
+        Me.MathToolStripTextBox1.AutoSize = False
         Me.MathToolStripTextBox1.Name = "MathToolStripTextBox1"
         Me.MathToolStripTextBox1.Size = New System.Drawing.Size(50, 25)
         Me.MathToolStripTextBox1.ToolTipText = "Math Value"

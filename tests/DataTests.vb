@@ -21,9 +21,15 @@ Public Class DataTests
         End Get
     End Property
 
-    ''' <summary>Clicks a tool strip item as Mono does for a mouse click (ItemClicked, then Click).</summary>
+    ''' <summary>
+    ''' Clicks a tool strip item as a mouse click does: the strip's ItemClicked, then the item's own
+    ''' click (CheckOnClick, Click; a drop-down menu item raises its menu's DropDownItemClicked).
+    ''' </summary>
     Private Shared Sub Click(item As ToolStripItem)
-        GetType(ToolStripItem).GetMethod("HandleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(item, New Object() {1, EventArgs.Empty})
+        If item.OwnerItem Is Nothing Then
+            GetType(ToolStrip).GetMethod("OnItemClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(item.Owner, New Object() {New ToolStripItemClickedEventArgs(item)})
+        End If
+        item.PerformClick()
     End Sub
 
     ''' <summary>Clicks a drop-down menu item by its text, as the user picks it from the menu.</summary>
@@ -49,6 +55,26 @@ Public Class DataTests
                    Click(DL.CloseToolStripButton)
                End If
            End Sub)
+    End Sub
+
+    Private Shared Sub WaitFor(condition As Func(Of Boolean), what As String)
+        Dim limit = Date.Now.AddSeconds(20)
+        While Not UI(condition)
+            If Date.Now > limit Then Throw New TimeoutException(what)
+            Threading.Thread.Sleep(100)
+        End While
+    End Sub
+
+    ''' <summary>Connects the Innovate panel to the MTS stand-in (port named in its settings).</summary>
+    Private Shared Sub ConnectInnovate()
+        UI(Sub()
+               Frm.frmInnovate.Show(AppHost.Main.DockPanel1)
+               If Not Frm.frmInnovate.ConnectToolStripButton.Checked Then
+                   Global.Tuner_Express.My.MySettings.Default.InnovatePortName = "MTS Stand-in"
+                   Click(Frm.frmInnovate.ConnectToolStripButton)
+               End If
+           End Sub)
+        WaitFor(Function() Frm.frmMain.Innovate_Data(0) <> "", "no Innovate data")
     End Sub
 
     Private Shared Sub OpenLog(Optional name As String = "Example.tsv")
@@ -100,17 +126,43 @@ Public Class DataTests
            End Sub)
         Assert.True(UI(Function() DL.Chart3.Series(0).Points.Count) > 0)
     End Sub
-End Class
-<Collection("App")>
-Public Class DataDebug
+
     <Fact>
-    Public Sub Dbg()
-        Dim DL = Global.Tuner_Express.My.MyProject.Forms
-        AppHost.Start()
-        UI(Sub() AppHost.Main.DataloggingWindowToolStripMenuItem.PerformClick())
-        Dim tsv = TempCopy("Example.tsv")
-        UI(Sub() DL.frmDatalogger.openTSVfile(tsv))
-        AppHost.Modal(Sub() DL.frmDatalogger.CreateStats(), Sub(d) d.Close())
-        Throw New Exception(AppHost.LastMessage)
+    Public Sub ScanAndRecordFromInnovateThenStop()
+        OpenModule()
+        ConnectInnovate()
+        Dim tdt = TempCopy("Example.tdt")
+        UI(Sub()
+               DL.openTDTFile(tdt)
+               Click(DL.ConnectToolStripButton)
+           End Sub)
+        Assert.Equal("Live-Data...", UI(Function() DL.StatusLabel.Text))
+        WaitFor(Function() CStr(DL.DataGridViewLiveData("Value", 0).Value) = Frm.frmMain.Innovate_Data(0) & " " & Frm.frmMain.Innovate_Unit(0), "live value not shown")
+        ' The gauges panel (View › Data Gauges) shows the same reading while it is in view.
+        UI(Sub() Frm.frmDataGauges.Show(AppHost.Main.DockPanel1))
+        WaitFor(Function() Frm.frmDataGauges.RichTextBox1.Text.Contains(Frm.frmMain.Innovate_Data(0)), "gauge not fed")
+        UI(Sub() DL.Show(AppHost.Main.DockPanel1))
+
+        UI(Sub() Click(DL.RecordToolStripButton))
+        Assert.Equal("Recording...", UI(Function() DL.StatusLabel.Text))
+        WaitFor(Function() Field(Of DataTable)("dTable").Rows.Count >= 3, "no rows recorded")
+        Dim rows = UI(Function() Field(Of DataTable)("dTable").Rows.Count)
+        Threading.Thread.Sleep(500)
+        Assert.True(UI(Function() Field(Of DataTable)("dTable").Rows.Count) > rows)
+        Dim first = UI(Function() Field(Of DataTable)("dTable").Rows(0).ItemArray)
+        Assert.Contains("$", CStr(first(1)))
+        Assert.True(UI(Function() CDate(first(0)).TimeOfDay.TotalSeconds < 5))
+
+        UI(Sub() Click(DL.StopToolStripButton))
+        Assert.Equal("Live-Data...", UI(Function() DL.StatusLabel.Text))
+        Assert.False(UI(Function() DL.RecordToolStripButton.Checked))
+        rows = UI(Function() Field(Of DataTable)("dTable").Rows.Count)
+        ' Every recorded row is on the chart.
+        Assert.Equal(rows, UI(Function() DL.Chart1.Series("S0").Points.Count))
+        Threading.Thread.Sleep(500)
+        Assert.Equal(rows, UI(Function() Field(Of DataTable)("dTable").Rows.Count))
+
+        UI(Sub() Click(DL.ConnectToolStripButton))
+        Assert.Equal("Stand-By...", UI(Function() DL.StatusLabel.Text))
     End Sub
 End Class

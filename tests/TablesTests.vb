@@ -29,9 +29,11 @@ Public Class TablesTests
         End While
     End Sub
 
-    ''' <summary>Opens the example and picks a table in the combo box.</summary>
-    Private Shared Sub Pick(name As String, Optional open As Boolean = True)
-        If open Then AppHost.OpenExample()
+    ''' <summary>Opens the example (which shows its first table) and picks a table in the combo box.</summary>
+    Private Shared Sub Pick(name As String)
+        AppHost.OpenExample()
+        WaitFor("Fuel Map")
+        If name = "Fuel Map" Then Return
         UI(Sub()
                T.Text = ""
                T.TablesComboBox.SelectedIndex = -1
@@ -83,6 +85,12 @@ Public Class TablesTests
     <Fact>
     Public Sub PickingATableFillsTheGridAndChartFromTheHandler()
         Pick("Fuel Map")
+        ' Colours as a fresh Table module gives them, before other tables widen the range.
+        UI(Sub()
+               T.tableMin = 999999
+               T.tableMax = -999999
+               T.ColorDataGridViewCells(-10, -10, -10, -10)
+           End Sub)
         Dim bin = File.ReadAllBytes(AppHost.Example("Example.bin"))
         UI(Sub()
                Dim g = T.DataGridView1
@@ -109,6 +117,7 @@ Public Class TablesTests
     <Fact>
     Public Sub PickingATableInTheNavigationTreeLoadsIt()
         AppHost.OpenExample()
+        WaitFor("Fuel Map")
         UI(Sub()
                Dim tree = Forms.frmNavigation.TreeView1
                T.Text = ""
@@ -238,12 +247,13 @@ Public Class TablesTests
             Click(UI(Function() T.ContextMenuStrip1), UI(Function() T.ViewAllToolStripMenuItem))
             Assert.False(UI(Function() T.SplitContainer2.Panel1Collapsed OrElse T.SplitContainer2.Panel2Collapsed))
             ' A Table module closed on the graph view opens on it again.
-            UI(Sub()
-                   Dim closing As New frmTables
-                   closing.Show()
-                   closing.ViewGraphToolStripMenuItem1.Checked = True
-                   CType(closing, Form).Close()
-               End Sub)
+            Dim closing = UI(Function()
+                                 Dim f As New frmTables
+                                 f.Show()
+                                 Return f
+                             End Function)
+            Click(UI(Function() closing.ContextMenuStrip1), UI(Function() closing.ViewGraphToolStripMenuItem1))
+            UI(Sub() CType(closing, Form).Close())
             Assert.Equal("View Graph", Global.Tuner_Express.My.Settings.TableGraphView)
             UI(Sub()
                    Dim opening As New frmTables
