@@ -159,9 +159,7 @@ Partial Public Class frmDatalogger
 
                     rows = dTable.Rows(commentLocation).ItemArray 'Get the row of the original comment
                     rows(UBound(rows)) = newString
-                    ' The row at commentLocation, with its last field set to the new text, is
-                    ' written over the row before it.
-                    dTable.Rows(commentLocation - 1).ItemArray = rows   'Update the table
+                    dTable.Rows(commentLocation).ItemArray = rows   'Update the table
 
                     'Update the chart
                     Chart1.Series("Series0").Points(commentLocation).SetValueY(New Object() {-3})

@@ -82,6 +82,74 @@ Public Class DataTests
         Dim tsv = TempCopy(name)
         UI(Sub() DL.openTSVfile(tsv))
     End Sub
+    ''' <summary>Runs opener; file dialogs are answered with fileName, other dialogs closed.</summary>
+    Private Shared Function WithFile(opener As Action, fileName As String) As String
+        AppHost.LastMessage = ""
+        AppHost.Modal(opener, Sub(d) If d.GetType().Name = "DialogForm" Then AnswerFile(d, fileName) Else d.Close())
+        Return AppHost.LastMessage
+    End Function
+
+    ''' <summary>Types the path as a file dialog's file name and clicks Open or Save.</summary>
+    Private Shared Sub AnswerFile(dlg As Form, fileName As String)
+        For Each c As Control In dlg.Controls
+            If TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then c.Text = fileName
+        Next
+        For Each c As Control In dlg.Controls
+            If TypeOf c Is Button AndAlso {"Open", "Save"}.Contains(c.Text.Replace("&", "")) Then
+                CType(c, Button).PerformClick()
+                Exit Sub
+            End If
+        Next
+    End Sub
+
+    ''' <summary>The pixel of Chart1 (area 0) at an axis value, from the chart's own mapping.</summary>
+    Private Shared Function Pixel(axis As DataVisualization.Charting.Axis, value As Double) As Integer
+        Dim v0 = axis.PixelPositionToValue(100), v1 = axis.PixelPositionToValue(200)
+        Return CInt(100 + (value - v0) * 100 / (v1 - v0))
+    End Function
+
+    Private Shared Function RowTime(row As Integer) As Double
+        Return CDate(Field(Of DataTable)("dTable").Rows(row)(0)).ToOADate
+    End Function
+
+    Private Shared Function EmptyPoints() As Integer
+        Return DL.Chart1.Series("S0").Points.Cast(Of DataVisualization.Charting.DataPoint).Count(Function(p) p.IsEmpty)
+    End Function
+    ''' <summary>Raises a control's mouse event as the control does (its protected On... method).</summary>
+    Private Shared Sub Mouse(target As Control, onMethod As String, button As MouseButtons, x As Integer, y As Integer)
+        Dim m = GetType(Control).GetMethod(onMethod, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, New Type() {GetType(MouseEventArgs)}, Nothing)
+        m.Invoke(target, New Object() {New MouseEventArgs(button, 1, x, y, 0)})
+    End Sub
+
+    ''' <summary>A left double-click as Mono delivers it (Control.HandleClick with two clicks).</summary>
+    Private Shared Sub DoubleClickAt(target As Control, x As Integer, y As Integer)
+        Dim m = GetType(Control).GetMethod("HandleClick", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, New Type() {GetType(Integer), GetType(MouseEventArgs)}, Nothing)
+        m.Invoke(target, New Object() {2, New MouseEventArgs(MouseButtons.Left, 2, x, y, 0)})
+    End Sub
+
+    ''' <summary>Answers the InputBox that names a new template or filter, then closes its manager.</summary>
+    Private Shared Sub AnswerName(d As Form, name As String, manager As Form)
+        For Each c As Control In d.Controls
+            If TypeOf c Is TextBox Then c.Text = name
+        Next
+        For Each c As Control In d.Controls
+            If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = "OK" Then CType(c, Button).PerformClick()
+        Next
+        manager.BeginInvoke(New Action(Sub() manager.Close()))
+    End Sub
+
+    ''' <summary>A copy of Example.tsv whose samples start 10 s later.</summary>
+    Private Shared Function LaterLog() As String
+        Dim tsv = TempCopy("Example.tsv")
+        Dim lines = File.ReadAllLines(tsv)
+        For i = 7 To lines.Length - 1
+            Dim fields = lines(i).Split(ControlChars.Tab)
+            fields(0) = (TimeSpan.Parse(fields(0)) + TimeSpan.FromSeconds(10)).ToString("hh\:mm\:ss\.fff")
+            lines(i) = String.Join(ControlChars.Tab, fields)
+        Next
+        File.WriteAllLines(tsv, lines)
+        Return tsv
+    End Function
 #End Region
 
     <Fact>
@@ -153,7 +221,10 @@ Public Class DataTests
         Assert.Contains("$", CStr(first(1)))
         Assert.True(UI(Function() CDate(first(0)).TimeOfDay.TotalSeconds < 5))
 
-        UI(Sub() Click(DL.StopToolStripButton))
+        ' Stop saves the session (Auto Save is on), which an unregistered copy refuses.
+        AppHost.LastMessage = ""
+        AppHost.Modal(Sub() Click(DL.StopToolStripButton), Sub(d) d.Close())
+        Assert.Equal("Please Register software to enable saving of data.", AppHost.LastMessage)
         Assert.Equal("Live-Data...", UI(Function() DL.StatusLabel.Text))
         Assert.False(UI(Function() DL.RecordToolStripButton.Checked))
         rows = UI(Function() Field(Of DataTable)("dTable").Rows.Count)
@@ -164,5 +235,403 @@ Public Class DataTests
 
         UI(Sub() Click(DL.ConnectToolStripButton))
         Assert.Equal("Stand-By...", UI(Function() DL.StatusLabel.Text))
+    End Sub
+
+    <Fact>
+    Public Sub EditTemplatePicksChannelsAndMarksTheTemplateEdited()
+        OpenModule()
+        ConnectInnovate()
+        Dim tdt = TempCopy("Example.tdt")
+        UI(Sub() DL.openTDTFile(tdt))
+        AppHost.Modal(Sub() Pick(DL.DataToolStripDropDownButton, "Edit Template"),
+                      Sub(d)
+                          Dim cfg = TryCast(d, frmDataConfig)
+                          If cfg Is Nothing Then
+                              d.Close()
+                              Exit Sub
+                          End If
+                          cfg.ListBox1.SelectedIndex = 0
+                          cfg.bRemove.PerformClick()
+                          cfg.TreeView1.SelectedNode = cfg.TreeView1.Nodes(1).Nodes(2)
+                          cfg.bAdd.PerformClick()
+                          cfg.OK_Button.PerformClick()
+                      End Sub)
+        Assert.Equal(2, UI(Function() DL.channelCount))
+        Assert.Equal("LM-2 Aux 1", UI(Function() DL.channelName(0)))
+        Assert.Equal(UI(Function() CStr(Frm.frmInnovate.DataGridView1(0, 2).Value)), UI(Function() DL.channelName(1)))
+        Assert.Equal("Innovate", UI(Function() DL.hardwareName(1)))
+        Assert.Equal(2, UI(Function() DL.channelNumb(1)))
+        Assert.Equal(3, UI(Function() DL.DataGridViewLiveData.RowCount))
+        Assert.True(UI(Function() DL.SaveDefToolStripMenuItem.Enabled))
+        Assert.Equal("edited", UI(Function() CStr(DL.SaveDefToolStripMenuItem.Tag)))
+    End Sub
+
+    <Fact>
+    Public Sub SaveTemplateWritesTheChannelDefinitions()
+        OpenModule()
+        Dim tdt = TempCopy("Example.tdt")
+        Dim saved = Path.Combine(Path.GetDirectoryName(tdt), "Saved.tdt")
+        ' A channel property change (Aux 1 maximum 6) marks the template edited.
+        UI(Sub()
+               DL.openTDTFile(tdt)
+               DL.currentRow = 1
+               Dim channel As New pChannel()
+               channel.MaxVal = 6
+           End Sub)
+        Assert.True(UI(Function() DL.SaveDefToolStripMenuItem.Enabled))
+        Assert.Equal("", WithFile(Sub() Pick(DL.DataToolStripDropDownButton, "Save Template"), saved))
+        Dim lines = File.ReadAllLines(saved)
+        Assert.Equal(2, lines.Length)
+        Assert.StartsWith("Innovate;LM-2 Lambda;0;0.5;1.5;True;FF0000", lines(0))
+        Assert.StartsWith("Innovate;LM-2 Aux 1;1;0;6;True;0000FF", lines(1))
+        Assert.False(UI(Function() DL.SaveDefToolStripMenuItem.Enabled))
+        ' The saved template loads back with the new maximum.
+        UI(Sub() DL.openTDTFile(saved))
+        Assert.Equal("6", UI(Function() DL.channelMax(1)))
+        Assert.Equal(saved, UI(Function() CStr(Frm.frmNavigation.TreeView1.Nodes("NodeFiles").Nodes("NodeTrending").Tag)))
+    End Sub
+
+    <Fact>
+    Public Sub SaveOfAnOpenLogIsRefusedWhenUnregistered()
+        OpenLog()
+        UI(Sub()
+               DL.currentRow = 0
+               Dim channel As New pChannel()
+               channel.MinVal = 0.6
+           End Sub)
+        Assert.True(UI(Function() DL.SaveToolStripButton.Enabled))
+        AppHost.LastMessage = ""
+        AppHost.Modal(Sub() Click(DL.SaveToolStripButton), Sub(d) d.Close())
+        Assert.Equal("Please Register software to enable saving of data.", AppHost.LastMessage)
+        Assert.Equal("edited", UI(Function() CStr(DL.SaveToolStripButton.Tag)))
+    End Sub
+
+    <Fact>
+    Public Sub CloseClearsTheLog()
+        OpenLog()
+        UI(Sub() Click(DL.CloseToolStripButton))
+        Assert.Equal("Data & Analysis", UI(Function() DL.Text))
+        Assert.Equal("Startup", UI(Function() DL.frmDataloggerViewType))
+        Assert.Equal(0, UI(Function() DL.DataGridViewLiveData.RowCount))
+        Assert.Equal(0, UI(Function() DL.channelCount))
+        Assert.Equal(1, UI(Function() DL.Chart1.Series.Count))
+        Assert.True(UI(Function() DL.ConnectToolStripButton.Enabled))
+        Assert.Equal("Data Analysis: {none}", UI(Function() Frm.frmNavigation.TreeView1.Nodes("NodeFiles").Nodes("NodeDataAnalysis").Text))
+    End Sub
+
+    <Fact>
+    Public Sub LoadMathChannelsFromVBScriptAndJavaScript()
+        OpenModule()
+        For Each name In {"Example.vmc", "Example.jmc"}
+            Dim mathFile = TempCopy(name)
+            Assert.Equal("", WithFile(Sub() Pick(DL.DataToolStripDropDownButton, "Load Math Channels"), mathFile))
+            Assert.Equal(1, UI(Function() DL.mathChannelsLoaded))
+            Assert.Equal("Air Fuel Ratio", UI(Function() DL.mathDataArray(0, 0)))
+            Assert.Equal("AFR", UI(Function() DL.mathDataArray(0, 2)))
+            Assert.Equal("Math Channel File: " & name, UI(Function() Frm.frmNavigation.TreeView1.Nodes("NodeFiles").Nodes("NodeMath").Text))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ChannelPropertiesRescaleAndHideTheTrace()
+        OpenLog()
+        Dim before = UI(Function() DL.Chart1.Series("S0").Points(0).YValues(0))
+        UI(Sub()
+               DL.currentRow = 0
+               Dim channel As New pChannel()
+               channel.MaxVal = 2.5
+           End Sub)
+        ' The first lambda, 1.037, plots at 53.7 % of 0.5..1.5 and at 26.85 % of 0.5..2.5.
+        Assert.Equal(before / 2, UI(Function() DL.Chart1.Series("S0").Points(0).YValues(0)), 1)
+        Assert.Contains(";2.5;", UI(Function() DL.channelDefinition(0)))
+        UI(Sub()
+               Dim channel As New pChannel()
+               channel.GraphChan = False
+           End Sub)
+        Assert.False(UI(Function() DL.Chart1.Series("S0").Enabled))
+        Assert.Equal("LM-2 Lambda", UI(Function() (New pChannel()).SourceChannel))
+    End Sub
+
+    <Fact>
+    Public Sub SettingsOpenTheDataloggerPageAndStoreTheInvokeTime()
+        OpenModule()
+        Dim shown As Object = Nothing
+        AppHost.Modal(Sub() DL.SettingsToolStripButton.PerformClick(),
+                      Sub(d)
+                          shown = Frm.frmAppOptions.PropertyGrid1.SelectedObject
+                          CType(shown, pDatalogger).InvokeVal = 50
+                          d.Close()
+                      End Sub)
+        Assert.IsType(Of pDatalogger)(shown)
+        Assert.Equal(50, UI(Function() Global.Tuner_Express.My.MySettings.Default.DataloggerInvoke))
+        UI(Sub() Global.Tuner_Express.My.MySettings.Default.DataloggerInvoke = 84)
+    End Sub
+
+    <Fact>
+    Public Sub OverlayTemplatesLoadEditAndSave()
+        AppHost.OpenExample()
+        OpenLog()
+        Dim odt = TempCopy("Example.odt")
+        Dim saved = Path.Combine(Path.GetDirectoryName(odt), "Saved.odt")
+        Assert.Equal("", WithFile(Sub() Pick(DL.ChartToolStripDropDownButton, "Load Template"), odt))
+        Assert.Equal(1, UI(Function() DL.chartTemplateLoaded))
+        Assert.Equal("Lambda Overlay", UI(Function() DL.TreeView1.Nodes(1).Text))
+        Assert.Equal("Overlay Template: Example.odt", UI(Function() Frm.frmNavigation.TreeView1.Nodes("NodeFiles").Nodes("NodeOverlay").Text))
+        ' Edit Template: the overlay's data filter becomes 0.9..1.5.
+        AppHost.Modal(Sub() Pick(DL.ChartToolStripDropDownButton, "Edit Template"),
+                      Sub(d)
+                          Dim cfg = TryCast(d, frmOverlayConfig)
+                          If cfg Is Nothing Then
+                              d.Close()
+                              Exit Sub
+                          End If
+                          cfg.dataMin.Text = "0.9"
+                          cfg.bUpdate.PerformClick()
+                          cfg.Close()
+                      End Sub)
+        Assert.EndsWith(";0.9;1.5", UI(Function() DL.chartTemplate(0, 3)))
+        Assert.True(UI(Function() DL.SaveOverlayToolStripMenuItem.Enabled))
+        Assert.Equal("", WithFile(Sub() Pick(DL.ChartToolStripDropDownButton, "Save Template"), saved))
+        Dim lines = File.ReadAllLines(saved)
+        Assert.Equal(4, lines.Length)
+        Assert.Equal("Lambda Overlay;Lambda Target;1;True;{none}", lines(0))
+        Assert.Equal("Innovate;LM-2 Lambda;0;0.9;1.5", lines(3))
+    End Sub
+
+    <Fact>
+    Public Sub OverlayStatisticsFillTheOverlayGrid()
+        AppHost.OpenExample()
+        OpenLog()
+        Dim odt = TempCopy("Example.odt")
+        UI(Sub()
+               DL.openODTFile(odt)
+               Click(DL.TabOverlay)
+               DL.TreeView1.SelectedNode = DL.TreeView1.Nodes(1)
+               DL.OverlayToolStripComboBox.SelectedIndex = 1
+           End Sub)
+        Assert.Equal("LM-2 Lambda  {Innovate}       Filtered: 0.5-1.5", UI(Function() DL.DataLabel.Text))
+        ' Point Count: every sample (lambda 0.7..1.3) is counted once, in the Aux 1 column.
+        Dim counts = UI(Function() Enumerable.Range(0, DL.AvgDataGridView.ColumnCount).Sum(Function(c) CInt(Val(DL.AvgDataGridView(c, 0).Value))))
+        Assert.Equal(UI(Function() Field(Of DataTable)("dTable").Rows.Count), counts)
+        Assert.Equal(8, UI(Function() DL.AvgDataGridView.ColumnCount))
+        ' Average of the first column (Aux 1 up to 0.5 V): 1.037, 1.074, 0.968, 0.931, 0.895.
+        UI(Sub() DL.OverlayToolStripComboBox.SelectedIndex = 0)
+        Assert.Equal(0.981, UI(Function() CDbl(DL.AvgDataGridView(0, 0).Value)), 3)
+    End Sub
+
+    <Fact>
+    Public Sub AdjustLinkedTableWritesTheOverlayOntoTheOpenTable()
+        AppHost.OpenExample()
+        Dim odt = TempCopy("Example.odt")
+        File.WriteAllText(odt, File.ReadAllText(odt).Replace("{none}", "Lambda Target"))
+        UI(Sub() Frm.frmTables.Load_Table("Lambda Target"))
+        Dim before = UI(Function() CStr(Frm.frmTables.DataGridView1(0, 0).Value))
+        OpenModule()
+        UI(Sub() DL.openODTFile(odt))
+        OpenLog()
+        WaitFor(Function() Field(Of String)("LinkedTable") = "Lambda Target", "the overlay was not linked")
+        UI(Sub()
+               Click(DL.TabOverlay)
+               DL.TreeView1.SelectedNode = DL.TreeView1.Nodes(1)
+               DL.OverlayToolStripComboBox.SelectedIndex = 5
+               DL.AvgDataGridView.SelectAll()
+               Mouse(DL.AvgDataGridView, "OnMouseClick", MouseButtons.Right, 10, 10)
+           End Sub)
+        Assert.True(UI(Function() DL.AdjustToolStripMenuItem.Enabled))
+        UI(Sub() Click(DL.AdjustToolStripMenuItem))
+        Dim after = UI(Function() CStr(Frm.frmTables.DataGridView1(0, 0).Value))
+        Assert.NotEqual(before, after)
+        Assert.Equal(CDbl(UI(Function() DL.overlayArray(0, 0))), CDbl(after), 2)
+    End Sub
+
+    <Fact>
+    Public Sub ComparisonOpenCopyPasteMoveHideRemoveAndExport()
+        OpenLog()
+        Dim other = TempCopy("Example.tsv")
+        Assert.Equal("", WithFile(Sub() Click(DL.OpenComparisonFileToolStripMenuItem), other))
+        Assert.False(UI(Function() DL.SplitContainerMain.Panel2Collapsed))
+        Assert.Equal(3, UI(Function() DL.DataGridViewOverlayData.RowCount))
+        Assert.Equal(UI(Function() Field(Of DataTable)("dTable").Rows.Count), UI(Function() DL.Chart2.Series("S0").Points.Count))
+        ' Copy rows 5..15 of the open log and paste them at row 20's time.
+        UI(Sub()
+               DL.Chart1.ChartAreas(0).CursorX.SelectionStart = RowTime(5)
+               DL.Chart1.ChartAreas(0).CursorX.SelectionEnd = RowTime(15)
+               Click(DL.CopyToolStripMenuItem)
+               DL.Chart1.ChartAreas(0).CursorX.Position = RowTime(20)
+               Click(DL.PasteToolStripMenuItem)
+           End Sub)
+        Assert.Equal(11, UI(Function() DL.Chart1.Series("O0").Points.Count))
+        Assert.Equal(UI(Function() RowTime(20)), UI(Function() DL.Chart1.Series("O0").Points(0).XValue), 6)
+        Assert.Equal(UI(Function() DL.Chart1.Series("S0").Points(5).YValues(0)), UI(Function() DL.Chart1.Series("O0").Points(0).YValues(0)), 6)
+        Assert.True(UI(Function() DL.MoveToolStripButton.Enabled))
+        ' Move: drag the pasted trace from row 20's time to row 30's.
+        UI(Sub()
+               Click(DL.MoveToolStripButton)
+               Dim y = Pixel(DL.Chart1.ChartAreas(0).AxisY, 50)
+               Mouse(DL.Chart1, "OnMouseDown", MouseButtons.Left, Pixel(DL.Chart1.ChartAreas(0).AxisX, RowTime(20)), y)
+               Mouse(DL.Chart1, "OnMouseMove", MouseButtons.Left, Pixel(DL.Chart1.ChartAreas(0).AxisX, RowTime(30)), y)
+           End Sub)
+        Assert.Equal(UI(Function() RowTime(30)), UI(Function() DL.Chart1.Series("O0").Points(0).XValue), 5)
+        Assert.True(UI(Function() DL.PanToolStripButton.Checked))
+        ' Hide and unhide the comparison pane.
+        UI(Sub() Click(DL.HideComparisonToolStripMenuItem))
+        Assert.True(UI(Function() DL.SplitContainerMain.Panel2Collapsed))
+        UI(Sub() Click(DL.HideComparisonToolStripMenuItem))
+        Assert.False(UI(Function() DL.SplitContainerMain.Panel2Collapsed))
+        ' Remove Comparison clears the pasted trace.
+        UI(Sub() Click(DL.RemoveOverlayToolStripMenuItem))
+        Assert.Equal(0, UI(Function() DL.Chart1.Series("O0").Points.Count))
+        Assert.False(UI(Function() DL.MoveToolStripButton.Enabled))
+        ' Export Selection saves a log, which an unregistered copy refuses.
+        AppHost.LastMessage = ""
+        AppHost.Modal(Sub() Click(DL.ExportToolStripMenuItem), Sub(d) d.Close())
+        Assert.Equal("Please Register software to enable saving of data.", AppHost.LastMessage)
+    End Sub
+
+    <Fact>
+    Public Sub FiltersAddSelectGoToAndRemove()
+        OpenModule()
+        Dim tsv = LaterLog()
+        UI(Sub() DL.openTSVfile(tsv))
+        AppHost.Modal(Sub() Click(DL.SearchManagerToolStripMenuItem),
+                      Sub(d)
+                          Dim mgr = TryCast(d, frmDataloggerSearch)
+                          If mgr IsNot Nothing Then
+                              mgr.DataGridView1.Rows.Add("", "LM-2 Lambda", "is greater than >", "1.2")
+                              mgr.BeginInvoke(New Action(Sub() mgr.bAdd.PerformClick()))
+                          Else
+                              AnswerName(d, "Lean", Frm.frmDataloggerSearch)
+                          End If
+                      End Sub)
+        Assert.Contains("Lean;;LM-2 Lambda;is greater than >;1.2;", File.ReadAllLines(UI(Function() Frm.frmDataloggerSearch.iHardwareFile)))
+        ' Select Filter hides every sample with lambda 1.2 or less.
+        UI(Sub() Pick(DL.SearchToolStripMenuItem, "Lean"))
+        Dim lean = UI(Function() Field(Of DataTable)("dTable").Rows.Cast(Of DataRow).Count(Function(r) CDbl(Split(r(1), "$")(0)) > 1.2))
+        Assert.Equal(UI(Function() DL.Chart1.Series("S0").Points.Count) - lean, UI(Function() EmptyPoints()))
+        Assert.Contains("{Filtered: Lean}", UI(Function() DL.Chart1.ChartAreas(0).AxisX.Title))
+        ' Go to Next from the start finds row 5 (lambda 1.204); Go to Previous from row 30 finds
+        ' row 18 (1.208) and shows it 5 s early.
+        UI(Sub()
+               DL.Chart1.ChartAreas(0).CursorX.Position = 0
+               Click(DL.GoToNextToolStripMenuItem)
+           End Sub)
+        Assert.Equal(UI(Function() RowTime(5)), UI(Function() DL.Chart1.ChartAreas(0).CursorX.Position), 8)
+        UI(Sub()
+               DL.Chart1.ChartAreas(0).CursorX.Position = RowTime(30)
+               Click(DL.GoToPreviousToolStripMenuItem)
+           End Sub)
+        Assert.Equal(UI(Function() RowTime(18)) - 5 / 86400.0, UI(Function() DL.Chart1.ChartAreas(0).CursorX.Position), 8)
+        UI(Sub() Click(DL.RemoveFilterToolStripMenuItem))
+        Assert.Equal(0, UI(Function() EmptyPoints()))
+        Assert.Equal("Time (mm:ss)", UI(Function() DL.Chart1.ChartAreas(0).AxisX.Title))
+    End Sub
+
+    <Fact>
+    Public Sub CommentsAddChangeByDoubleClickAndRemove()
+        OpenLog()
+        Dim x = UI(Function() Pixel(DL.Chart1.ChartAreas(0).AxisX, RowTime(10)))
+        UI(Sub() Mouse(DL.Chart1, "OnMouseMove", MouseButtons.None, x, 50))
+        AppHost.Modal(Sub() Click(DL.AddCommentToolStripMenuItem),
+                      Sub(d)
+                          Dim box = CType(d, frmCommentBox)
+                          box.RichTextBox1.Text = "Shift"
+                          box.OK_Button.PerformClick()
+                      End Sub)
+        Dim row = UI(Function() Field(Of DataTable)("dTable").Rows.Cast(Of DataRow).ToList().FindIndex(Function(r) CStr(r(r.ItemArray.Length - 1)) = "Shift"))
+        Assert.InRange(row, 9, 11)
+        Assert.Equal(-3.0, UI(Function() DL.Chart1.Series("Series0").Points(row).YValues(0)))
+        Assert.Equal("edited", UI(Function() CStr(DL.SaveToolStripButton.Tag)))
+        ' Double-click on the comment mark opens it for a change.
+        Dim seen = ""
+        AppHost.Modal(Sub() DoubleClickAt(DL.Chart1, Pixel(DL.Chart1.ChartAreas(0).AxisX, RowTime(row)), Pixel(DL.Chart1.ChartAreas(0).AxisY, -3)),
+                      Sub(d)
+                          Dim box = CType(d, frmCommentBox)
+                          seen = box.RichTextBox1.Text
+                          box.RichTextBox1.Text = "Upshift"
+                          box.OK_Button.PerformClick()
+                      End Sub)
+        Assert.Equal("Shift", seen)
+        Assert.Equal("Upshift", UI(Function() CStr(Field(Of DataTable)("dTable").Rows(row).ItemArray.Last())))
+        ' A right click on the mark offers Remove Comment.
+        UI(Sub()
+               Dim px = Pixel(DL.Chart1.ChartAreas(0).AxisX, RowTime(row))
+               Mouse(DL.Chart1, "OnMouseMove", MouseButtons.None, px, 50)
+               Mouse(DL.Chart1, "OnMouseDown", MouseButtons.Right, px, Pixel(DL.Chart1.ChartAreas(0).AxisY, -3))
+           End Sub)
+        Assert.True(UI(Function() DL.RemoveCommentToolStripMenuItem.Enabled))
+        UI(Sub() Click(DL.RemoveCommentToolStripMenuItem))
+        Assert.Equal("", UI(Function() CStr(Field(Of DataTable)("dTable").Rows(row).ItemArray.Last())))
+        Assert.Equal(-10.0, UI(Function() DL.Chart1.Series("Series0").Points(row).YValues(0)))
+    End Sub
+
+    <Fact>
+    Public Sub StriplineAddMoveAndRemove()
+        OpenLog()
+        UI(Sub()
+               Mouse(DL.Chart1, "OnMouseDown", MouseButtons.Right, 200, Pixel(DL.Chart1.ChartAreas(0).AxisY, 40))
+               Click(DL.AddStriplineToolStripMenuItem)
+           End Sub)
+        Assert.Equal(40, UI(Function() DL.Chart1.ChartAreas(0).AxisY.StripLines(0).IntervalOffset), 0)
+        Assert.True(UI(Function() DL.Chart1.ChartAreas(0).AxisY.StripLines(0).BorderWidth) > 0)
+        Assert.Equal("Move Stripline...", UI(Function() DL.AddStriplineToolStripMenuItem.Text))
+        UI(Sub() Click(DL.RemoveStriplineToolStripMenuItem))
+        Assert.Equal(0, UI(Function() DL.Chart1.ChartAreas(0).AxisY.StripLines(0).BorderWidth))
+        Assert.Equal("Add Stripline...", UI(Function() DL.AddStriplineToolStripMenuItem.Text))
+    End Sub
+
+    <Fact>
+    Public Sub ScrollSelectZoomAndMoveModesAndResetZoom()
+        OpenLog()
+        Dim area = UI(Function() DL.Chart1.ChartAreas(0))
+        UI(Sub() Click(DL.SelectToolStripButton))
+        Assert.True(UI(Function() DL.SelectToolStripButton.Checked AndAlso Not DL.PanToolStripButton.Checked))
+        Assert.True(UI(Function() area.CursorX.IsUserSelectionEnabled))
+        ' Dragging over rows 10..20 selects them; the legend shows the length and Scroll returns.
+        UI(Sub()
+               Dim y = Pixel(area.AxisY, 50)
+               Mouse(DL.Chart1, "OnMouseDown", MouseButtons.Left, Pixel(area.AxisX, RowTime(10)), y)
+               Mouse(DL.Chart1, "OnMouseMove", MouseButtons.Left, Pixel(area.AxisX, RowTime(20)), y)
+               Mouse(DL.Chart1, "OnMouseUp", MouseButtons.Left, Pixel(area.AxisX, RowTime(20)), y)
+           End Sub)
+        Assert.StartsWith("Selection: 00:00:01.0", UI(Function() DL.Chart1.Legends(1).CustomItems(0).Cells(0).Text))
+        Assert.True(UI(Function() DL.CopyToolStripMenuItem.Enabled))
+        Assert.True(UI(Function() DL.PanToolStripButton.Checked))
+        UI(Sub() Click(DL.ZoomToolStripButton))
+        Assert.True(UI(Function() area.AxisX.ScaleView.Zoomable AndAlso DL.ZoomToolStripButton.Checked))
+        UI(Sub() Click(DL.MoveToolStripButton))
+        Assert.True(UI(Function() DL.MoveToolStripButton.Checked AndAlso Not DL.ZoomToolStripButton.Checked))
+        UI(Sub() Click(DL.PanToolStripButton))
+        Assert.True(UI(Function() DL.PanToolStripButton.Checked AndAlso Not DL.MoveToolStripButton.Checked))
+        Assert.False(UI(Function() area.AxisX.ScaleView.Zoomable Or area.CursorX.IsUserEnabled))
+        UI(Sub()
+               area.AxisX.ScaleView.Zoom(RowTime(10), RowTime(20))
+               Click(DL.ResetZoomToolStripMenuItem)
+           End Sub)
+        Assert.False(UI(Function() area.AxisX.ScaleView.IsZoomed))
+    End Sub
+
+    <Fact>
+    Public Sub XYDataManagerAddsATemplateThatCanBeSelected()
+        OpenLog()
+        AppHost.Modal(Sub() Click(DL.XYDataManagerToolStripMenuItem),
+                      Sub(d)
+                          Dim mgr = TryCast(d, frmXYManager)
+                          If mgr IsNot Nothing Then
+                              mgr.XComboBox1.Text = "LM-2 Aux 1"
+                              mgr.YCheckedListBox1.SetItemChecked(0, True)
+                              mgr.ComboBox2.Text = "Point Chart"
+                              mgr.BeginInvoke(New Action(Sub() mgr.bAdd.PerformClick()))
+                          Else
+                              AnswerName(d, "Aux sweep", Frm.frmXYManager)
+                          End If
+                      End Sub)
+        Assert.Contains("Aux sweep", UI(Function() DL.SelectXYTemplateToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToList()))
+        UI(Sub()
+               Click(DL.TabXY)
+               Pick(DL.SelectXYTemplateToolStripMenuItem, "Aux sweep")
+           End Sub)
+        Assert.Equal("LM-2 Aux 1", UI(Function() DL.X_ToolStripComboBox.Text))
+        Assert.Equal("LM-2 Lambda", UI(Function() DL.Chart3.Series(0).Name))
+        Assert.Equal(UI(Function() Field(Of DataTable)("dTable").Rows.Count), UI(Function() DL.Chart3.Series(0).Points.Count))
     End Sub
 End Class
