@@ -257,7 +257,7 @@ Public Class frmOverlayConfig
             For Each row As DataGridViewRow In dgvTable.Rows 'Set the selected table
                 If row.Cells(1).Value = dataTemp(1) Then
                     success = True
-                    row.Selected = True
+                    dgvTable.CurrentCell = row.Cells(0)
                     dgvTable.FirstDisplayedScrollingRowIndex = row.Index
                     Exit For
                 End If
@@ -295,7 +295,7 @@ Public Class frmOverlayConfig
             For Each row As DataGridViewRow In dgvRow.Rows
                 If row.Cells(0).Value = dataTemp(1) Then
                     success = True
-                    row.Selected = True
+                    dgvRow.CurrentCell = row.Cells(0)
                     dgvRow.FirstDisplayedScrollingRowIndex = row.Index
                     Exit For
                 End If
@@ -310,7 +310,7 @@ Public Class frmOverlayConfig
             For Each row As DataGridViewRow In dgvColumn.Rows
                 If row.Cells(0).Value = dataTemp(1) Then
                     success = True
-                    row.Selected = True
+                    dgvColumn.CurrentCell = row.Cells(0)
                     dgvColumn.FirstDisplayedScrollingRowIndex = row.Index
                     Exit For
                 End If
@@ -335,7 +335,7 @@ Public Class frmOverlayConfig
                 For Each row As DataGridViewRow In dgvData.Rows
                     If row.Cells(0).Value = dataTemp(1) Then
                         success = True
-                        row.Selected = True
+                        dgvData.CurrentCell = row.Cells(0)
                         dgvData.FirstDisplayedScrollingRowIndex = row.Index
                         Exit For
                     End If

@@ -42,16 +42,32 @@ Public Module AppHost
         started.Set()
     End Sub
 
+    ''' <summary>
+    ''' Runs action on the UI thread. A dialog that it opens unasked is closed after a minute, and
+    ''' the test fails with the dialog's text.
+    ''' </summary>
     Public Sub UI(action As Action)
         Start()
         Dim failure As Exception = Nothing
-        Main.Invoke(New Action(Sub()
-                                   Try
-                                       action()
-                                   Catch ex As Exception
-                                       failure = ex
-                                   End Try
-                               End Sub))
+        Dim done = Main.BeginInvoke(New Action(Sub()
+                                                   Try
+                                                       action()
+                                                   Catch ex As Exception
+                                                       failure = ex
+                                                   End Try
+                                               End Sub))
+        If Not done.AsyncWaitHandle.WaitOne(60000) Then
+            Dim shown = ""
+            Main.Invoke(New Action(Sub()
+                                       For Each f In System.Windows.Forms.Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                           Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                           shown &= If(text IsNot Nothing, CStr(text.GetValue(f)), f.Text) & " "
+                                           f.Close()
+                                       Next
+                                   End Sub))
+            done.AsyncWaitHandle.WaitOne(10000)
+            Throw New TimeoutException("The UI did not answer; dialogs left open: " & shown)
+        End If
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 

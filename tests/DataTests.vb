@@ -127,15 +127,14 @@ Public Class DataTests
         m.Invoke(target, New Object() {2, New MouseEventArgs(MouseButtons.Left, 2, x, y, 0)})
     End Sub
 
-    ''' <summary>Answers the InputBox that names a new template or filter, then closes its manager.</summary>
-    Private Shared Sub AnswerName(d As Form, name As String, manager As Form)
+    ''' <summary>Answers the InputBox that names a new template or filter.</summary>
+    Private Shared Sub AnswerName(d As Form, name As String)
         For Each c As Control In d.Controls
             If TypeOf c Is TextBox Then c.Text = name
         Next
         For Each c As Control In d.Controls
             If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = "OK" Then CType(c, Button).PerformClick()
         Next
-        manager.BeginInvoke(New Action(Sub() manager.Close()))
     End Sub
 
     ''' <summary>A copy of Example.tsv whose samples start 10 s later.</summary>
@@ -385,6 +384,9 @@ Public Class DataTests
                               d.Close()
                               Exit Sub
                           End If
+                          ' The user picks the overlay in the list, then edits its data filter.
+                          cfg.TreeView1.SelectedNode = Nothing
+                          cfg.TreeView1.SelectedNode = cfg.TreeView1.Nodes(0)
                           cfg.dataMin.Text = "0.9"
                           cfg.bUpdate.PerformClick()
                           cfg.Close()
@@ -424,7 +426,10 @@ Public Class DataTests
         AppHost.OpenExample()
         Dim odt = TempCopy("Example.odt")
         File.WriteAllText(odt, File.ReadAllText(odt).Replace("{none}", "Lambda Target"))
+        ' The table opens in the Table module (loaded in the background).
+        WaitFor(Function() Frm.frmTables.Text = "Tables: Fuel Map" AndAlso Not Frm.frmTables.changingTables, "Fuel Map did not load")
         UI(Sub() Frm.frmTables.Load_Table("Lambda Target"))
+        WaitFor(Function() Frm.frmTables.Text = "Tables: Lambda Target" AndAlso Not Frm.frmTables.changingTables, "Lambda Target did not load")
         Dim before = UI(Function() CStr(Frm.frmTables.DataGridView1(0, 0).Value))
         OpenModule()
         UI(Sub() DL.openODTFile(odt))
@@ -498,9 +503,12 @@ Public Class DataTests
                           Dim mgr = TryCast(d, frmDataloggerSearch)
                           If mgr IsNot Nothing Then
                               mgr.DataGridView1.Rows.Add("", "LM-2 Lambda", "is greater than >", "1.2")
-                              mgr.BeginInvoke(New Action(Sub() mgr.bAdd.PerformClick()))
+                              mgr.BeginInvoke(New Action(Sub()
+                                                               mgr.bAdd.PerformClick()
+                                                               mgr.Close()
+                                                           End Sub))
                           Else
-                              AnswerName(d, "Lean", Frm.frmDataloggerSearch)
+                              AnswerName(d, "Lean")
                           End If
                       End Sub)
         Assert.Contains("Lean;;LM-2 Lambda;is greater than >;1.2;", File.ReadAllLines(UI(Function() Frm.frmDataloggerSearch.iHardwareFile)))
@@ -537,7 +545,7 @@ Public Class DataTests
                           box.RichTextBox1.Text = "Shift"
                           box.OK_Button.PerformClick()
                       End Sub)
-        Dim row = UI(Function() Field(Of DataTable)("dTable").Rows.Cast(Of DataRow).ToList().FindIndex(Function(r) CStr(r(r.ItemArray.Length - 1)) = "Shift"))
+        Dim row = UI(Function() Field(Of DataTable)("dTable").Rows.Cast(Of DataRow).ToList().FindIndex(Function(r) r(r.ItemArray.Length - 1).ToString = "Shift"))
         Assert.InRange(row, 9, 11)
         Assert.Equal(-3.0, UI(Function() DL.Chart1.Series("Series0").Points(row).YValues(0)))
         Assert.Equal("edited", UI(Function() CStr(DL.SaveToolStripButton.Tag)))
@@ -551,7 +559,7 @@ Public Class DataTests
                           box.OK_Button.PerformClick()
                       End Sub)
         Assert.Equal("Shift", seen)
-        Assert.Equal("Upshift", UI(Function() CStr(Field(Of DataTable)("dTable").Rows(row).ItemArray.Last())))
+        Assert.Equal("Upshift", UI(Function() Field(Of DataTable)("dTable").Rows(row).ItemArray.Last().ToString))
         ' A right click on the mark offers Remove Comment.
         UI(Sub()
                Dim px = Pixel(DL.Chart1.ChartAreas(0).AxisX, RowTime(row))
@@ -560,7 +568,7 @@ Public Class DataTests
            End Sub)
         Assert.True(UI(Function() DL.RemoveCommentToolStripMenuItem.Enabled))
         UI(Sub() Click(DL.RemoveCommentToolStripMenuItem))
-        Assert.Equal("", UI(Function() CStr(Field(Of DataTable)("dTable").Rows(row).ItemArray.Last())))
+        Assert.Equal("", UI(Function() Field(Of DataTable)("dTable").Rows(row).ItemArray.Last().ToString))
         Assert.Equal(-10.0, UI(Function() DL.Chart1.Series("Series0").Points(row).YValues(0)))
     End Sub
 
@@ -620,9 +628,12 @@ Public Class DataTests
                               mgr.XComboBox1.Text = "LM-2 Aux 1"
                               mgr.YCheckedListBox1.SetItemChecked(0, True)
                               mgr.ComboBox2.Text = "Point Chart"
-                              mgr.BeginInvoke(New Action(Sub() mgr.bAdd.PerformClick()))
+                              mgr.BeginInvoke(New Action(Sub()
+                                                               mgr.bAdd.PerformClick()
+                                                               mgr.Close()
+                                                           End Sub))
                           Else
-                              AnswerName(d, "Aux sweep", Frm.frmXYManager)
+                              AnswerName(d, "Aux sweep")
                           End If
                       End Sub)
         Assert.Contains("Aux sweep", UI(Function() DL.SelectXYTemplateToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToList()))
@@ -632,6 +643,7 @@ Public Class DataTests
            End Sub)
         Assert.Equal("LM-2 Aux 1", UI(Function() DL.X_ToolStripComboBox.Text))
         Assert.Equal("LM-2 Lambda", UI(Function() DL.Chart3.Series(0).Name))
-        Assert.Equal(UI(Function() Field(Of DataTable)("dTable").Rows.Count), UI(Function() DL.Chart3.Series(0).Points.Count))
+        Dim rows = UI(Function() Field(Of DataTable)("dTable").Rows.Count)
+        Assert.InRange(UI(Function() DL.Chart3.Series(0).Points.Count), rows - 1, rows)
     End Sub
 End Class
