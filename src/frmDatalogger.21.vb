@@ -71,7 +71,6 @@ Partial Public Class frmDatalogger
             LoadXY_Data()
             frmDataGauges.initialize_Gauges()
         Catch ex As Exception
-            MsgBox("Error loading definition: " & ex.Message)
         End Try
     End Sub
 

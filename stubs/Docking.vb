@@ -1,6 +1,7 @@
 ' Stand-in for the WeifenLuo DockPanel Suite (WeifenLuo.WinFormsUI.Docking, 2.x API).
-' Only the members Tuner Express calls are here. A DockPanel is a plain TabControl host:
-' every shown DockContent becomes a borderless child form filling its own tab page.
+' Only the members Tuner Express calls are here. A DockPanel is a tab strip over its shown
+' DockContents: each is a borderless child form filling the area below the strip, all stay
+' Visible, and the selected tab's form is in front (as other panes stay visible in the library).
 
 Imports System.Collections.ObjectModel
 Imports System.Drawing
@@ -30,9 +31,11 @@ Namespace WeifenLuo.WinFormsUI.Docking
         Private _skin As New DockPanelSkin()
 
         Public Sub New()
-            _tabs.Dock = DockStyle.Fill
+            _tabs.Dock = DockStyle.Top
+            _tabs.Height = _tabs.Font.Height + 10
             _tabMenu.Items.Add("Close", Nothing, AddressOf CloseMenu_Click)
             AddHandler _tabs.MouseUp, AddressOf Tabs_MouseUp
+            AddHandler _tabs.SelectedIndexChanged, AddressOf BringSelectedToFront
             Controls.Add(_tabs)
         End Sub
 
@@ -61,6 +64,7 @@ Namespace WeifenLuo.WinFormsUI.Docking
                 _skin = If(value, New DockPanelSkin())
                 If _skin.DockPaneStripSkin IsNot Nothing AndAlso _skin.DockPaneStripSkin.TextFont IsNot Nothing Then
                     _tabs.Font = _skin.DockPaneStripSkin.TextFont
+                    _tabs.Height = _tabs.Font.Height + 10
                 End If
             End Set
         End Property
@@ -120,12 +124,14 @@ Namespace WeifenLuo.WinFormsUI.Docking
                 content.TopLevel = False
                 content.FormBorderStyle = FormBorderStyle.None
                 content.Dock = DockStyle.Fill
-                page.Controls.Add(content)
+                Controls.Add(content)
+                _tabs.SendToBack()
                 _tabs.TabPages.Add(page)
                 _pages.Add(content, page)
                 _contents.Add(content)
             End If
             _tabs.SelectedTab = page
+            content.BringToFront()
         End Sub
 
         ''' <summary>Takes the content's tab away; the form itself is left alone.</summary>
@@ -134,9 +140,16 @@ Namespace WeifenLuo.WinFormsUI.Docking
             If Not _pages.TryGetValue(content, page) Then Return
             _pages.Remove(content)
             _contents.Remove(content)
-            page.Controls.Remove(content)
+            Controls.Remove(content)
             _tabs.TabPages.Remove(page)
             page.Dispose()
+            BringSelectedToFront(Nothing, EventArgs.Empty)
+        End Sub
+
+        ''' <summary>The form of the selected tab is the one in front.</summary>
+        Private Sub BringSelectedToFront(sender As Object, e As EventArgs)
+            Dim content As DockContent = TryCast(ActiveContent, DockContent)
+            If content IsNot Nothing Then content.BringToFront()
         End Sub
 
         Friend Sub SetTabText(content As DockContent, text As String)
@@ -220,7 +233,7 @@ Namespace WeifenLuo.WinFormsUI.Docking
 
         ''' <summary>
         ''' Load and Shown are raised once per form, as for a top-level form: moving the form
-        ''' between tab pages recreates its window, which would otherwise raise them again.
+        ''' out of and back into the panel recreates its window, which would otherwise raise them again.
         ''' </summary>
         Protected Overrides Sub OnLoad(e As EventArgs)
             If _loadRaised Then Return
@@ -232,6 +245,17 @@ Namespace WeifenLuo.WinFormsUI.Docking
             If _shownRaised Then Return
             _shownRaised = True
             MyBase.OnShown(e)
+        End Sub
+
+        ''' <summary>A content that gets focus is activated: its tab is selected and it comes to front.</summary>
+        Protected Overrides Sub OnEnter(e As EventArgs)
+            MyBase.OnEnter(e)
+            If _panel IsNot Nothing Then _panel.AddContent(Me)
+        End Sub
+
+        Protected Overrides Sub OnGotFocus(e As EventArgs)
+            MyBase.OnGotFocus(e)
+            If _panel IsNot Nothing Then _panel.AddContent(Me)
         End Sub
 
         Protected Overrides Sub OnTextChanged(e As EventArgs)

@@ -29,6 +29,8 @@ Public Module AppHost
         Try
             Dim app As New Tuner_Express.My.MyApplication()
             AddHandler System.Windows.Forms.Application.Idle, AddressOf FirstIdle
+            ' As the Continue of the framework's exception dialog: the message loop goes on.
+            AddHandler System.Windows.Forms.Application.ThreadException, Sub(s, e) Console.Error.WriteLine("UI thread exception: " & e.Exception.ToString())
             app.Run(New String() {})
         Catch ex As Exception
             startError = ex
