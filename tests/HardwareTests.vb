@@ -85,6 +85,7 @@ Public Class HardwareTests
         UI(Sub()
                Global.Tuner_Express.My.Settings.InnovatePortName = "MTS Stand-in"
                Main.InnovateMotorsportsToolStripMenuItem.PerformClick()
+               If Frm.frmInnovate.ConnectToolStripButton.Checked Then Frm.frmInnovate.ConnectToolStripButton.PerformClick()
            End Sub)
         Assert.Equal({"MTS Stand-in"}, UI(Function() Frm.frmInnovate.PortList.Items.Cast(Of String).ToArray()))
         UI(Sub() Frm.frmInnovate.ConnectToolStripButton.PerformClick())
