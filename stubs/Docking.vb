@@ -32,7 +32,8 @@ Namespace WeifenLuo.WinFormsUI.Docking
 
         Public Sub New()
             _tabs.Dock = DockStyle.Top
-            _tabs.Height = _tabs.Font.Height + 10
+            ' The strip plus a sliver of (empty) page: a zero-height page breaks Mono's tab strip.
+            _tabs.Height = _tabs.Font.Height + 14
             _tabMenu.Items.Add("Close", Nothing, AddressOf CloseMenu_Click)
             AddHandler _tabs.MouseUp, AddressOf Tabs_MouseUp
             AddHandler _tabs.SelectedIndexChanged, AddressOf BringSelectedToFront
@@ -64,7 +65,7 @@ Namespace WeifenLuo.WinFormsUI.Docking
                 _skin = If(value, New DockPanelSkin())
                 If _skin.DockPaneStripSkin IsNot Nothing AndAlso _skin.DockPaneStripSkin.TextFont IsNot Nothing Then
                     _tabs.Font = _skin.DockPaneStripSkin.TextFont
-                    _tabs.Height = _tabs.Font.Height + 10
+                    _tabs.Height = _tabs.Font.Height + 14
                 End If
             End Set
         End Property
