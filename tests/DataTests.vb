@@ -50,6 +50,7 @@ Public Class DataTests
         AppHost.Start()
         UI(Sub()
                AppHost.Main.DataloggingWindowToolStripMenuItem.PerformClick()
+               Application.DoEvents()
                If DL.CloseToolStripButton.Enabled Then
                    DL.SaveToolStripButton.Tag = ""
                    Click(DL.CloseToolStripButton)
@@ -80,7 +81,10 @@ Public Class DataTests
     Private Shared Sub OpenLog(Optional name As String = "Example.tsv")
         OpenModule()
         Dim tsv = TempCopy(name)
-        UI(Sub() DL.openTSVfile(tsv))
+        UI(Sub()
+               DL.openTSVfile(tsv)
+               Application.DoEvents()
+           End Sub)
     End Sub
     ''' <summary>Runs opener; file dialogs are answered with fileName, other dialogs closed.</summary>
     Private Shared Function WithFile(opener As Action, fileName As String) As String
@@ -537,6 +541,7 @@ Public Class DataTests
     <Fact>
     Public Sub CommentsAddChangeByDoubleClickAndRemove()
         OpenLog()
+        Assert.True(UI(Function() DL.Chart1.Width) > 300)
         Dim x = UI(Function() Pixel(DL.Chart1.ChartAreas(0).AxisX, RowTime(10)))
         UI(Sub() Mouse(DL.Chart1, "OnMouseMove", MouseButtons.None, x, 50))
         AppHost.Modal(Sub() Click(DL.AddCommentToolStripMenuItem),
@@ -546,12 +551,14 @@ Public Class DataTests
                           box.OK_Button.PerformClick()
                       End Sub)
         Dim row = UI(Function() Field(Of DataTable)("dTable").Rows.Cast(Of DataRow).ToList().FindIndex(Function(r) r(r.ItemArray.Length - 1).ToString = "Shift"))
+        ' The comment goes on the first sample at or after the pointer's time.
         Assert.InRange(row, 9, 11)
         Assert.Equal(-3.0, UI(Function() DL.Chart1.Series("Series0").Points(row).YValues(0)))
         Assert.Equal("edited", UI(Function() CStr(DL.SaveToolStripButton.Tag)))
         ' Double-click on the comment mark opens it for a change.
         Dim seen = ""
-        AppHost.Modal(Sub() DoubleClickAt(DL.Chart1, Pixel(DL.Chart1.ChartAreas(0).AxisX, RowTime(row)), Pixel(DL.Chart1.ChartAreas(0).AxisY, -3)),
+        ' (just left of the mark: the comment is looked up on the first sample at or after the pointer)
+        AppHost.Modal(Sub() DoubleClickAt(DL.Chart1, Pixel(DL.Chart1.ChartAreas(0).AxisX, RowTime(row)) - 2, Pixel(DL.Chart1.ChartAreas(0).AxisY, -3)),
                       Sub(d)
                           Dim box = CType(d, frmCommentBox)
                           seen = box.RichTextBox1.Text
@@ -562,7 +569,7 @@ Public Class DataTests
         Assert.Equal("Upshift", UI(Function() Field(Of DataTable)("dTable").Rows(row).ItemArray.Last().ToString))
         ' A right click on the mark offers Remove Comment.
         UI(Sub()
-               Dim px = Pixel(DL.Chart1.ChartAreas(0).AxisX, RowTime(row))
+               Dim px = Pixel(DL.Chart1.ChartAreas(0).AxisX, RowTime(row)) - 2
                Mouse(DL.Chart1, "OnMouseMove", MouseButtons.None, px, 50)
                Mouse(DL.Chart1, "OnMouseDown", MouseButtons.Right, px, Pixel(DL.Chart1.ChartAreas(0).AxisY, -3))
            End Sub)

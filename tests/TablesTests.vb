@@ -322,7 +322,10 @@ Public Class TablesTests
     <Fact>
     Public Sub GoToMovesToTheParameterAndDataModules()
         Pick("Fuel Map")
-        UI(Sub() Forms.frmDatalogger.Show(Main.DockPanel1))
+        UI(Sub()
+               Forms.frmOptions.Show(Main.DockPanel1)
+               Forms.frmDatalogger.Show(Main.DockPanel1)
+           End Sub)
         Click(UI(Function() T.ContextMenuStrip1), UI(Function() T.GoToParametersModuleToolStripMenuItem))
         Assert.Equal("frmOptions", UI(Function() Main.DockPanel1.ActiveContent.GetType().Name))
         Click(UI(Function() T.ContextMenuStrip1), UI(Function() T.GoToDataModuleToolStripMenuItem))
