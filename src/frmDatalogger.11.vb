@@ -592,7 +592,7 @@ Partial Public Class frmDatalogger
                     DataGridViewTabStats.AutoResizeColumns()
 
                 Else
-                    frmNavigation.TreeView1.Nodes("NodeFiles").Nodes("NodeTrending").Text = "Trending Template: frmDatalogger.{none}"
+                    frmNavigation.TreeView1.Nodes("NodeFiles").Nodes("NodeTrending").Text = "Trending Template: {none}"
                     frmNavigation.TreeView1.Nodes("NodeFiles").Nodes("NodeTrending").Tag = ""
                 End If
 

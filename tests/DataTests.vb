@@ -50,7 +50,7 @@ Public Class DataTests
         AppHost.Start()
         UI(Sub()
                AppHost.Main.DataloggingWindowToolStripMenuItem.PerformClick()
-               Application.DoEvents()
+               System.Windows.Forms.Application.DoEvents()
                If DL.CloseToolStripButton.Enabled Then
                    DL.SaveToolStripButton.Tag = ""
                    Click(DL.CloseToolStripButton)
@@ -83,7 +83,7 @@ Public Class DataTests
         Dim tsv = TempCopy(name)
         UI(Sub()
                DL.openTSVfile(tsv)
-               Application.DoEvents()
+               System.Windows.Forms.Application.DoEvents()
            End Sub)
     End Sub
     ''' <summary>Runs opener; file dialogs are answered with fileName, other dialogs closed.</summary>
