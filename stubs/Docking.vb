@@ -147,10 +147,13 @@ Namespace WeifenLuo.WinFormsUI.Docking
             BringSelectedToFront(Nothing, EventArgs.Empty)
         End Sub
 
-        ''' <summary>The form of the selected tab is the one in front.</summary>
+        ''' <summary>The form of the selected tab is the one in front, and it has the focus.</summary>
         Private Sub BringSelectedToFront(sender As Object, e As EventArgs)
             Dim content As DockContent = TryCast(ActiveContent, DockContent)
-            If content IsNot Nothing Then content.BringToFront()
+            If content IsNot Nothing Then
+                content.BringToFront()
+                content.Focus()
+            End If
         End Sub
 
         Friend Sub SetTabText(content As DockContent, text As String)
@@ -217,6 +220,7 @@ Namespace WeifenLuo.WinFormsUI.Docking
             dockPanel.AddContent(Me)
             MyBase.Show()
             If _loadRaised AndAlso Not _shownRaised Then OnShown(EventArgs.Empty)
+            Focus()
         End Sub
 
         ''' <summary>
