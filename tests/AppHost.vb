@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Threading
+Imports System.Reflection
 
 ''' <summary>
 ''' Runs the program once for all tests, as its start does, on a UI thread of its own, and lets
@@ -148,4 +149,48 @@ Public Module AppHost
                Main.File_Operations("Open File", bin, handler)
            End Sub)
     End Sub
+
+    ''' <summary>The program's default form instances (use on the UI thread only).</summary>
+    Friend ReadOnly Property Frm As Global.Tuner_Express.My.MyProject.MyForms
+        Get
+            Return Global.Tuner_Express.My.MyProject.Forms
+        End Get
+    End Property
+
+    ''' <summary>Answers a file dialog: types the path as its file name and clicks Open/Save.</summary>
+    Public Sub AnswerFile(dlg As Form, fileName As String)
+        For Each c As Control In dlg.Controls.Cast(Of Control).ToList()
+            If TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then c.Text = fileName
+        Next
+        Press(dlg, "Open", "Save")
+    End Sub
+
+    ''' <summary>Clicks the first button (searched through the form) whose text, without "&amp;", is one of texts.</summary>
+    Public Sub Press(parent As Control, ParamArray texts() As String)
+        For Each c As Control In parent.Controls.Cast(Of Control).ToList()
+            If TypeOf c Is Button AndAlso texts.Contains(c.Text.Replace("&", "")) Then
+                CType(c, Button).PerformClick()
+                Exit Sub
+            End If
+            If c.Controls.Count > 0 Then Press(c, texts)
+        Next
+    End Sub
+
+    ''' <summary>Raises a control's event as the control itself would (its protected On... method).</summary>
+    Public Sub Raise(target As Object, onMethod As String, args As EventArgs)
+        Dim t = target.GetType()
+        Dim m As MethodInfo = Nothing
+        While m Is Nothing
+            m = t.GetMethod(onMethod, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, New Type() {args.GetType()}, Nothing)
+            t = t.BaseType
+        End While
+        m.Invoke(target, New Object() {args})
+    End Sub
+
+    ''' <summary>Runs opener; every message box or dialog that shows is closed. Returns the last message.</summary>
+    Public Function Answer(opener As Action) As String
+        AppHost.LastMessage = ""
+        AppHost.Modal(opener, Sub(d) d.Close())
+        Return AppHost.LastMessage
+    End Function
 End Module

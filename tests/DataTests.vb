@@ -9,12 +9,6 @@ Imports Tuner_Express
 Public Class DataTests
 
 #Region "Helpers"
-    Private Shared ReadOnly Property Frm As Global.Tuner_Express.My.MyProject.MyForms
-        Get
-            Return Global.Tuner_Express.My.MyProject.Forms
-        End Get
-    End Property
-
     Private Shared ReadOnly Property DL As frmDatalogger
         Get
             Return Global.Tuner_Express.My.MyProject.Forms.frmDatalogger
@@ -92,19 +86,6 @@ Public Class DataTests
         AppHost.Modal(opener, Sub(d) If d.GetType().Name = "DialogForm" Then AnswerFile(d, fileName) Else d.Close())
         Return AppHost.LastMessage
     End Function
-
-    ''' <summary>Types the path as a file dialog's file name and clicks Open or Save.</summary>
-    Private Shared Sub AnswerFile(dlg As Form, fileName As String)
-        For Each c As Control In dlg.Controls
-            If TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then c.Text = fileName
-        Next
-        For Each c As Control In dlg.Controls
-            If TypeOf c Is Button AndAlso {"Open", "Save"}.Contains(c.Text.Replace("&", "")) Then
-                CType(c, Button).PerformClick()
-                Exit Sub
-            End If
-        Next
-    End Sub
 
     ''' <summary>The pixel of Chart1 (area 0) at an axis value, from the chart's own mapping.</summary>
     Private Shared Function Pixel(axis As DataVisualization.Charting.Axis, value As Double) As Integer

@@ -8,12 +8,6 @@ Imports System.Threading
 <Collection("App")>
 Public Class HardwareTests
 
-    Private Shared ReadOnly Property Frm As Global.Tuner_Express.My.MyProject.MyForms
-        Get
-            Return MainWindowTests.Frm
-        End Get
-    End Property
-
     ''' <summary>Lets the UI thread run the stand-in's timers until the condition holds (or 5 s pass).</summary>
     Private Shared Function WaitFor(condition As Func(Of Boolean)) As Boolean
         Dim limit = Date.Now.AddSeconds(5)
@@ -42,7 +36,7 @@ Public Class HardwareTests
     Public Sub HardwareManager_InnovateProfile_SelectConnectionConnects_DisconnectAllDisconnects()
         AppHost.Modal(Sub() Main.ConnectionManagerToolStripMenuItem.PerformClick(),
                       Sub(d)
-                          MainWindowTests.Press(d, "Add")
+                          Press(d, "Add")
                           Dim profile = CType(Frm.frmHardwareManager.PropertyGrid1.SelectedObject, HardwareProfile)
                           profile.Name = "Wideband"
                           profile.InnovateShow = True
@@ -62,7 +56,7 @@ Public Class HardwareTests
         AppHost.Modal(Sub() Main.ConnectionManagerToolStripMenuItem.PerformClick(),
                       Sub(d)
                           Frm.frmHardwareManager.ListBox1.SelectedIndex = Frm.frmHardwareManager.ListBox1.Items.Count - 1
-                          MainWindowTests.Press(d, "Remove")
+                          Press(d, "Remove")
                           d.Close()
                       End Sub)
         Assert.DoesNotContain("Wideband", UI(Function() Main.SelectConnectionToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToList()))
@@ -73,9 +67,9 @@ Public Class HardwareTests
         Dim hcm = UI(Function() Frm.frmHardwareManager.iHardwareFile)
         File.WriteAllLines(hcm, {"Both;RS-232 Data;False;False;/dev/ttyRS;9600;8;0;1;Belrivo Products;False;True;/dev/ttyBELRIVO;;;;"})
         UI(Sub() Main.loadHardware())
-        MainWindowTests.Answer(Sub() Main.SelectConnectionToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = "Both").PerformClick())
+        Answer(Sub() Main.SelectConnectionToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = "Both").PerformClick())
         Assert.Equal("/dev/ttyBELRIVO", UI(Function() Frm.frmBelrivo.SerialPort1.PortName))
-        MainWindowTests.Answer(Sub() If Frm.frmBelrivo.ConnectToolStripButton.Checked Then Frm.frmBelrivo.ConnectToolStripButton.PerformClick())
+        Answer(Sub() If Frm.frmBelrivo.ConnectToolStripButton.Checked Then Frm.frmBelrivo.ConnectToolStripButton.PerformClick())
         File.WriteAllText(hcm, "")
         UI(Sub() Main.loadHardware())
     End Sub
@@ -126,11 +120,11 @@ Public Class HardwareTests
         Assert.Equal("/dev/ttyNOPORT", UI(Function() Global.Tuner_Express.My.Settings.RS232PortName))
 
         ' A click on the toolbar's Connect button (ToolStrip.ItemClicked).
-        Dim connect = Sub() MainWindowTests.Raise(Frm.frmRS232.ToolStrip1, "OnItemClicked", New ToolStripItemClickedEventArgs(Frm.frmRS232.ConnectToolStripButton))
+        Dim connect = Sub() Raise(Frm.frmRS232.ToolStrip1, "OnItemClicked", New ToolStripItemClickedEventArgs(Frm.frmRS232.ConnectToolStripButton))
         UI(Sub() Frm.frmRS232.DataGridView1.Rows.Clear())
-        Assert.Equal("No Channels have been defined!", MainWindowTests.Answer(connect))
+        Assert.Equal("No Channels have been defined!", Answer(connect))
         UI(Sub() Frm.frmRS232.DataGridView1.Rows.Add())
-        Assert.StartsWith("Error Opening Port:", MainWindowTests.Answer(connect))
+        Assert.StartsWith("Error Opening Port:", Answer(connect))
         Assert.Equal("Not Connected", UI(Function() Frm.frmRS232.PortLabel.Text))
         Assert.Contains("Error connecting to Port: /dev/ttyNOPORT", UI(Function() Frm.frmRS232.RichTextBox1.Text))
         Assert.Contains("frmRS232-Error Opening Port", ErrorLog())
@@ -143,11 +137,11 @@ Public Class HardwareTests
         Assert.True(UI(Function() Frm.frmBelrivo.Visible))
         Dim page = Assert.IsType(Of pBelrivo)(SettingsPage(Sub() Frm.frmBelrivo.SettingsToolStripButton.PerformClick()))
         UI(Sub() page.BelrivoPortName = "/dev/ttyNOBELRIVO")
-        MainWindowTests.Answer(Sub() Frm.frmBelrivo.ConnectToolStripButton.PerformClick())
+        Answer(Sub() Frm.frmBelrivo.ConnectToolStripButton.PerformClick())
         Assert.Equal("/dev/ttyNOBELRIVO", UI(Function() Frm.frmBelrivo.SerialPort1.PortName))
         Assert.False(UI(Function() Frm.frmBelrivo.SerialPort1.IsOpen))
         Assert.Contains("frmBelrivo-Error Connect to Port", ErrorLog())
-        MainWindowTests.Answer(Sub() Frm.frmBelrivo.ConnectToolStripButton.PerformClick())
+        Answer(Sub() Frm.frmBelrivo.ConnectToolStripButton.PerformClick())
         Assert.Equal("Connect", UI(Function() Frm.frmBelrivo.ConnectToolStripButton.Text))
     End Sub
 
