@@ -2,6 +2,8 @@ Imports System.IO
 Imports System.Threading
 Imports System.Reflection
 
+<Assembly: AfterEachTest>
+
 ''' <summary>
 ''' Runs the program once for all tests, as its start does, on a UI thread of its own, and lets
 ''' the tests act on it there.
@@ -61,13 +63,7 @@ Public Module AppHost
                                                End Sub))
         If Not done.AsyncWaitHandle.WaitOne(60000) Then
             Dim shown = ""
-            Main.Invoke(New Action(Sub()
-                                       For Each f In System.Windows.Forms.Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
-                                           Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                           shown &= If(text IsNot Nothing, CStr(text.GetValue(f)), f.Text) & " "
-                                           f.Close()
-                                       Next
-                                   End Sub))
+            Main.Invoke(New Action(Sub() shown = CloseDialogs()))
             done.AsyncWaitHandle.WaitOne(10000)
             Throw New TimeoutException("The UI did not answer; dialogs left open: " & shown)
         End If
@@ -79,6 +75,55 @@ Public Module AppHost
         UI(Sub() result = fn())
         Return result
     End Function
+
+    ''' <summary>Closes each dialog and message box that is open (on the UI thread); returns their texts.</summary>
+    Friend Function CloseDialogs() As String
+        Dim shown = ""
+        For Each f In System.Windows.Forms.Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.Modal).ToList()
+            Dim text = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            shown &= If(text IsNot Nothing, CStr(text.GetValue(f)), f.Text) & " "
+            f.Close()
+        Next
+        Return shown
+    End Function
+
+    ''' <summary>Waits until condition holds on the UI thread; fails with what after the given seconds.</summary>
+    Public Sub WaitFor(condition As Func(Of Boolean), what As String, Optional seconds As Integer = 20)
+        Dim limit = Date.Now.AddSeconds(seconds)
+        While Not UI(condition)
+            If Date.Now > limit Then Throw New TimeoutException(what)
+            Thread.Sleep(50)
+        End While
+    End Sub
+
+    ''' <summary>
+    ''' Whether the Table module shows the table picked in its list (and that it is name, if given),
+    ''' or no table is picked. A pick sets the list at once; the load, which the program runs later
+    ''' through the thread pool, puts the name in the title and clears changingTables when done.
+    ''' Use on the UI thread.
+    ''' </summary>
+    Public Function TableLoaded(Optional name As String = Nothing) As Boolean
+        Dim tables = Frm.frmTables
+        Dim picked = tables.TablesComboBox.Text
+        If picked = "" Then Return name Is Nothing
+        Return tables.Text = "Tables: " & picked AndAlso Not tables.changingTables AndAlso (name Is Nothing OrElse picked = name)
+    End Function
+
+    ''' <summary>Waits until the Table module has loaded the picked table (see TableLoaded).</summary>
+    Public Sub WaitForTable(Optional name As String = Nothing)
+        WaitFor(Function() TableLoaded(name), "Table " & name & " did not load.")
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a tool strip item as a mouse click does: the strip's ItemClicked, then the item's own
+    ''' click (CheckOnClick, Click; a drop-down menu item raises its menu's DropDownItemClicked).
+    ''' </summary>
+    Public Sub Click(item As ToolStripItem)
+        If item.OwnerItem Is Nothing Then
+            GetType(ToolStrip).GetMethod("OnItemClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(item.Owner, New Object() {New ToolStripItemClickedEventArgs(item)})
+        End If
+        item.PerformClick()
+    End Sub
 
     ''' <summary>
     ''' Runs opener, which shows a modal dialog or message box; respond acts on it on the UI thread.
@@ -148,6 +193,7 @@ Public Module AppHost
                Main.LoadHandler(handler, False)
                Main.File_Operations("Open File", bin, handler)
            End Sub)
+        WaitForTable()
     End Sub
 
     ''' <summary>The program's default form instances (use on the UI thread only).</summary>
@@ -194,3 +240,29 @@ Public Module AppHost
         Return AppHost.LastMessage
     End Function
 End Module
+
+''' <summary>
+''' After each test: lets the Table module finish the table load that the test started, so that
+''' none runs into the next test; a dialog or message box still open fails the test with its text
+''' and is closed.
+''' </summary>
+<AttributeUsage(AttributeTargets.Assembly)>
+Public Class AfterEachTestAttribute
+    Inherits Xunit.Sdk.BeforeAfterTestAttribute
+
+    Public Overrides Sub After(methodUnderTest As MethodInfo)
+        If AppHost.Main Is Nothing Then Return
+        Dim open = Function() System.Windows.Forms.Application.OpenForms.Cast(Of Form).Any(Function(f) f.Visible AndAlso f.Modal)
+        Dim limit = Date.Now.AddSeconds(20)
+        While Not UI(Function() open() OrElse TableLoaded()) AndAlso Date.Now < limit
+            Thread.Sleep(50)
+        End While
+        Dim shown = ""
+        For i = 1 To 10
+            If Not UI(open) Then Exit For
+            shown &= UI(Function() CloseDialogs())
+        Next
+        If shown <> "" Then Throw New Exception("Left open: " & shown)
+        If Not UI(Function() TableLoaded()) Then Throw New TimeoutException("The table load did not finish.")
+    End Sub
+End Class

@@ -15,17 +15,6 @@ Public Class DataTests
         End Get
     End Property
 
-    ''' <summary>
-    ''' Clicks a tool strip item as a mouse click does: the strip's ItemClicked, then the item's own
-    ''' click (CheckOnClick, Click; a drop-down menu item raises its menu's DropDownItemClicked).
-    ''' </summary>
-    Private Shared Sub Click(item As ToolStripItem)
-        If item.OwnerItem Is Nothing Then
-            GetType(ToolStrip).GetMethod("OnItemClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(item.Owner, New Object() {New ToolStripItemClickedEventArgs(item)})
-        End If
-        item.PerformClick()
-    End Sub
-
     ''' <summary>Clicks a drop-down menu item by its text, as the user picks it from the menu.</summary>
     Private Shared Sub Pick(menu As ToolStripDropDownItem, text As String)
         Click(menu.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = text))
@@ -34,10 +23,6 @@ Public Class DataTests
     Private Shared Function Field(Of T)(name As String) As T
         Return CType(GetType(frmDatalogger).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(DL), T)
     End Function
-
-    Private Shared Sub CallPrivate(name As String, ParamArray args() As Object)
-        GetType(frmDatalogger).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(DL, args)
-    End Sub
 
     ''' <summary>Opens the Data module from View › Data Module with no file loaded.</summary>
     Private Shared Sub OpenModule()
@@ -50,14 +35,6 @@ Public Class DataTests
                    Click(DL.CloseToolStripButton)
                End If
            End Sub)
-    End Sub
-
-    Private Shared Sub WaitFor(condition As Func(Of Boolean), what As String)
-        Dim limit = Date.Now.AddSeconds(20)
-        While Not UI(condition)
-            If Date.Now > limit Then Throw New TimeoutException(what)
-            Threading.Thread.Sleep(100)
-        End While
     End Sub
 
     ''' <summary>Connects the Innovate panel to the MTS stand-in (port named in its settings).</summary>
@@ -412,9 +389,9 @@ Public Class DataTests
         Dim odt = TempCopy("Example.odt")
         File.WriteAllText(odt, File.ReadAllText(odt).Replace("{none}", "Lambda Target"))
         ' The table opens in the Table module (loaded in the background).
-        WaitFor(Function() Frm.frmTables.Text = "Tables: Fuel Map" AndAlso Not Frm.frmTables.changingTables, "Fuel Map did not load")
+        WaitForTable("Fuel Map")
         UI(Sub() Frm.frmTables.Load_Table("Lambda Target"))
-        WaitFor(Function() Frm.frmTables.Text = "Tables: Lambda Target" AndAlso Not Frm.frmTables.changingTables, "Lambda Target did not load")
+        WaitForTable("Lambda Target")
         Dim before = UI(Function() CStr(Frm.frmTables.DataGridView1(0, 0).Value))
         OpenModule()
         UI(Sub() DL.openODTFile(odt))

@@ -8,16 +8,6 @@ Imports System.Threading
 <Collection("App")>
 Public Class HardwareTests
 
-    ''' <summary>Lets the UI thread run the stand-in's timers until the condition holds (or 5 s pass).</summary>
-    Private Shared Function WaitFor(condition As Func(Of Boolean)) As Boolean
-        Dim limit = Date.Now.AddSeconds(5)
-        While Date.Now < limit
-            If UI(condition) Then Return True
-            Thread.Sleep(50)
-        End While
-        Return False
-    End Function
-
     Private Shared Function ErrorLog() As String
         Dim log = UI(Function() Main.userFolder) & "\Error.log"
         Return If(File.Exists(log), File.ReadAllText(log), "")
@@ -47,7 +37,7 @@ Public Class HardwareTests
         Assert.Contains("Wideband;Innovate Motorsports;True;True;MTS Stand-in", File.ReadAllLines(UI(Function() Frm.frmHardwareManager.iHardwareFile)))
         UI(Sub() Main.SelectConnectionToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = "Wideband").PerformClick())
         Assert.True(UI(Function() Frm.frmInnovate.Visible AndAlso Frm.frmInnovate.ConnectToolStripButton.Checked))
-        Assert.True(WaitFor(Function() Main.Innovate_Unit(0) = "Lambda"))
+        WaitFor(Function() Main.Innovate_Unit(0) = "Lambda", "no Innovate unit")
 
         UI(Sub() Main.DisconnectAllDevicesToolStripMenuItem.PerformClick())
         Assert.False(UI(Function() Frm.frmInnovate.ConnectToolStripButton.Checked))
@@ -83,7 +73,7 @@ Public Class HardwareTests
            End Sub)
         Assert.Equal({"MTS Stand-in"}, UI(Function() Frm.frmInnovate.PortList.Items.Cast(Of String).ToArray()))
         UI(Sub() Frm.frmInnovate.ConnectToolStripButton.PerformClick())
-        Assert.True(WaitFor(Function() Frm.frmInnovate.DataGridView1.Item(2, 1).Value = "Volts"))
+        WaitFor(Function() Frm.frmInnovate.DataGridView1.Item(2, 1).Value = "Volts", "no Innovate values")
         Dim grid = UI(Function() Enumerable.Range(0, 2).Select(Function(r) Enumerable.Range(0, 3).Select(Function(c) CStr(Frm.frmInnovate.DataGridView1.Item(c, r).Value)).ToArray()).ToArray())
         Assert.Equal("LM-2 Lambda", grid(0)(0))
         Assert.Equal("Lambda", grid(0)(2))

@@ -37,11 +37,6 @@ Public Class OptionsTests
         GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Options.DataGridView1, {New DataGridViewCellEventArgs(1, row)})
     End Sub
 
-    ''' <summary>A click on a tool strip button: the strip's ItemClicked.</summary>
-    Private Shared Sub ClickTool(item As ToolStripItem)
-        UI(Sub() GetType(ToolStrip).GetMethod("OnItemClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Options.OptionToolStrip, {New ToolStripItemClickedEventArgs(item)}))
-    End Sub
-
     Private Shared Function Cell(row As Integer) As Object
         Return UI(Function() Options.DataGridView1(1, row).Value)
     End Function
@@ -135,11 +130,11 @@ Public Class OptionsTests
     Public Sub UndoAndRedo_PutBackAndReapplyAnEdit()
         OpenParameters()
         TypeValue(2, "1200")
-        ClickTool(UI(Function() Options.UndoToolStripMenuItem))
+        UI(Sub() Click(Options.UndoToolStripMenuItem))
         Assert.Equal(80, DataByte(&H62))
         Assert.Equal("800", Cell(2))
         Assert.False(UI(Function() Options.UndoToolStripMenuItem.Enabled))
-        ClickTool(UI(Function() Options.RedoToolStripMenuItem))
+        UI(Sub() Click(Options.RedoToolStripMenuItem))
         Assert.Equal(120, DataByte(&H62))
         Assert.Equal("1200", Cell(2))
         Assert.True(UI(Function() Options.UndoToolStripMenuItem.Enabled))
@@ -151,7 +146,7 @@ Public Class OptionsTests
         OpenParameters()
         UI(Sub() ClickContent(1))
         UI(Sub() Options.OptionsComboBox.SelectedItem = "Limits")
-        ClickTool(UI(Function() Options.UndoToolStripMenuItem))
+        UI(Sub() Click(Options.UndoToolStripMenuItem))
         Assert.Equal("Parameters", UI(Function() Options.CurrentTable))
         Assert.Equal(1, DataByte(&H61))
         Assert.Equal(True, Cell(1))

@@ -15,31 +15,17 @@ Public Class TablesTests
         End Get
     End Property
 
-    ''' <summary>What a mouse click on item raises on its strip.</summary>
-    Private Shared Sub Click(strip As ToolStrip, item As ToolStripItem)
-        UI(Sub() GetType(ToolStrip).GetMethod("OnItemClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(strip, New Object() {New ToolStripItemClickedEventArgs(item)}))
-    End Sub
-
-    ''' <summary>Waits until the table name has been loaded into the grid.</summary>
-    Private Shared Sub WaitFor(name As String)
-        Dim limit = Date.Now.AddSeconds(30)
-        While Not UI(Function() T.Text = "Tables: " & name AndAlso Not T.changingTables)
-            If Date.Now > limit Then Throw New TimeoutException("Table " & name & " did not load.")
-            Threading.Thread.Sleep(100)
-        End While
-    End Sub
-
     ''' <summary>Opens the example (which shows its first table) and picks a table in the combo box.</summary>
     Private Shared Sub Pick(name As String)
         AppHost.OpenExample()
-        WaitFor("Fuel Map")
+        WaitForTable("Fuel Map")
         If name = "Fuel Map" Then Return
         UI(Sub()
                T.Text = ""
                T.TablesComboBox.SelectedIndex = -1
                T.TablesComboBox.SelectedItem = name
            End Sub)
-        WaitFor(name)
+        WaitForTable(name)
     End Sub
 
     Private Shared Sub SelectBlock(row1 As Integer, col1 As Integer, row2 As Integer, col2 As Integer)
@@ -117,13 +103,13 @@ Public Class TablesTests
     <Fact>
     Public Sub PickingATableInTheNavigationTreeLoadsIt()
         AppHost.OpenExample()
-        WaitFor("Fuel Map")
+        WaitForTable("Fuel Map")
         UI(Sub()
                Dim tree = Forms.frmNavigation.TreeView1
                T.Text = ""
                tree.SelectedNode = tree.Nodes("NodeTables").Nodes.Cast(Of TreeNode).SelectMany(Function(p) p.Nodes.Cast(Of TreeNode)).First(Function(n) n.Text = "Lambda Target")
            End Sub)
-        WaitFor("Lambda Target")
+        WaitForTable("Lambda Target")
         Assert.Equal(1, UI(Function() T.DataGridView1.RowCount))
         Assert.Equal(CStr(Data(&H50 + 3) / 100), Cell(0, 3))
         Assert.Equal("2.0", UI(Function() T.DataGridView1.Columns(3).HeaderText))
@@ -148,11 +134,11 @@ Public Class TablesTests
         Pick("Fuel Map")
         Dim before = Data(FuelMap + 9)
         TypeValue(1, 1, "200")
-        Click(UI(Function() T.ContextMenuStrip1), UI(Function() T.UndoToolStripMenuItem2))
+        UI(Sub() Click(T.UndoToolStripMenuItem2))
         Assert.Equal(before, Data(FuelMap + 9))
         Assert.Equal(CStr(before), Cell(1, 1))
         Assert.False(UI(Function() T.UndoToolStripMenuItem.Enabled))
-        Click(UI(Function() T.ContextMenuStrip1), UI(Function() T.RedoToolStripMenuItem2))
+        UI(Sub() Click(T.RedoToolStripMenuItem2))
         Assert.Equal(200, Data(FuelMap + 9))
         Assert.Equal("200", Cell(1, 1))
         Assert.False(UI(Function() T.RedoToolStripMenuItem.Enabled))
@@ -179,7 +165,7 @@ Public Class TablesTests
                T.MathToolStripComboBox1.Text = kind
                T.MathToolStripTextBox1.Text = value
            End Sub)
-        Click(UI(Function() T.TableToolStrip), UI(Function() T.ToolStripButton1))
+        UI(Sub() Click(T.ToolStripButton1))
         For r = 1 To 3
             For c = 2 To 4
                 Dim expected As Double
@@ -208,11 +194,11 @@ Public Class TablesTests
         Pick("Fuel Map")
         Dim before = Data(FuelMap + 20)
         SelectBlock(2, 4, 2, 4)
-        Click(UI(Function() T.ContextMenuStrip1), UI(Function() T.IncreaseToolStripMenuItem))
+        UI(Sub() Click(T.IncreaseToolStripMenuItem))
         Dim increased = Data(FuelMap + 20)
         Assert.True(increased > before)
         SelectBlock(2, 4, 2, 4)
-        Click(UI(Function() T.ContextMenuStrip1), UI(Function() T.DecreaseToolStripMenuItem))
+        UI(Sub() Click(T.DecreaseToolStripMenuItem))
         Assert.True(Data(FuelMap + 20) < increased)
         Assert.Equal("Increase " & Global.Tuner_Express.My.Settings.TableShortCutValue & "%", UI(Function() T.IncreaseToolStripMenuItem.Text))
     End Sub
@@ -221,9 +207,9 @@ Public Class TablesTests
     Public Sub CopyAndPasteABlock()
         Pick("Fuel Map")
         SelectBlock(0, 0, 1, 1)
-        Click(UI(Function() T.ContextMenuStrip1), UI(Function() T.CopyToolStripMenuItem))
+        UI(Sub() Click(T.CopyToolStripMenuItem))
         SelectBlock(5, 5, 5, 5)
-        Click(UI(Function() T.ContextMenuStrip1), UI(Function() T.PasteToolStripMenuItem))
+        UI(Sub() Click(T.PasteToolStripMenuItem))
         For r = 0 To 1
             For c = 0 To 1
                 Assert.Equal(Data(FuelMap + r * 8 + c), Data(FuelMap + (r + 5) * 8 + c + 5))
@@ -238,13 +224,13 @@ Public Class TablesTests
         Pick("Fuel Map")
         Dim saved = Global.Tuner_Express.My.Settings.TableGraphView
         Try
-            Click(UI(Function() T.ContextMenuStrip1), UI(Function() T.ViewTableToolStripMenuItem1))
+            UI(Sub() Click(T.ViewTableToolStripMenuItem1))
             Assert.True(UI(Function() T.SplitContainer2.Panel2Collapsed))
             Assert.False(UI(Function() T.ZoomToolStripButton.Enabled))
-            Click(UI(Function() T.ContextMenuStrip1), UI(Function() T.ViewGraphToolStripMenuItem1))
+            UI(Sub() Click(T.ViewGraphToolStripMenuItem1))
             Assert.True(UI(Function() T.SplitContainer2.Panel1Collapsed))
             Assert.True(UI(Function() T.ZoomToolStripButton.Enabled))
-            Click(UI(Function() T.ContextMenuStrip1), UI(Function() T.ViewAllToolStripMenuItem))
+            UI(Sub() Click(T.ViewAllToolStripMenuItem))
             Assert.False(UI(Function() T.SplitContainer2.Panel1Collapsed OrElse T.SplitContainer2.Panel2Collapsed))
             ' A Table module closed on the graph view opens on it again.
             Dim closing = UI(Function()
@@ -252,7 +238,7 @@ Public Class TablesTests
                                  f.Show()
                                  Return f
                              End Function)
-            Click(UI(Function() closing.ContextMenuStrip1), UI(Function() closing.ViewGraphToolStripMenuItem1))
+            UI(Sub() Click(closing.ViewGraphToolStripMenuItem1))
             UI(Sub() CType(closing, Form).Close())
             Assert.Equal("View Graph", Global.Tuner_Express.My.Settings.TableGraphView)
             UI(Sub()
@@ -288,7 +274,7 @@ Public Class TablesTests
     <Fact>
     Public Sub ZoomThenResetZoomThenSelect()
         Pick("Fuel Map")
-        Click(UI(Function() T.TableToolStrip), UI(Function() T.ZoomToolStripButton))
+        UI(Sub() Click(T.ZoomToolStripButton))
         UI(Sub()
                Assert.True(T.ZoomToolStripButton.Checked)
                Assert.False(T.SelectToolStripButton.Checked)
@@ -296,9 +282,9 @@ Public Class TablesTests
                T.Chart1.ChartAreas(0).AxisX.ScaleView.Zoom(30, 50)
                Assert.True(T.Chart1.ChartAreas(0).AxisX.ScaleView.IsZoomed)
            End Sub)
-        Click(UI(Function() T.ContextMenuStrip1), UI(Function() T.ResetZoomToolStripMenuItem))
+        UI(Sub() Click(T.ResetZoomToolStripMenuItem))
         Assert.False(UI(Function() T.Chart1.ChartAreas(0).AxisX.ScaleView.IsZoomed))
-        Click(UI(Function() T.TableToolStrip), UI(Function() T.SelectToolStripButton))
+        UI(Sub() Click(T.SelectToolStripButton))
         UI(Sub()
                Assert.True(T.SelectToolStripButton.Checked)
                Assert.False(T.ZoomToolStripButton.Checked)
@@ -310,13 +296,13 @@ Public Class TablesTests
     Public Sub HotKeysStepAndJumpBetweenTables()
         Pick("Fuel Map")
         UI(Sub() T.Table3ToolStripMenuItem.PerformClick())
-        WaitFor("Example Table")
+        WaitForTable("Example Table")
         UI(Sub() T.TableUpToolStripMenuItem.PerformClick())
-        WaitFor("Lambda Target")
+        WaitForTable("Lambda Target")
         UI(Sub() T.Table12ToolStripMenuItem.PerformClick())
         Assert.Equal("Lambda Target", UI(Function() T.CurrentTable))
         UI(Sub() T.TableDnToolStripMenuItem.PerformClick())
-        WaitFor("Example Table")
+        WaitForTable("Example Table")
     End Sub
 
     <Fact>
@@ -326,9 +312,9 @@ Public Class TablesTests
                Forms.frmOptions.Show(Main.DockPanel1)
                Forms.frmDatalogger.Show(Main.DockPanel1)
            End Sub)
-        Click(UI(Function() T.ContextMenuStrip1), UI(Function() T.GoToParametersModuleToolStripMenuItem))
+        UI(Sub() Click(T.GoToParametersModuleToolStripMenuItem))
         Assert.Equal("frmOptions", UI(Function() Main.DockPanel1.ActiveContent.GetType().Name))
-        Click(UI(Function() T.ContextMenuStrip1), UI(Function() T.GoToDataModuleToolStripMenuItem))
+        UI(Sub() Click(T.GoToDataModuleToolStripMenuItem))
         Assert.Equal("frmDatalogger", UI(Function() Main.DockPanel1.ActiveContent.GetType().Name))
     End Sub
 
@@ -381,6 +367,6 @@ Public Class TablesTests
     Public Sub ReloadKeepsTheLastTable()
         Pick("Example Table")
         UI(Sub() Main.File_Operations("Reload File"))
-        WaitFor("Example Table")
+        WaitForTable("Example Table")
     End Sub
 End Class
