@@ -10,4 +10,15 @@ Public Class StartTests
         Assert.Contains("frmTables", shown)
         Assert.Contains("frmOptions", shown)
     End Sub
+
+    <Fact>
+    Public Sub SettingsSavedAtExit_KeepTheValuesNotChangedInTheSession()
+        AppHost.Start()
+        Dim settings = Global.Tuner_Express.My.Settings
+        Dim color = settings.OptionTreeViewBackColor, baud = settings.RS232PortBaud
+        UI(Sub() Main.GetType().GetMethod("Save_Settings", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Main, Nothing))
+        settings.Reload()
+        Assert.Equal(color, settings.OptionTreeViewBackColor)
+        Assert.Equal(baud, settings.RS232PortBaud)
+    End Sub
 End Class
