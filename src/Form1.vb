@@ -425,7 +425,7 @@ Partial Public Class frmMain
                                 End If
                             Next
 
-                            frmRS232.ConnectToolStripButton.PerformClick()
+                            frmRS232.PerformToolClick(frmRS232.ConnectToolStripButton)
 
                         End If
 

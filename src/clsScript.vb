@@ -454,7 +454,7 @@ Public Class clsScript
                 End If
             Else
                 If IsNumeric(Address) = s Then
-                    n = frmMain.Innovate_Data(Address)
+                    Return frmMain.Innovate_Data(Address)
                 End If
             End If
         Catch ex As Exception
@@ -480,7 +480,7 @@ Public Class clsScript
                 End If
             Else
                 If IsNumeric(Address) = s Then
-                    n = frmMain.Innovate_Unit(Address)
+                    Return frmMain.Innovate_Unit(Address)
                 End If
             End If
         Catch ex As Exception
@@ -509,7 +509,7 @@ Public Class clsScript
                 End If
             Else
                 If IsNumeric(Address) = s Then
-                    n = frmMain.ECU_Data(Address)
+                    Return frmMain.ECU_Data(Address)
                 End If
             End If
 

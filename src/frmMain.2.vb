@@ -92,7 +92,7 @@ Partial Public Class frmMain
                     ' clicking an unchecked button would start a connection instead.
                     If frmBelrivo.ConnectToolStripButton.Checked = True Then frmBelrivo.ConnectToolStripButton.PerformClick()
                     If frmInnovate.ConnectToolStripButton.Checked = True Then frmInnovate.ConnectToolStripButton.PerformClick()
-                    If frmRS232.ConnectToolStripButton.Checked = True Then frmRS232.ConnectToolStripButton.PerformClick()
+                    If frmRS232.ConnectToolStripButton.Checked = True Then frmRS232.PerformToolClick(frmRS232.ConnectToolStripButton)
 
                 Case "Hardware Manager..."
                     ' Blocks until the hardware manager is closed.

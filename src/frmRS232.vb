@@ -198,6 +198,16 @@ Public Class frmRS232
         End Select
     End Sub
 
+    ''' <summary>
+    ''' Clicks a ToolStrip1 button as a user's click does: ItemClicked runs with Checked as it was,
+    ''' then CheckOnClick toggles it. Under Mono, PerformClick raises only the button's own Click.
+    ''' </summary>
+    Public Sub PerformToolClick(ByVal iButton As ToolStripButton)
+        If Not (iButton.Enabled And iButton.Available) Then Exit Sub
+        ToolStrip1_ItemClicked(ToolStrip1, New ToolStripItemClickedEventArgs(iButton))
+        If iButton.CheckOnClick Then iButton.Checked = Not iButton.Checked
+    End Sub
+
     Private Sub SettingsToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SettingsToolStripButton.Click
         frmAppOptions.SplitContainer1.Panel1Collapsed = True
         frmAppOptions.PropertyGrid1.SelectedObject = New pRS232

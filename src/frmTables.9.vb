@@ -95,6 +95,8 @@ Partial Public Class frmTables
                     If DataGridView1(col, row).Selected = True Then
                         CurrentRow = row
                         CurrentCol = col
+                        ' A result the handler refuses puts back Cell_Data, so it holds this cell's value.
+                        Cell_Data = DataGridView1.Item(CurrentCol, CurrentRow).Value
                         ' Each cell adds "row;col;old value;" to the undo text before its value
                         ' changes.
                         undoTxt = undoTxt & CurrentRow & ";" & CurrentCol & ";" & DataGridView1.Item(CurrentCol, CurrentRow).Value & ";"

@@ -94,6 +94,42 @@ Public Class HardwareTests
     End Sub
 
     <Fact>
+    Public Sub MathChannel_GetsAnInnovateValueByItsNumber()
+        UI(Sub()
+               Global.Tuner_Express.My.Settings.InnovatePortName = "MTS Stand-in"
+               Main.InnovateMotorsportsToolStripMenuItem.PerformClick()
+               If Not Frm.frmInnovate.ConnectToolStripButton.Checked Then Frm.frmInnovate.ConnectToolStripButton.PerformClick()
+           End Sub)
+        WaitFor(Function() Main.Innovate_Data(0) <> "", "no Innovate values")
+        Dim vmc = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".vmc")
+        File.WriteAllText(vmc, "Call File.addMathChannel(""Lambda"")" & vbLf & "Call File.setMathValue(File.getInnovateValue(""0""), 0)")
+        UI(Sub()
+               Frm.frmDatalogger.mathFileLocation = vmc
+               Frm.frmDatalogger.LoadMathFile()
+               Frm.frmInnovate.ConnectToolStripButton.PerformClick()
+           End Sub)
+        Assert.InRange(CDbl(UI(Function() Frm.frmDatalogger.mathDataArray(0, 1))), 0.7, 1.3)
+    End Sub
+
+    <Fact>
+    Public Sub HardwareManager_RS232Profile_SelectConnectionConnects_DisconnectAllDisconnects()
+        Dim hcm = UI(Function() Frm.frmHardwareManager.iHardwareFile)
+        File.WriteAllLines(hcm, {"Serial;RS-232 Data;True;True;/dev/ttyS0;;;;"})
+        UI(Sub()
+               Main.loadHardware()
+               If Frm.frmRS232.DataGridView1.RowCount = 0 Then Frm.frmRS232.DataGridView1.Rows.Add()
+           End Sub)
+        Answer(Sub() Main.SelectConnectionToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = "Serial").PerformClick())
+        Assert.True(UI(Function() Frm.frmRS232.RS232Port1.IsOpen AndAlso Frm.frmRS232.ConnectToolStripButton.Checked))
+        Assert.Equal("Connected", UI(Function() Frm.frmRS232.PortLabel.Text))
+        UI(Sub() Main.DisconnectAllDevicesToolStripMenuItem.PerformClick())
+        Assert.False(UI(Function() Frm.frmRS232.RS232Port1.IsOpen OrElse Frm.frmRS232.ConnectToolStripButton.Checked))
+        Assert.Equal("Not Connected", UI(Function() Frm.frmRS232.PortLabel.Text))
+        File.WriteAllText(hcm, "")
+        UI(Sub() Main.loadHardware())
+    End Sub
+
+    <Fact>
     Public Sub InnovateSettings_ShowsThePanelsPortSettingsAlone()
         UI(Sub() Main.InnovateMotorsportsToolStripMenuItem.PerformClick())
         Assert.IsType(Of pInnovate)(SettingsPage(Sub() Frm.frmInnovate.SettingsToolStripButton.PerformClick()))

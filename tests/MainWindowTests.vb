@@ -186,6 +186,27 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub HexEditor_AValueThatIsNotOneHexByte_LeavesTheDataAndTheCell()
+        OpenThroughMenu()
+        Dim before = UI(Function() Main.ROMData(&H25).ToString("X2"))
+        Dim shown As New List(Of String)
+        AppHost.Modal(Sub() Main.HexEditorToolStripMenuItem.PerformClick(),
+                      Sub(d)
+                          Dim grid = Frm.frmHexEditor.DataGridView1
+                          For Each typed In {"1FF", "zz"}
+                              grid.Item(5, 2).Value = typed
+                              Raise(grid, "OnCellEndEdit", New DataGridViewCellEventArgs(5, 2))
+                              shown.Add(CStr(grid.Item(5, 2).Value))
+                          Next
+                          d.Close()
+                      End Sub)
+        Assert.Equal({before, before}, shown)
+        Assert.Equal(before, UI(Function() Main.ROMData(&H25).ToString("X2")))
+        Assert.False(UI(Function() Main.ROM_Modified))
+        CloseDataFile()
+    End Sub
+
+    <Fact>
     Public Sub Comparison_ListsEachDifferingAddressWithBothValues()
         Dim bin = OpenThroughMenu()
         Dim other = TempCopy("Example.bin")

@@ -190,6 +190,25 @@ Public Class TablesTests
     End Sub
 
     <Fact>
+    Public Sub MathToolbar_AResultTheHandlerRefusesLeavesEachCellShowingItsData()
+        Pick("Fuel Map")
+        TypeValue(0, 0, "7")
+        SelectBlock(1, 2, 2, 3)
+        UI(Sub()
+               T.MathToolStripComboBox1.Text = "Multiply"
+               T.MathToolStripTextBox1.Text = "10"
+           End Sub)
+        UI(Sub() Click(T.ToolStripButton1))
+        Dim bin = File.ReadAllBytes(AppHost.Example("Example.bin"))
+        For r = 1 To 2
+            For c = 2 To 3
+                Assert.Equal(CInt(bin(FuelMap + r * 8 + c)), Data(FuelMap + r * 8 + c))
+                Assert.Equal(CStr(bin(FuelMap + r * 8 + c)), Cell(r, c))
+            Next
+        Next
+    End Sub
+
+    <Fact>
     Public Sub IncreaseAndDecreaseStepTheSelectionByTheQuickChangePercent()
         Pick("Fuel Map")
         Dim before = Data(FuelMap + 20)
