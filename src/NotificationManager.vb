@@ -28,11 +28,16 @@ Public Class NotificationManager
         note.Location = New Point(area.Left + (area.Width - note.Width) \ 2, area.Top + (area.Height - note.Height) \ 2)
 
         tmr.Interval = Math.Max(1, iTime)
-        AddHandler tmr.Tick, Sub()
-                                 tmr.Dispose()
-                                 note.Close()
-                             End Sub
+        tmr.Tag = note
+        AddHandler tmr.Tick, AddressOf tmr_Tick
         note.Show()
         tmr.Start()
+    End Sub
+
+    ''' <summary>Ends a notice: the timer whose Tag is the notice's form goes, and the form closes.</summary>
+    Private Shared Sub tmr_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim tmr As Timer = sender
+        tmr.Dispose()
+        CType(tmr.Tag, Form).Close()
     End Sub
 End Class

@@ -14,7 +14,11 @@ Public Class frmComparison
             Me.Text = "Comparison: " & frmMain.FileTitle & " - " & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
             For i As Integer = 0 To Math.Max(iData.Length, iOther.Length) - 1
                 If i >= iData.Length OrElse i >= iOther.Length OrElse iData(i) <> iOther(i) Then
-                    DataGridView1.Rows.Add(Hex(i), If(i < iData.Length, iData(i).ToString("X2"), ""), If(i < iOther.Length, iOther(i).ToString("X2"), ""))
+                    Dim iHex As String = ""
+                    Dim iOtherHex As String = ""
+                    If i < iData.Length Then iHex = iData(i).ToString("X2")
+                    If i < iOther.Length Then iOtherHex = iOther(i).ToString("X2")
+                    DataGridView1.Rows.Add(Hex(i), iHex, iOtherHex)
                 End If
             Next
         Catch ex As Exception

@@ -6,7 +6,7 @@ Public Class frmDataConfig
     ''' <summary>
     ''' One template definition per ListBox1 item, in the same order.
     ''' </summary>
-    Private definitions As New List(Of String)
+    Private definitions(-1) As String
     Private traceColors() As String = {"FF0000", "0000FF", "008000", "FF8C00", "800080", "00CED1", "A52A2A", "FF00FF"}
 
     Private Sub frmDataConfig_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -22,10 +22,10 @@ Public Class frmDataConfig
             TreeView1.ExpandAll()
 
             ' The current template's channels keep their own definitions.
-            definitions.Clear()
+            ReDim definitions(frmDatalogger.channelCount - 1)
             ListBox1.Items.Clear()
             For i = 0 To frmDatalogger.channelCount - 1
-                definitions.Add(frmDatalogger.channelDefinition(i))
+                definitions(i) = frmDatalogger.channelDefinition(i)
                 ListBox1.Items.Add(frmDatalogger.channelName(i) & " {" & frmDatalogger.hardwareName(i) & "}")
             Next
         Catch ex As Exception
@@ -48,18 +48,22 @@ Public Class frmDataConfig
         If TreeView1.SelectedNode Is Nothing OrElse TreeView1.SelectedNode.Tag Is Nothing Then Exit Sub
         Dim vals() As String = Split(TreeView1.SelectedNode.Tag, ";")
         ' A new channel is graphed over 0 to 100 in the next trace colour.
-        definitions.Add(TreeView1.SelectedNode.Tag & ";0;100;True;" & traceColors(definitions.Count Mod traceColors.Length))
+        ReDim Preserve definitions(definitions.Length)
+        definitions(UBound(definitions)) = TreeView1.SelectedNode.Tag & ";0;100;True;" & traceColors(UBound(definitions) Mod traceColors.Length)
         ListBox1.Items.Add(vals(1) & " {" & vals(0) & "}")
     End Sub
 
     Private Sub bRemove_Click(sender As Object, e As EventArgs) Handles bRemove.Click
         If ListBox1.SelectedIndex < 0 Then Exit Sub
-        definitions.RemoveAt(ListBox1.SelectedIndex)
+        For i = ListBox1.SelectedIndex To UBound(definitions) - 1
+            definitions(i) = definitions(i + 1)
+        Next
+        ReDim Preserve definitions(UBound(definitions) - 1)
         ListBox1.Items.RemoveAt(ListBox1.SelectedIndex)
     End Sub
 
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
-        If definitions.Count = 0 Then
+        If definitions.Length = 0 Then
             frmDatalogger.OpenDefinition("Clear", "")
         Else
             frmDatalogger.OpenDefinition("Definition File", String.Join("$", definitions))

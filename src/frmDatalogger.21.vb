@@ -373,7 +373,7 @@ Partial Public Class frmDatalogger
                     fileWriter.WriteLine(CreateHeaderDataString)
                     fileWriter.WriteLine("Session Data")
                     For Each row As DataRow In selTable.Rows
-                        fileWriter.WriteLine(String.Join(vbTab, Array.ConvertAll(row.ItemArray, Function(o) o.ToString)))
+                        fileWriter.WriteLine(String.Join(vbTab, row.ItemArray))
                     Next
                     fileWriter.Close()
                     NotificationManager.Show(Me, SaveFileDialog2.FileName & " saved successfully!", Color.Blue, 800)

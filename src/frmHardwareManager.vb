@@ -24,9 +24,9 @@ Public Class frmHardwareManager
     End Sub
 
     Private Sub frmHardwareManager_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        Dim iLines As New List(Of String)
-        For Each iProfile As HardwareProfile In ListBox1.Items
-            iLines.Add(iProfile.ToLine())
+        Dim iLines(ListBox1.Items.Count - 1) As String
+        For i As Integer = 0 To ListBox1.Items.Count - 1
+            iLines(i) = CType(ListBox1.Items(i), HardwareProfile).ToLine()
         Next
         Try
             File.WriteAllLines(iHardwareFile, iLines)
@@ -60,20 +60,146 @@ End Class
 ''' profile line when its window is shown or it is connected.
 ''' </summary>
 Public Class HardwareProfile
-    <Category("Profile"), DisplayName("Name")> Public Property Name As String
-    <Category("Belrivo Products"), DisplayName("Show Window")> Public Property BelrivoShow As Boolean
-    <Category("Belrivo Products"), DisplayName("Connect")> Public Property BelrivoConnect As Boolean
-    <Category("Belrivo Products"), DisplayName("Port Name"), TypeConverter(GetType(RS232COMPort))> Public Property BelrivoPort As String = ""
-    <Category("Innovate Motorsports"), DisplayName("Show Window")> Public Property InnovateShow As Boolean
-    <Category("Innovate Motorsports"), DisplayName("Connect")> Public Property InnovateConnect As Boolean
-    <Category("Innovate Motorsports"), DisplayName("Port Name"), Description("The MTS port name, as listed in the Innovate panel.")> Public Property InnovatePort As String = ""
-    <Category("RS-232 Data"), DisplayName("Show Window")> Public Property RS232Show As Boolean
-    <Category("RS-232 Data"), DisplayName("Connect")> Public Property RS232Connect As Boolean
-    <Category("RS-232 Data"), DisplayName("Port Name"), TypeConverter(GetType(RS232COMPort))> Public Property RS232Port As String = My.Settings.RS232PortName
-    <Category("RS-232 Data"), DisplayName("Baud Rate")> Public Property RS232Baud As String = My.Settings.RS232PortBaud
-    <Category("RS-232 Data"), DisplayName("Data Bits")> Public Property RS232DataBits As Integer = My.Settings.RS232PortDataBits
-    <Category("RS-232 Data"), DisplayName("Parity")> Public Property RS232Parity As Parity = My.Settings.RS232PortParity
-    <Category("RS-232 Data"), DisplayName("Stop Bits")> Public Property RS232StopBits As StopBits = My.Settings.RS232PortStopBits
+    Private _Name As String
+    Private _BelrivoShow As Boolean
+    Private _BelrivoConnect As Boolean
+    Private _BelrivoPort As String = ""
+    Private _InnovateShow As Boolean
+    Private _InnovateConnect As Boolean
+    Private _InnovatePort As String = ""
+    Private _RS232Show As Boolean
+    Private _RS232Connect As Boolean
+    Private _RS232Port As String = My.Settings.RS232PortName
+    Private _RS232Baud As String = My.Settings.RS232PortBaud
+    Private _RS232DataBits As Integer = My.Settings.RS232PortDataBits
+    Private _RS232Parity As Parity = My.Settings.RS232PortParity
+    Private _RS232StopBits As StopBits = My.Settings.RS232PortStopBits
+
+    <Category("Profile"), DisplayName("Name")> Public Property Name() As String
+        Get
+            Return _Name
+        End Get
+        Set(ByVal value As String)
+            _Name = value
+        End Set
+    End Property
+
+    <Category("Belrivo Products"), DisplayName("Show Window")> Public Property BelrivoShow() As Boolean
+        Get
+            Return _BelrivoShow
+        End Get
+        Set(ByVal value As Boolean)
+            _BelrivoShow = value
+        End Set
+    End Property
+
+    <Category("Belrivo Products"), DisplayName("Connect")> Public Property BelrivoConnect() As Boolean
+        Get
+            Return _BelrivoConnect
+        End Get
+        Set(ByVal value As Boolean)
+            _BelrivoConnect = value
+        End Set
+    End Property
+
+    <Category("Belrivo Products"), DisplayName("Port Name"), TypeConverter(GetType(RS232COMPort))> Public Property BelrivoPort() As String
+        Get
+            Return _BelrivoPort
+        End Get
+        Set(ByVal value As String)
+            _BelrivoPort = value
+        End Set
+    End Property
+
+    <Category("Innovate Motorsports"), DisplayName("Show Window")> Public Property InnovateShow() As Boolean
+        Get
+            Return _InnovateShow
+        End Get
+        Set(ByVal value As Boolean)
+            _InnovateShow = value
+        End Set
+    End Property
+
+    <Category("Innovate Motorsports"), DisplayName("Connect")> Public Property InnovateConnect() As Boolean
+        Get
+            Return _InnovateConnect
+        End Get
+        Set(ByVal value As Boolean)
+            _InnovateConnect = value
+        End Set
+    End Property
+
+    <Category("Innovate Motorsports"), DisplayName("Port Name"), Description("The MTS port name, as listed in the Innovate panel.")> Public Property InnovatePort() As String
+        Get
+            Return _InnovatePort
+        End Get
+        Set(ByVal value As String)
+            _InnovatePort = value
+        End Set
+    End Property
+
+    <Category("RS-232 Data"), DisplayName("Show Window")> Public Property RS232Show() As Boolean
+        Get
+            Return _RS232Show
+        End Get
+        Set(ByVal value As Boolean)
+            _RS232Show = value
+        End Set
+    End Property
+
+    <Category("RS-232 Data"), DisplayName("Connect")> Public Property RS232Connect() As Boolean
+        Get
+            Return _RS232Connect
+        End Get
+        Set(ByVal value As Boolean)
+            _RS232Connect = value
+        End Set
+    End Property
+
+    <Category("RS-232 Data"), DisplayName("Port Name"), TypeConverter(GetType(RS232COMPort))> Public Property RS232Port() As String
+        Get
+            Return _RS232Port
+        End Get
+        Set(ByVal value As String)
+            _RS232Port = value
+        End Set
+    End Property
+
+    <Category("RS-232 Data"), DisplayName("Baud Rate")> Public Property RS232Baud() As String
+        Get
+            Return _RS232Baud
+        End Get
+        Set(ByVal value As String)
+            _RS232Baud = value
+        End Set
+    End Property
+
+    <Category("RS-232 Data"), DisplayName("Data Bits")> Public Property RS232DataBits() As Integer
+        Get
+            Return _RS232DataBits
+        End Get
+        Set(ByVal value As Integer)
+            _RS232DataBits = value
+        End Set
+    End Property
+
+    <Category("RS-232 Data"), DisplayName("Parity")> Public Property RS232Parity() As Parity
+        Get
+            Return _RS232Parity
+        End Get
+        Set(ByVal value As Parity)
+            _RS232Parity = value
+        End Set
+    End Property
+
+    <Category("RS-232 Data"), DisplayName("Stop Bits")> Public Property RS232StopBits() As StopBits
+        Get
+            Return _RS232StopBits
+        End Get
+        Set(ByVal value As StopBits)
+            _RS232StopBits = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' Reads a profile line the way Select Connection does: device groups start every fourth field.

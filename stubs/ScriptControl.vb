@@ -24,12 +24,10 @@ Namespace MSScriptControl
         Public Property Line As Integer
         Public Property Column As Integer
         Public Property Text As String = ""
-        Public Property HelpFile As String = ""
-        Public Property HelpContext As Integer
 
         Public Sub Clear()
-            Number = 0 : Line = 0 : Column = 0 : HelpContext = 0
-            Source = "" : Description = "" : Text = "" : HelpFile = ""
+            Number = 0 : Line = 0 : Column = 0
+            Source = "" : Description = "" : Text = ""
         End Sub
     End Class
 
