@@ -154,6 +154,9 @@ Public Class frmDataGauges
                 End If
                 RichTextBox1 = Controls.Find("RichTextBox" & x + 1, True)(0)
                 RichTextBox1.SuspendLayout()
+                ' Mono's RichTextBox throws on SelectionFont after its Text is replaced unless the
+                ' caret is at the start first.
+                RichTextBox1.Select(0, 0)
 
                 If val3 <> "" Then
                     If val4 <> " " Then
@@ -234,6 +237,7 @@ Public Class frmDataGauges
         item = TryCast(sender, ToolStripMenuItem)
         ' With CheckOnClick, Checked already holds the new state when Click fires. Tag holds the
         ' channel index.
+        frmDatalogger.currentRow = sender.tag
         If item.Checked = True Then
             frmDatalogger.channelGraph(item.Tag) = "True"
             frmDatalogger.UpdateDefinition("Plot")
@@ -243,7 +247,6 @@ Public Class frmDataGauges
         End If
         ' Rebuilds the whole menu, including this item, so every item is replaced.
         initialize_Gauges()
-        frmDatalogger.currentRow = sender.tag
         frmAppOptions.PropertyGrid1.SelectedObject = New Tuner_Express.pChannel
     End Sub
 

@@ -298,8 +298,13 @@ Partial Public Class frmDatalogger
                             If checkAll Then     ' grab time value and scroll chart to that location
                                 timeValue = CDate(r(0))
                                 ' The cursor lands 5 seconds before the matched row's time, not on
-                                ' the row itself.
-                                timeValue = timeValue.AddSeconds(-5)
+                                ' the row itself, or at the start of the log for a row in its first
+                                ' 5 seconds.
+                                If timeValue < Date.MinValue.AddSeconds(5) Then
+                                    timeValue = CDate(dTable.Rows(0)(0))
+                                Else
+                                    timeValue = timeValue.AddSeconds(-5)
+                                End If
                             End If
                         Next ii
 

@@ -119,7 +119,7 @@ Partial Public Class frmDatalogger
     ''' Clicks a ToolStrip1 button as a user's click does: ItemClicked runs with Checked as it was,
     ''' then CheckOnClick toggles it. Under Mono, PerformClick raises only the button's own Click.
     ''' </summary>
-    Private Sub PerformToolClick(ByVal iButton As ToolStripButton)
+    Friend Sub PerformToolClick(ByVal iButton As ToolStripButton)
         If Not (iButton.Enabled And iButton.Available) Then Exit Sub
         ToolStrip1_ItemClicked(ToolStrip1, New ToolStripItemClickedEventArgs(iButton))
         If iButton.CheckOnClick Then iButton.Checked = Not iButton.Checked
@@ -265,68 +265,14 @@ Partial Public Class frmDatalogger
     End Sub
 
     ''' <summary>
-    ''' Charts the newest recorded row and, while an overlay is shown, adds it to the overlay
-    ''' statistics the same way createChartData counts a logged point.
+    ''' Charts the newest recorded row and, while an overlay is shown, recounts its statistics
+    ''' over the recorded rows with createChartData and shows them.
     ''' </summary>
     Private Sub liveChartData()
         AddChartData()
         If DataLoaded = False Or currentChart < 0 Or dTable.Rows.Count = 0 Then Exit Sub
-        Try
-            Dim dataArray() As Object = dTable.Rows(dTable.Rows.Count - 1).ItemArray
-            Dim cVal() As String = Split(dataArray(colLocation + 1).ToString, "$")
-            Dim rVal() As String = Split(dataArray(rowLocation + 1).ToString, "$")
-            Dim tVal() As String = Split(dataArray(dataLocation + 1).ToString, "$")
-            Dim iColIdx, iRowIdx, iDig, pointCount As Integer
-            Dim xValue, dVal, ySquare As Double
-
-            If IsNumeric(minOverlay) And IsNumeric(maxOverlay) Then
-                If Not IsNumeric(tVal(0)) OrElse CDbl(tVal(0)) > CDbl(maxOverlay) OrElse CDbl(tVal(0)) < CDbl(minOverlay) Then Exit Sub
-            End If
-            If colarray(3) = "Increment" Then
-                iColIdx = CInt(cVal(0))
-            Else
-                iColIdx = 0
-                For iDig = 0 To UBound(avgArray, 1)
-                    If colValues(iDig) >= CDbl(cVal(0)) Then Exit For
-                    iColIdx = iColIdx + 1
-                Next
-            End If
-            If rowarray(3) = "Increment" Then
-                iRowIdx = CInt(rVal(0))
-            Else
-                iRowIdx = 0
-                For iDig = 0 To UBound(avgArray, 2)
-                    If rowValues(iDig) >= CDbl(rVal(0)) Then Exit For
-                    iRowIdx = iRowIdx + 1
-                Next
-            End If
-            If iColIdx > UBound(avgArray, 1) Or iRowIdx > UBound(avgArray, 2) Then
-                iColIdx = UBound(avgArray, 1)
-                iRowIdx = UBound(avgArray, 2)
-            End If
-
-            countArray(iColIdx, iRowIdx) = CStr(CInt(countArray(iColIdx, iRowIdx)) + 1)
-            If InStr(tVal(0), ".") = 0 Then iDig = 0 Else iDig = Len(tVal(0)) - InStr(tVal(0), ".")
-            dVal = avgArray(iColIdx, iRowIdx)
-            pointCount = countArray(iColIdx, iRowIdx)
-            If tVal(0) = "" Or Not IsNumeric(tVal(0)) Then xValue = 1 Else xValue = tVal(0)
-            ySquare = squareArray(iColIdx, iRowIdx)
-            dVal = ((dVal * (pointCount - 1) + xValue) / pointCount)
-            avgArray(iColIdx, iRowIdx) = FormatNumber(dVal, iDig)
-            squareArray(iColIdx, iRowIdx) = ySquare + ((xValue - dVal) ^ 2)
-            If pointCount < 2 Then
-                stdevArray(iColIdx, iRowIdx) = FormatNumber(Math.Sqrt(ySquare / pointCount), iDig)
-            Else
-                stdevArray(iColIdx, iRowIdx) = FormatNumber(Math.Sqrt(ySquare / (pointCount - 1)), iDig)
-            End If
-            If maxArray(iColIdx, iRowIdx) = Nothing OrElse xValue > CDbl(maxArray(iColIdx, iRowIdx)) Then maxArray(iColIdx, iRowIdx) = tVal(0)
-            If minArray(iColIdx, iRowIdx) = Nothing OrElse xValue < CDbl(minArray(iColIdx, iRowIdx)) Then minArray(iColIdx, iRowIdx) = tVal(0)
-            If Not TargetTable = "{none}" Then
-                calcArray(iColIdx, iRowIdx) = FormatNumber(existingArray(iColIdx, iRowIdx) * (avgArray(iColIdx, iRowIdx) / targetArray(iColIdx, iRowIdx)), iDig)
-            End If
-            updateChartData()
-        Catch ex As Exception
-        End Try
+        createChartData("")
+        updateChartData()
     End Sub
 #End Region
 

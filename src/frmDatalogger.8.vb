@@ -236,7 +236,7 @@ Partial Public Class frmDatalogger
                             iColIdx = CInt(cVal(0))
                         Else
                             iColIdx = 0
-                            For iDig = 0 To avgTable.Columns.Count - 1
+                            For iDig = 0 To iColNum
                                 'Note - Original code here was ">" changed to ">="
                                 If colValues(iDig) >= CDbl(cVal(0)) Then Exit For
                                 iColIdx = iColIdx + 1
@@ -247,7 +247,7 @@ Partial Public Class frmDatalogger
                             iRowIdx = CInt(rVal(0))
                         Else
                             iRowIdx = 0
-                            For iDig = 0 To avgTable.Rows.Count - 1
+                            For iDig = 0 To iRowNum
                                 'Note - Original code here was ">" changed to ">="
                                 If rowValues(iDig) >= CDbl(rVal(0)) Then Exit For
                                 iRowIdx = iRowIdx + 1

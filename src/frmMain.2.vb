@@ -116,9 +116,9 @@ Partial Public Class frmMain
 
         Select Case tempString
             Case "frmDatalogger.Scan"
-                frmDatalogger.ConnectToolStripButton.PerformClick()
+                frmDatalogger.PerformToolClick(frmDatalogger.ConnectToolStripButton)
             Case "frmDatalogger.Record"
-                frmDatalogger.RecordToolStripButton.PerformClick()
+                frmDatalogger.PerformToolClick(frmDatalogger.RecordToolStripButton)
             Case Else
 
         End Select
@@ -162,14 +162,14 @@ Partial Public Class frmMain
                     End If
                 End If
 
-            Case "Close File"
+            Case "Close Trending File"
                 '----------------------
                 'Close Data File
                 '----------------------
                 If CStr(frmDatalogger.SaveToolStripButton.Tag) = "edited" Then
                     answer = MessageBox.Show("Trending Data has been modified, would you like to save the file?", "Save Edits", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                     If answer = Windows.Forms.DialogResult.Yes Then
-                        frmDatalogger.SaveToolStripButton.PerformClick()
+                        frmDatalogger.PerformToolClick(frmDatalogger.SaveToolStripButton)
                     Else
                         frmDatalogger.SaveToolStripButton.Tag = ""
                     End If

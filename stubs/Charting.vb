@@ -353,6 +353,11 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             MyBase.New(Function() owner.Chart)
         End Sub
 
+        Protected Overrides Sub InsertItem(index As Integer, point As DataPoint)
+            MyBase.InsertItem(index, point)
+            point.Points = Me
+        End Sub
+
         Public Function AddXY(xValue As Double, yValue As Double) As Integer
             Add(New DataPoint With {.XValue = xValue, .YValues = {yValue}})
             Return Count - 1
@@ -423,9 +428,22 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         ''' <summary>Added with AddY: plotted at its index rather than at XValue.</summary>
         Friend Indexed As Boolean
 
+        ''' <summary>The collection it was added to, whose chart a change of IsEmpty repaints.</summary>
+        Friend Points As DataPointCollection
+        Private _isEmpty As Boolean
+
         Public Property XValue As Double
         Public Property YValues As Double() = {0.0}
         Public Property IsEmpty As Boolean
+            Get
+                Return _isEmpty
+            End Get
+            Set(value As Boolean)
+                If value = _isEmpty Then Return
+                _isEmpty = value
+                Points?.Invalidate()
+            End Set
+        End Property
 
         ''' <summary>"X", "Y" (the first Y), or "Y1", "Y2" ... for the Y values in turn.</summary>
         Public Function GetValueByName(valueName As String) As Double

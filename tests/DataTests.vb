@@ -83,6 +83,11 @@ Public Class DataTests
         m.Invoke(target, New Object() {New MouseEventArgs(button, 1, x, y, 0)})
     End Sub
 
+    ''' <summary>A key press on the main window as the message loop hands it over (WM_KEYDOWN; on the UI thread).</summary>
+    Private Shared Sub Key(key As Keys)
+        AppHost.Main.PreProcessMessage(Message.Create(AppHost.Main.Handle, &H100, New IntPtr(key), IntPtr.Zero))
+    End Sub
+
     ''' <summary>A left double-click as Mono delivers it (Control.HandleClick with two clicks).</summary>
     Private Shared Sub DoubleClickAt(target As Control, x As Integer, y As Integer)
         Dim m = GetType(Control).GetMethod("HandleClick", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, New Type() {GetType(Integer), GetType(MouseEventArgs)}, Nothing)
@@ -199,6 +204,21 @@ Public Class DataTests
     End Sub
 
     <Fact>
+    Public Sub ShortcutsF2ScanAndF1Record()
+        OpenModule()
+        ConnectInnovate()
+        UI(Sub() DL.openTDTFile(TempCopy("Example.tdt")))
+        UI(Sub() Key(Keys.F2))
+        Assert.Equal("Live-Data...", UI(Function() DL.StatusLabel.Text))
+        UI(Sub() Key(Keys.F1))
+        Assert.Equal("Recording...", UI(Function() DL.StatusLabel.Text))
+        WaitFor(Function() Field(Of DataTable)("dTable").Rows.Count >= 3, "no rows recorded")
+        ' F2 again stops the recording (its Auto Save is refused unregistered) and the scan.
+        Assert.Equal("Please Register software to enable saving of data.", Answer(Sub() Key(Keys.F2)))
+        Assert.Equal("Stand-By...", UI(Function() DL.StatusLabel.Text))
+    End Sub
+
+    <Fact>
     Public Sub EditTemplatePicksChannelsAndMarksTheTemplateEdited()
         OpenModule()
         ConnectInnovate()
@@ -281,6 +301,26 @@ Public Class DataTests
     End Sub
 
     <Fact>
+    Public Sub MainDataMenuCloseTrendingFileOffersToSaveThenCloses()
+        OpenLog()
+        ' A channel edit; the item is enabled (the program does it only when Open Trending Data is given a missing file).
+        UI(Sub()
+               DL.currentRow = 0
+               Dim channel As New pChannel()
+               channel.MinVal = 0.6
+               AppHost.Main.DataCloseToolStripMenuItem.Enabled = True
+           End Sub)
+        ' Yes saves through the Data module's Save, which an unregistered copy refuses.
+        AppHost.LastMessage = ""
+        AppHost.Modal(Sub() Pick(AppHost.Main.DataToolStripMenuItem, "Close Trending File"), Sub(d) If AppHost.LastMessage.StartsWith("Trending Data has been modified") Then Press(d, "Yes") Else d.Close())
+        Assert.Equal("Please Register software to enable saving of data.", AppHost.LastMessage)
+        Assert.Equal("Startup", UI(Function() DL.frmDataloggerViewType))
+        Assert.Equal("Data Analysis: {none}", UI(Function() Frm.frmNavigation.TreeView1.Nodes("NodeFiles").Nodes("NodeDataAnalysis").Text))
+        ' The refused save leaves the closed module marked edited (as its own Close does); not for the next test.
+        UI(Sub() DL.SaveToolStripButton.Tag = "")
+    End Sub
+
+    <Fact>
     Public Sub LoadMathChannelsFromVBScriptAndJavaScript()
         OpenModule()
         For Each name In {"Example.vmc", "Example.jmc"}
@@ -311,6 +351,47 @@ Public Class DataTests
            End Sub)
         Assert.False(UI(Function() DL.Chart1.Series("S0").Enabled))
         Assert.Equal("LM-2 Lambda", UI(Function() (New pChannel()).SourceChannel))
+    End Sub
+
+    <Fact>
+    Public Sub GaugesShowEachCursorReadingWithFontsAndWarningColour()
+        OpenLog()
+        ' Aux 1 (1.2 V at row 5, 4.1 V at row 20) warns above 3 V.
+        UI(Sub()
+               Frm.frmDataGauges.Show(AppHost.Main.DockPanel1)
+               DL.currentRow = 1
+               Dim channel As New pChannel()
+               channel.GaugeWarnHigh = 3
+           End Sub)
+        Dim boxes = UI(Function() {Frm.frmDataGauges.RichTextBox1, Frm.frmDataGauges.RichTextBox2})
+        For Each row In {5, 20}
+            UI(Sub() Mouse(DL.Chart1, "OnMouseMove", MouseButtons.None, Pixel(DL.Chart1.ChartAreas(0).AxisX, RowTime(row)), 50))
+            Assert.Equal(UI(Function() {0, 1}.Select(Function(c) " " & vbLf & CStr(DL.DataGridViewLiveData(2, c).Value)).ToArray()), UI(Function() boxes.Select(Function(b) b.Text).ToArray()))
+            ' Aux 1's warning colour is blue (0000FF) in the log.
+            Dim back = If(row = 20, Color.Blue, Global.Tuner_Express.My.MySettings.Default.DataGaugeBackColor)
+            Assert.Equal(back.ToArgb(), UI(Function() boxes(1).BackColor.ToArgb()))
+        Next
+        ' The value in the gauge font (10 pt), its unit in the second font (8 pt).
+        For Each box In boxes
+            Assert.Equal({10.0F, 8.0F}, UI(Function() {2, box.TextLength - 1}.Select(Function(i)
+                                                                                      box.Select(i, 1)
+                                                                                      Return box.SelectionFont.Size
+                                                                                  End Function).ToArray()))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub GaugeChannelMenuHidesAndShowsThatChannelsTrace()
+        OpenLog()
+        UI(Sub() Frm.frmDataGauges.Show(AppHost.Main.DockPanel1))
+        UI(Sub() Pick(Frm.frmDataGauges.AddChannelToolStripMenuItem, "LM-2 Aux 1"))
+        Assert.False(UI(Function() DL.Chart1.Series("S1").Enabled))
+        Assert.True(UI(Function() DL.Chart1.Series("S0").Enabled))
+        UI(Sub() Pick(Frm.frmDataGauges.AddChannelToolStripMenuItem, "LM-2 Lambda"))
+        Assert.False(UI(Function() DL.Chart1.Series("S0").Enabled))
+        UI(Sub() Pick(Frm.frmDataGauges.AddChannelToolStripMenuItem, "LM-2 Aux 1"))
+        Assert.True(UI(Function() DL.Chart1.Series("S1").Enabled))
+        Assert.Equal("LM-2 Aux 1", UI(Function() Frm.frmDataGauges.GroupBox1.Text))
     End Sub
 
     <Fact>
@@ -367,20 +448,47 @@ Public Class DataTests
         AppHost.OpenExample()
         OpenLog()
         Dim odt = TempCopy("Example.odt")
+        ' The template is loaded with the Overlay tab shown, so picking the overlay is its first display.
         UI(Sub()
-               DL.openODTFile(odt)
                Click(DL.TabOverlay)
+               DL.openODTFile(odt)
                DL.TreeView1.SelectedNode = DL.TreeView1.Nodes(1)
                DL.OverlayToolStripComboBox.SelectedIndex = 1
            End Sub)
         Assert.Equal("LM-2 Lambda  {Innovate}       Filtered: 0.5-1.5", UI(Function() DL.DataLabel.Text))
-        ' Point Count: every sample (lambda 0.7..1.3) is counted once, in the Aux 1 column.
+        ' Point Count: every sample (lambda 0.7..1.3) is counted once, in the Aux 1 column (5 up to 0.5 V).
+        Assert.Equal("5", UI(Function() CStr(DL.AvgDataGridView(0, 0).Value)))
         Dim counts = UI(Function() Enumerable.Range(0, DL.AvgDataGridView.ColumnCount).Sum(Function(c) CInt(Val(DL.AvgDataGridView(c, 0).Value))))
         Assert.Equal(UI(Function() Field(Of DataTable)("dTable").Rows.Count), counts)
         Assert.Equal(8, UI(Function() DL.AvgDataGridView.ColumnCount))
         ' Average of the first column (Aux 1 up to 0.5 V): 1.037, 1.074, 0.968, 0.931, 0.895.
         UI(Sub() DL.OverlayToolStripComboBox.SelectedIndex = 0)
         Assert.Equal(0.981, UI(Function() CDbl(DL.AvgDataGridView(0, 0).Value)), 3)
+    End Sub
+
+    <Fact>
+    Public Sub RecordingAgainCountsEveryRecordedRowIntoTheOverlay()
+        AppHost.OpenExample()
+        OpenModule()
+        ConnectInnovate()
+        UI(Sub()
+               DL.openTDTFile(TempCopy("Example.tdt"))
+               Click(DL.TabOverlay)
+               DL.openODTFile(TempCopy("Example.odt"))
+               DL.TreeView1.SelectedNode = DL.TreeView1.Nodes(1)
+               Click(DL.ConnectToolStripButton)
+               Click(DL.RecordToolStripButton)
+           End Sub)
+        ' Record, Stop (Auto Save refused unregistered), Record again: the overlay counts the rows of both.
+        WaitFor(Function() Field(Of DataTable)("dTable").Rows.Count >= 5, "no rows recorded")
+        Answer(Sub() Click(DL.StopToolStripButton))
+        UI(Sub() Click(DL.RecordToolStripButton))
+        WaitFor(Function() Field(Of DataTable)("dTable").Rows.Count >= 10, "no rows recorded")
+        Answer(Sub() Click(DL.StopToolStripButton))
+        Dim inFilter = UI(Function() Field(Of DataTable)("dTable").Rows.Cast(Of DataRow).Count(Function(r) Val(r(1)) >= 0.5 AndAlso Val(r(1)) <= 1.5))
+        Dim counts = UI(Function() Field(Of DataTable)("countTable").Rows.Cast(Of DataRow).Sum(Function(r) r.ItemArray.Sum(Function(v) Val(v.ToString))))
+        UI(Sub() Click(DL.ConnectToolStripButton))
+        Assert.Equal(inFilter, counts)
     End Sub
 
     <Fact>
@@ -474,8 +582,15 @@ Public Class DataTests
                           End If
                       End Sub)
         Assert.Contains("Lean;;LM-2 Lambda;is greater than >;1.2;", File.ReadAllLines(UI(Function() Frm.frmDataloggerSearch.iHardwareFile)))
-        ' Select Filter hides every sample with lambda 1.2 or less.
-        UI(Sub() Pick(DL.SearchToolStripMenuItem, "Lean"))
+        ' Select Filter hides every sample with lambda 1.2 or less, and Chart1 repaints.
+        Dim repaints = 0
+        Dim repainted As InvalidateEventHandler = Sub(s, e) repaints += 1
+        UI(Sub()
+               AddHandler DL.Chart1.Invalidated, repainted
+               Pick(DL.SearchToolStripMenuItem, "Lean")
+               RemoveHandler DL.Chart1.Invalidated, repainted
+           End Sub)
+        Assert.True(repaints > 0)
         Dim lean = UI(Function() Field(Of DataTable)("dTable").Rows.Cast(Of DataRow).Count(Function(r) CDbl(Split(r(1), "$")(0)) > 1.2))
         Assert.Equal(UI(Function() DL.Chart1.Series("S0").Points.Count) - lean, UI(Function() EmptyPoints()))
         Assert.Contains("{Filtered: Lean}", UI(Function() DL.Chart1.ChartAreas(0).AxisX.Title))
@@ -494,6 +609,14 @@ Public Class DataTests
         UI(Sub() Click(DL.RemoveFilterToolStripMenuItem))
         Assert.Equal(0, UI(Function() EmptyPoints()))
         Assert.Equal("Time (mm:ss)", UI(Function() DL.Chart1.ChartAreas(0).AxisX.Title))
+        ' In the log as recorded, row 18 is at 1.9 s: Go to Previous goes to the log's start.
+        OpenLog()
+        UI(Sub()
+               Pick(DL.SearchToolStripMenuItem, "Lean")
+               DL.Chart1.ChartAreas(0).CursorX.Position = RowTime(30)
+               Click(DL.GoToPreviousToolStripMenuItem)
+           End Sub)
+        Assert.Equal(UI(Function() RowTime(0)), UI(Function() DL.Chart1.ChartAreas(0).CursorX.Position), 8)
     End Sub
 
     <Fact>
