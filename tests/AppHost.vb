@@ -253,16 +253,12 @@ Public Class AfterEachTestAttribute
     Public Overrides Sub After(methodUnderTest As MethodInfo)
         If AppHost.Main Is Nothing Then Return
         Dim open = Function() System.Windows.Forms.Application.OpenForms.Cast(Of Form).Any(Function(f) f.Visible AndAlso f.Modal)
-        Dim limit = Date.Now.AddSeconds(20)
-        While Not UI(Function() open() OrElse TableLoaded()) AndAlso Date.Now < limit
-            Thread.Sleep(50)
-        End While
+        WaitFor(Function() open() OrElse TableLoaded(), "The table load did not finish.")
         Dim shown = ""
         For i = 1 To 10
             If Not UI(open) Then Exit For
             shown &= UI(Function() CloseDialogs())
         Next
         If shown <> "" Then Throw New Exception("Left open: " & shown)
-        If Not UI(Function() TableLoaded()) Then Throw New TimeoutException("The table load did not finish.")
     End Sub
 End Class
