@@ -44,6 +44,9 @@ Public Module AppHost
     Private Sub FirstIdle(sender As Object, e As EventArgs)
         RemoveHandler System.Windows.Forms.Application.Idle, AddressOf FirstIdle
         Main = Tuner_Express.My.MyProject.Forms.frmMain
+        ' The pointer rests in the screen's corner: where a window shows under it, X reports a
+        ' mouse move there, and a chart's cursor would follow it.
+        Cursor.Position = Point.Empty
         started.Set()
     End Sub
 
