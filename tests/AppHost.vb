@@ -14,6 +14,8 @@ Public Module AppHost
     Private startError As Exception
     Public Main As frmMain
     Public LastMessage As String = ""
+    ''' <summary>The first exception on the UI thread that nothing caught, since the last test ended.</summary>
+    Public UIException As Exception
 
     Public Sub Start()
         SyncLock started
@@ -32,8 +34,11 @@ Public Module AppHost
         Try
             Dim app As New Tuner_Express.My.MyApplication()
             AddHandler System.Windows.Forms.Application.Idle, AddressOf FirstIdle
-            ' As the Continue of the framework's exception dialog: the message loop goes on.
-            AddHandler System.Windows.Forms.Application.ThreadException, Sub(s, e) Console.Error.WriteLine("UI thread exception: " & e.Exception.ToString())
+            ' The real program ends here (Mono); the loop goes on and the after-test check fails the test.
+            AddHandler System.Windows.Forms.Application.ThreadException, Sub(s, e)
+                                                                             Console.Error.WriteLine("UI thread exception: " & e.Exception.ToString())
+                                                                             If UIException Is Nothing Then UIException = e.Exception
+                                                                         End Sub
             app.Run(New String() {})
         Catch ex As Exception
             startError = ex
@@ -247,7 +252,7 @@ End Module
 ''' <summary>
 ''' After each test: lets the Table module finish the table load that the test started, so that
 ''' none runs into the next test; a dialog or message box still open fails the test with its text
-''' and is closed.
+''' and is closed; an exception on the UI thread that nothing caught fails it with its message.
 ''' </summary>
 <AttributeUsage(AttributeTargets.Assembly)>
 Public Class AfterEachTestAttribute
@@ -262,6 +267,8 @@ Public Class AfterEachTestAttribute
             If Not UI(open) Then Exit For
             shown &= UI(Function() CloseDialogs())
         Next
+        Dim uncaught = Interlocked.Exchange(AppHost.UIException, Nothing)
+        If uncaught IsNot Nothing Then Throw New Exception("UI thread exception: " & uncaught.Message, uncaught)
         If shown <> "" Then Throw New Exception("Left open: " & shown)
     End Sub
 End Class
