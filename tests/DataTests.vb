@@ -467,6 +467,38 @@ Public Class DataTests
     End Sub
 
     <Fact>
+    Public Sub OverlayStatisticsShowWhetherTheLogOrTheTemplateComesFirst()
+        ' Mono's grid threw while painting the overlay's detail grid once it was unbound, and the
+        ' program ended (the after-test check fails on it).
+        AppHost.OpenExample()
+        Dim odt = TempCopy("Example.odt")
+        File.WriteAllText(odt, File.ReadAllText(odt).Replace("{none}", "Lambda Target"))
+        Dim repaint = Sub()
+                          DL.Invalidate(True)
+                          System.Windows.Forms.Application.DoEvents()
+                      End Sub
+        ' A log, the Overlay view, then Load Template.
+        OpenLog()
+        UI(Sub() Click(DL.TabOverlay))
+        WithFile(Sub() Pick(DL.ChartToolStripDropDownButton, "Load Template"), odt)
+        UI(repaint)
+        Assert.Null(UI(Function() AppHost.UIException))
+        ' The Overlay view, Load Template, the overlay picked, then a log.
+        OpenModule()
+        UI(Sub() Click(DL.TabOverlay))
+        WithFile(Sub() Pick(DL.ChartToolStripDropDownButton, "Load Template"), odt)
+        ' Where no log has named the overlay's channels yet, the program says so (box closed).
+        Answer(Sub() DL.TreeView1.SelectedNode = DL.TreeView1.Nodes(1))
+        UI(Sub()
+               repaint()
+               DL.openTSVfile(TempCopy("Example.tsv"))
+               repaint()
+           End Sub)
+        ' The statistics show: the average of the first column (Aux 1 up to 0.5 V).
+        Assert.Equal(0.981, UI(Function() CDbl(DL.AvgDataGridView(0, 0).Value)), 3)
+    End Sub
+
+    <Fact>
     Public Sub RecordingAgainCountsEveryRecordedRowIntoTheOverlay()
         AppHost.OpenExample()
         OpenModule()
