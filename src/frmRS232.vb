@@ -39,9 +39,9 @@ Public Class frmRS232
     Private frmHeight As Integer
 
     Public Sub frmRS232_ClearForm()
-        ' PerformClick runs the same disconnect path as the toolbar button before the grid and log
-        ' are reset.
-        If ConnectToolStripButton.Checked Then ConnectToolStripButton.PerformClick()
+        ' PerformToolClick runs the same disconnect path as the toolbar button before the grid and
+        ' log are reset.
+        If ConnectToolStripButton.Checked Then PerformToolClick(ConnectToolStripButton)
 
         DataGridView1.Rows.Clear()
         RichTextBox1.Text = "Device Messages:"

@@ -130,6 +130,27 @@ Public Class HardwareTests
     End Sub
 
     <Fact>
+    Public Sub RS232Link_CloseFileDisconnectsThePort()
+        ' A handler that links one channel to the RS-232 panel; RS232_Tx has nothing to send.
+        Dim bin = TempCopy("Example.bin")
+        Dim vdh = Path.Combine(Path.GetDirectoryName(bin), "Example.vdh")
+        File.WriteAllText(vdh, File.ReadAllText(vdh).Replace("    Identify_File = 1", "    Call File.addRS232Channel(""Lambda"")" & vbLf & "    Identify_File = 1") &
+                          vbLf & "Function RS232_Tx()" & vbLf & "    RS232_Tx = ""False""" & vbLf & "End Function" & vbLf)
+        AppHost.OpenExample(bin)
+        UI(Sub()
+               Global.Tuner_Express.My.Settings.RS232PortName = "/dev/ttyS0"
+               Main.ECUDataToolStripMenuItem.PerformClick()
+               Click(Frm.frmRS232.ConnectToolStripButton)
+           End Sub)
+        Assert.True(UI(Function() Frm.frmRS232.RS232Port1.IsOpen AndAlso Frm.frmRS232.ConnectToolStripButton.Checked))
+        ' File › Close File asks "Quit Logging?": Yes.
+        AppHost.Modal(Sub() Click(Main.CloseFileToolStripMenuItem), Sub(d) Press(d, "Yes"))
+        Assert.StartsWith("Currently logging RS-232 data", AppHost.LastMessage)
+        Assert.False(UI(Function() Frm.frmRS232.RS232Port1.IsOpen OrElse Frm.frmRS232.Timer1.Enabled OrElse Frm.frmRS232.ConnectToolStripButton.Checked))
+        Assert.Equal("Not Connected", UI(Function() Frm.frmRS232.StatusLabel.Text))
+    End Sub
+
+    <Fact>
     Public Sub InnovateSettings_ShowsThePanelsPortSettingsAlone()
         UI(Sub() Main.InnovateMotorsportsToolStripMenuItem.PerformClick())
         Assert.IsType(Of pInnovate)(SettingsPage(Sub() Frm.frmInnovate.SettingsToolStripButton.PerformClick()))
