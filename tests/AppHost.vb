@@ -35,7 +35,9 @@ Public Module AppHost
             Dim app As New Tuner_Express.My.MyApplication()
             AddHandler System.Windows.Forms.Application.Idle, AddressOf FirstIdle
             ' The real program ends here (Mono); the loop goes on and the after-test check fails the test.
+            ' The runner's exit aborts this thread, which is no fault of the program.
             AddHandler System.Windows.Forms.Application.ThreadException, Sub(s, e)
+                                                                             If TypeOf e.Exception Is ThreadAbortException Then Return
                                                                              Console.Error.WriteLine("UI thread exception: " & e.Exception.ToString())
                                                                              If UIException Is Nothing Then UIException = e.Exception
                                                                          End Sub
