@@ -89,10 +89,10 @@ Public Class LoggerClass
                                         cnt = x
                                         vals(2) = x
                                         frmDatalogger.channelNumb(iChannel) = vals(2)
-                                        ' The rebuilt definition has only the first seven fields.
-                                        ' Gauge fields and the padding added above are not kept in
+                                        ' The rebuilt definition keeps the fields as given, with the
+                                        ' new number. The padding added above is not kept in
                                         ' channelDefinition or in the template line.
-                                        iDefinition = vals(0) & ";" & vals(1) & ";" & vals(2) & ";" & vals(3) & ";" & vals(4) & ";" & vals(5) & ";" & vals(6)
+                                        iDefinition = Join(vals, ";")
                                         frmDatalogger.channelDefinition(iChannel) = iDefinition
 
                                         rowCell0.Value = vals(1)
@@ -136,11 +136,12 @@ Public Class LoggerClass
                                             cnt = x
                                             vals(2) = x
                                             frmDatalogger.channelNumb(iChannel) = vals(2)
-                                            iDefinition = vals(0) & ";" & vals(1) & ";" & vals(2) & ";" & vals(3) & ";" & vals(4) & ";" & vals(5) & ";" & vals(6)
+                                            iDefinition = Join(vals, ";")
                                             frmDatalogger.channelDefinition(iChannel) = iDefinition
 
                                             rowCell0.Value = vals(1)
                                             rowCell0.ToolTipText = ""
+                                            rowCell0.Tag = ""
 
                                             If MessageBox.Show(vals(1) & " Address has changed and a new position has been found, would you like to save this to the Trending Template?", "Trending", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                                                 Try
