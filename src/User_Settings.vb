@@ -296,7 +296,7 @@ Public Class GeneralSettings
  DescriptionAttribute("Shows the date this ROM was last saved.")> _
  Public Property StartupPosition() As String
   Get
-   Return frmMain.StartPosition
+   Return frmMain.StartPosition.ToString()
   End Get
   Set(ByVal value As String)
   End Set
