@@ -136,8 +136,8 @@ Partial Public Class frmBelrivo
             ' A cancelled dialog or empty file name skips the save and writes nothing.
             If dlg.ShowDialog() = Windows.Forms.DialogResult.OK And dlg.FileName.Length > 0 Then
                 RichTextBox1.SaveFile(dlg.FileName, Windows.Forms.RichTextBoxStreamType.RichText)
+                Post_Message("Monitor Saved Successfully!", "None")
             End If
-            Post_Message("Monitor Saved Successfully!", "None")
         Catch ex As Exception
             Post_Message("Error: Monitor Not Saved!", "Red")
         End Try
