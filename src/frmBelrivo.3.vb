@@ -51,10 +51,17 @@ Partial Public Class frmBelrivo
                             ' which is still limited by ReadTimeout.
                             Thread.Sleep(30)
                             Dim iResponse(2) As Byte
-                            ' Read may return fewer than three bytes. Unfilled slots stay 0 and
-                            ' still become characters, so sResponse is always three characters
-                            ' long.
-                            SerialPort1.Read(iResponse, 0, 3)
+                            ' Read may return fewer than three bytes, so reading continues until
+                            ' all three arrive. A reply cut short keeps only the bytes received,
+                            ' which leads to the length error below.
+                            Dim iRead As Integer = 0
+                            Try
+                                Do While iRead < 3
+                                    iRead = iRead + SerialPort1.Read(iResponse, iRead, 3 - iRead)
+                                Loop
+                            Catch ex As TimeoutException When iRead > 0
+                            End Try
+                            ReDim Preserve iResponse(iRead - 1)
 
                             Dim sResponse As String = ""
                             For Each iByte As Byte In iResponse
@@ -146,16 +153,23 @@ Partial Public Class frmBelrivo
                                 ' number.
                                 Thread.Sleep(30)
                                 Dim iResponse2(7) As Byte
-                                SerialPort1.Read(iResponse2, 0, 8)
+                                Dim iRead2 As Integer = 0
+                                Try
+                                    Do While iRead2 < 8
+                                        iRead2 = iRead2 + SerialPort1.Read(iResponse2, iRead2, 8 - iRead2)
+                                    Loop
+                                Catch ex As TimeoutException When iRead2 > 0
+                                End Try
+                                ReDim Preserve iResponse2(iRead2 - 1)
 
                                 If My.Settings.BelrivoDetail Then Post_Message(iResponse2.Length & " bytes received through " & SerialPort1.PortName, "Blue")
 
                                 Dim iCount As Integer = 0
                                 Dim sResponse2 As String = ""
                                 For Each iByte As Byte In iResponse2
-                                    ' Hex does not pad, so 0x05 adds "5", not "05". An "x" follows
-                                    ' the first byte only: bytes 01 23 start as "1x23".
-                                    sResponse2 = sResponse2 & Hex(iByte)
+                                    ' Each byte adds two hex digits, so 0x05 adds "05". An "x" follows
+                                    ' the first byte only: bytes 01 23 start as "01x23".
+                                    sResponse2 = sResponse2 & Hex(iByte).PadLeft(2, "0"c)
                                     If iCount = 0 Then sResponse2 = sResponse2 & "x"
                                     iCount = iCount + 1
                                 Next
