@@ -225,7 +225,7 @@ Partial Public Class frmBelrivo
                         packet_length = 256
                         Command_n = 0
                     Else
-                        packet_length = UBound(frmMain.ROMData) - Send_Location
+                        packet_length = UBound(frmMain.ROMData) + 1 - Send_Location
                         Command_n = CByte(packet_length)
                     End If
 
@@ -411,6 +411,10 @@ Partial Public Class frmBelrivo
             End Select
 
         Catch ex As Exception
+            If itype = "Enable ROM Tracing To File" AndAlso csvOutputWriter IsNot Nothing Then
+                csvOutputWriter.Close()
+                csvOutputWriter = Nothing
+            End If
             Call frmMain.WriteErrorLog("frmBelrivo-Error Emulation", ex.Message, ex.StackTrace)
             Post_Message("Emulation Error! " & ex.Message, "Red")
         End Try
