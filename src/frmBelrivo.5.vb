@@ -89,8 +89,9 @@ Partial Public Class frmBelrivo
                             Else
                                 Dim cnt As Integer
                                 Dim skpcnt As Integer
-                                ' The eighth character of BelrivoTraceOptions selects the output
-                                ' mode: 0 gives the hex branch and 1 gives the decimal branch.
+                                ' The eighth character of BelrivoTraceOptions is the stream flag
+                                ' (pBelrivo): 0 is Streaming, until "t" stops it; 1 is Non-Streaming,
+                                ' polled below after each packet.
                                 Select Case Mid(My.Settings.BelrivoTraceOptions, 8, 1)
                                     Case 0      'Display in Hex
                                         Try
@@ -212,7 +213,7 @@ Partial Public Class frmBelrivo
                         Post_Message("Error Writing File to Device at Packet " & Send_Packet & "!", "Red")
                         My.Computer.Audio.Play(My.Resources._error, AudioPlayMode.Background)
                     Else
-                        If Send_Location >= UBound(frmMain.ROMData) Then
+                        If Send_Location > UBound(frmMain.ROMData) Then
                             ToolStripProgressBar.Visible = 0
                             ToolStripStatusLabel2.Text = ToolStripStatusLabel2.Tag
                             Post_Message("File Data Written Sucessfully!", "Green")
@@ -224,13 +225,13 @@ Partial Public Class frmBelrivo
                             If UBound(frmMain.ROMData) + 1 - Send_Location >= 256 Then
                                 cmdLength = 256
                                 Command_n = 0
-                                ' Belrivo_Offset is advanced by the packet length before the
-                                ' address bytes are built from it.
+                                ' Belrivo_Offset is advanced by 256, the length of the previous
+                                ' (always full) packet, before the address bytes are built from it.
                                 Belrivo_Offset = Belrivo_Offset + 256
                             Else
-                                cmdLength = UBound(frmMain.ROMData) - Send_Location
+                                cmdLength = UBound(frmMain.ROMData) + 1 - Send_Location
                                 Command_n = CByte(cmdLength)
-                                Belrivo_Offset = Belrivo_Offset + cmdLength
+                                Belrivo_Offset = Belrivo_Offset + 256
                             End If
 
                             Dim adrstringwriteinc As Integer
@@ -285,7 +286,7 @@ Partial Public Class frmBelrivo
                         Else
                             ' The file is written only once the whole Read_Data buffer has been
                             ' reached.
-                            If Read_Location >= UBound(Read_Data) Then
+                            If Read_Location > UBound(Read_Data) Then
                                 ToolStripProgressBar.visible = 0
                                 ToolStripStatusLabel2.Text = ToolStripStatusLabel2.Tag
                                 File.WriteAllBytes(FileDialog_Name, Read_Data)
@@ -316,10 +317,12 @@ Partial Public Class frmBelrivo
                                     cmdLength = 256
                                     Command_n = 0
                                     Belrivo_Offset = Belrivo_Offset + 256
+                                    Belrivo_Response_Length = 256
                                 Else
-                                    cmdLength = UBound(Read_Data) - Read_Location
+                                    cmdLength = UBound(Read_Data) + 1 - Read_Location
                                     Command_n = CByte(cmdLength)
-                                    Belrivo_Offset = Belrivo_Offset + cmdLength
+                                    Belrivo_Offset = Belrivo_Offset + 256
+                                    Belrivo_Response_Length = cmdLength
                                 End If
                                 ' Upper bound 4 gives five elements. Only the four header bytes
                                 ' are filled.
@@ -344,6 +347,7 @@ Partial Public Class frmBelrivo
                             End If
                         End If
                     Catch ex As Exception
+                        Post_Message("Error Saving Device Data to File: " & ex.Message, "Red")
                     End Try
 
                 Case "Write File to Memory"
@@ -374,7 +378,7 @@ Partial Public Class frmBelrivo
                         TSLstring1 = ToolStripStatusLabel2.Text
                         ToolStripProgressBar.Value = 0
                         ToolStripProgressBar.Visible = True
-                        ReDim frmMain.ROMData(rx_data_byte.Length)
+                        ReDim frmMain.ROMData(UBound(rx_data_byte) - 1)
                         ' The final byte of the reply is not copied into ROMData, and the reported
                         ' size is vrx - 1.
                         For i As Integer = 0 To UBound(rx_data_byte) - 1
@@ -424,7 +428,7 @@ Partial Public Class frmBelrivo
                         Post_Message("Device Data Read Successfully;(" & vrx - 1 & " bytes)", "Green")
                         TSLstring1 = ToolStripStatusLabel2.Text
                         ' Compares the first vrx - 1 bytes. ROMData must hold at least that many
-                        ' bytes, otherwise the empty Catch ends the check without a result
+                        ' bytes, otherwise the Catch ends the check with an error
                         ' message.
                         For j As Long = 0 To vrx - 2
                             Dim TSLstring2 As String
@@ -455,6 +459,9 @@ Partial Public Class frmBelrivo
                         ToolStripStatusLabel2.Text = ToolStripStatusLabel2.Tag
                         SerialPort1.DiscardInBuffer()
                     Catch ex As Exception
+                        Post_Message("Error Verifying File with Memory! " & ex.Message, "Red")
+                        ToolStripProgressBar.Visible = 0
+                        ToolStripStatusLabel2.Text = ToolStripStatusLabel2.Tag
                     End Try
 
                 ' The bank check runs as a chain: get R/W, then get emulation, then compare. If
