@@ -112,7 +112,7 @@ Partial Public Class frmBelrivo
                             Command_n = 0
 
                         Else
-                            length = UBound(frmMain.ROMData) - Send_Location
+                            length = UBound(frmMain.ROMData) + 1 - Send_Location
                             Command_n = length
 
                         End If
