@@ -61,7 +61,7 @@ Partial Public Class frmBelrivo
 
                         ' The acknowledgement of the final packet lands here instead of sending
                         ' another.
-                        If Send_Location >= UBound(frmMain.ROMData) Then
+                        If Send_Location > UBound(frmMain.ROMData) Then
                             'This get's trigggered when we have sucessfully wrote all the packets
                             ToolStripProgressBar.Visible = False
                             ToolStripStatusLabel2.Text = ToolStripStatusLabel2.Tag
@@ -78,9 +78,9 @@ Partial Public Class frmBelrivo
                             Command_n = 0
                             Belrivo_Offset = Belrivo_Offset + 256
                         Else
-                            packet_size = UBound(frmMain.ROMData) - Send_Location
+                            packet_size = (UBound(frmMain.ROMData) + 1) - Send_Location
                             Command_n = CByte(packet_size)
-                            Belrivo_Offset = Belrivo_Offset + packet_size
+                            Belrivo_Offset = Belrivo_Offset + 256
                         End If
 
 
@@ -89,7 +89,7 @@ Partial Public Class frmBelrivo
                         ' Take the offset and convert it into hex, note that the hex contains the VB literal specifier &H
                         If c <= 2 Then
                             Command_MSB = 0
-                            Command_LSB = CByte(Val("&H" & (Belrivo_Offset) & "&")) ' The type has to be cast to a proper type
+                            Command_LSB = CByte(Val("&H" & Hex(Belrivo_Offset) & "&")) ' The type has to be cast to a proper type
                         ElseIf c = 3 Then
                             ' Three hex digits: the first is the MSB, the last two the LSB; 0x1A0
                             ' gives MSB 0x01, LSB 0xA0.
@@ -174,7 +174,7 @@ Partial Public Class frmBelrivo
 
                         ' Reached on the reply after the last read; the rest of this block acts on
                         ' the complete Read_Data.
-                        If Read_Location >= UBound(Read_Data) Then
+                        If Read_Location > UBound(Read_Data) Then
                             ToolStripProgressBar.Visible = False
                             ToolStripStatusLabel2.Text = ToolStripStatusLabel2.Tag
                             Select Case Command_Type
@@ -184,6 +184,7 @@ Partial Public Class frmBelrivo
                                         Post_Message("EEPROM Data Read & Saved Sucessfully;(" & UBound(Read_Data) + 1 & " bytes)", "Green")
                                         My.Computer.Audio.Play(My.Resources.notify, AudioPlayMode.Background)
                                     Catch ex As Exception
+                                        Post_Message("Error Saving EEPROM Data to File: " & ex.Message, "Red")
                                     End Try
                                 Case "EEPROM Blank Check"
                                     Try
@@ -192,7 +193,7 @@ Partial Public Class frmBelrivo
                                         Dim isBlank As Boolean = True
                                         Post_Message("EEPROM Data Read Successfully;(" & UBound(Read_Data) + 1 & " bytes)", "Green")
                                         rsp3 = ToolStripStatusLabel2.Text
-                                        For x As Integer = 0 To UBound(Read_Data) - 1
+                                        For x As Integer = 0 To UBound(Read_Data)
                                             rsp3 = "Analyzing...(" & Fix(x / 1000) & "KB of " & Fix(UBound(Read_Data) / 1000) & "KB)"
                                             If rsp3 <> ToolStripStatusLabel2.Text Then
                                                 ToolStripStatusLabel2.Text = rsp3
@@ -227,7 +228,7 @@ Partial Public Class frmBelrivo
                                         Dim tempLen As Integer = temp_string.Length
                                         Post_Message("EEPROM Data Read Successfully;(" & UBound(Read_Data) + 1 & " bytes)", "Green")
                                         rsp3 = ToolStripStatusLabel2.Text
-                                        For x As Integer = 0 To UBound(Read_Data) - 1
+                                        For x As Integer = 0 To UBound(Read_Data)
                                             rsp3 = "Analyzing...(" & Fix(x / 1000) & "KB of " & Fix(UBound(Read_Data) / 1000) & "KB)"
                                             If rsp3 <> ToolStripStatusLabel2.Text Then
                                                 ToolStripStatusLabel2.Text = rsp3
@@ -235,9 +236,9 @@ Partial Public Class frmBelrivo
                                                 Application.DoEvents()
                                             End If
                                             ' Compares by index against the loaded image, so
-                                            ' ROMData must hold at least UBound(Read_Data) bytes.
-                                            ' An out-of-range index is caught by the empty Catch
-                                            ' below.
+                                            ' ROMData must hold at least UBound(Read_Data) + 1 bytes.
+                                            ' An out-of-range index is caught and reported by the
+                                            ' Catch below.
                                             If Read_Data(x) <> frmMain.ROMData(x) Then
                                                 temp_string = temp_string & cls.Dec2Hex(x, 0) & "," & Read_Data(x) & "," & frmMain.ROMData(x) & vbNewLine
                                             End If
@@ -258,7 +259,9 @@ Partial Public Class frmBelrivo
                                         ToolStripStatusLabel2.Text = ToolStripStatusLabel2.Tag
                                         SerialPort1.DiscardInBuffer()
                                     Catch ex As Exception
-
+                                        Post_Message("EEPROM Verification Failure: " & ex.Message, "Red")
+                                        ToolStripProgressBar.Visible = False
+                                        ToolStripStatusLabel2.Text = ToolStripStatusLabel2.Tag
                                     End Try
                             End Select
                             Exit Sub
@@ -289,19 +292,21 @@ Partial Public Class frmBelrivo
                             Dim packet_size As Long
                             packet_size = 256
                             Command_n = 0
+                            Belrivo_Response_Length = 256
                             Belrivo_Offset = Belrivo_Offset + 256
                         Else
                             Dim packet_size As Long
-                            packet_size = UBound(Read_Data) - Read_Location
+                            packet_size = (UBound(Read_Data) + 1) - Read_Location
                             Command_n = CByte(packet_size)
-                            Belrivo_Offset = Belrivo_Offset + packet_size
+                            Belrivo_Response_Length = packet_size
+                            Belrivo_Offset = Belrivo_Offset + 256
                         End If
                         ' Convert our address to hex. If we have 3 nibbles, do 1st 2 nibbles and last 2nibbles.
                         Dim c As Integer = Len(Hex(Belrivo_Offset))
                         ' Take the offset and convert it into hex, note that the hex contains the VB literal specifier &H
                         If c <= 2 Then
                             Command_MSB = 0
-                            Command_LSB = CByte(Val("&H" & (Belrivo_Offset) & "&")) ' The type has to be cast to a proper type
+                            Command_LSB = CByte(Val("&H" & Hex(Belrivo_Offset) & "&")) ' The type has to be cast to a proper type
                         ElseIf c = 3 Then
                             Command_MSB = CByte(Val("&H" & UCase(Mid(Hex(Belrivo_Offset), 1, 1)) & "&"))
                             Command_LSB = CByte(Val("&H" & UCase(Mid(Hex(Belrivo_Offset), 2, 2)) & "&"))
