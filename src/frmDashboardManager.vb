@@ -40,13 +40,18 @@ Public Class frmDashboardManager
             If input = "" Then ' cancel
             Else
                 Dim newFile As String = iDashBoardFolder & input & ".config"
+                Dim alreadyExists As Boolean = IO.File.Exists(newFile)
+                If alreadyExists AndAlso MessageBox.Show("A Dash Board with this name already exists. Would you like to overwrite it?", "Dash Board", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = DialogResult.No Then Exit Sub
                 frmMain.DockPanel1.SaveAsXml(newFile) 'This will save our Dash Board
-                TreeView1.Nodes.Add(input)
-                NumLoaded += 1
+                If Not alreadyExists Then
+                    TreeView1.Nodes.Add(input)
+                    NumLoaded += 1
+                End If
                 NotificationManager.Show(Me, "Addition Saved Successfully", Color.Blue, 800)
             End If
             input = Nothing
         Catch ex As Exception
+            MessageBox.Show("Error adding DashBoard: " & vbCrLf & ex.Message, "DashBoard Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -76,7 +81,7 @@ Public Class frmDashboardManager
         Try
             Dim fileName As String = TreeView1.SelectedNode.Text
             Dim input As String = InputBox("Please provide a new name for the DashBoard.", "DashBoard", fileName)
-            If input = "" Then 'Stop here
+            If input = "" OrElse input = fileName Then 'Stop here
             Else
                 currentTreeView = currentTreeView
                 ' The node text changes only after the file rename succeeds.
