@@ -440,9 +440,6 @@ Partial Public Class frmDatalogger
                         Exit Sub
                     End If
 
-                    ' Clearing the tag marks the data as saved, so Close no longer asks to save
-                    ' it.
-                    SaveToolStripButton.Tag = ""
                     baseFile = ""
                     Select Case frmDataloggerViewType
 
@@ -523,6 +520,9 @@ Partial Public Class frmDatalogger
                     fileWriter.Close()
                     fileWriter = Nothing
                     currentDataRow = Nothing
+                    ' Clearing the tag marks the data as saved, so Close no longer asks to save
+                    ' it.
+                    SaveToolStripButton.Tag = ""
 
                     Select Case frmDataloggerViewType
                         Case "Connect Enabled"
@@ -646,118 +646,123 @@ Partial Public Class frmDatalogger
                 ' The writer is opened before the type is checked, so an existing file at this
                 ' path is overwritten even when nothing is written into it.
                 fileWriter = New StreamWriter(exportData)
-                Select Case exportType
-                    Case ".dif"
-                        Dim i, j, k As Integer
-                        Dim DT_index As String
-                        Dim DT_size As Integer
-                        Dim metaData(11) As String
-                        Dim currentDataRow As DataRow
+                Try
+                    Select Case exportType
+                        Case ".dif"
+                            Dim i, j, k As Integer
+                            Dim DT_index As String
+                            Dim DT_size As Integer
+                            Dim metaData(11) As String
+                            Dim currentDataRow As DataRow
 
-                        DT_index = "1"
-                        fileWriter.WriteLine("TABLE" & vbNewLine & "0,1" & vbNewLine & """EXCEL""" & vbNewLine & "VECTORS")
+                            DT_index = "1"
+                            fileWriter.WriteLine("TABLE" & vbNewLine & "0,1" & vbNewLine & """EXCEL""" & vbNewLine & "VECTORS")
 
-                        ''add length vector line
-                        fileWriter.WriteLine("0,  " & dTable.Rows.Count + 11)
-                        fileWriter.WriteLine("""LMTR""" & vbNewLine & "TUPLES")
+                            ''add length vector line
+                            fileWriter.WriteLine("0,  " & dTable.Rows.Count + 11)
+                            fileWriter.WriteLine("""LMTR""" & vbNewLine & "TUPLES")
 
-                        fileWriter.WriteLine("0," & dTable.Columns.Count)
+                            fileWriter.WriteLine("0," & dTable.Columns.Count)
 
-                        ' The string is "1" plus one "2" per further column, padded with "0" to 97
-                        ' characters. For example, 3 columns give "122" followed by 94 zeros. With
-                        ' more than 97 columns no padding is added.
-                        For i = 1 To dTable.Columns.Count - 1
-                            DT_index = DT_index & "2"
-                        Next
-                        DT_size = Len(DT_index)
-                        For i = DT_size + 1 To 97
-                            DT_index = DT_index & "0"
-                        Next
-                        fileWriter.WriteLine("""" & DT_index & """")
-                        fileWriter.WriteLine("DATA" & vbNewLine & "0,0" & vbNewLine & """""" & vbNewLine & "-1,0")
-
-                        metaData(0) = "BOT" & vbNewLine & "1,0" & vbNewLine & """Input Description""" & vbNewLine
-                        metaData(1) = "BOT" & vbNewLine & "1,0" & vbNewLine & """Stochiometric:""" & vbNewLine & "0,1.400000" & vbNewLine & "V" & vbNewLine
-                        metaData(2) = "BOT" & vbNewLine & "1,0" & vbNewLine & """From device:""" & vbNewLine
-                        metaData(3) = "BOT" & vbNewLine & "1,0" & vbNewLine & """Name:""" & vbNewLine
-                        metaData(4) = "BOT" & vbNewLine & "1,0" & vbNewLine & """Unit:""" & vbNewLine
-                        metaData(5) = "BOT" & vbNewLine & "1,0" & vbNewLine & """Range:""" & vbNewLine
-                        metaData(6) = "BOT" & vbNewLine & "1,0" & vbNewLine & """equiv(Sample):""" & vbNewLine
-                        metaData(7) = "BOT" & vbNewLine & "1,0" & vbNewLine & """to:""" & vbNewLine
-                        metaData(8) = "BOT" & vbNewLine & "1,0" & vbNewLine & """equiv(Sample):""" & vbNewLine
-                        metaData(9) = "BOT" & vbNewLine & "1,0" & vbNewLine & """Color:""" & vbNewLine
-                        metaData(10) = "BOT" & vbNewLine & "1,0" & vbNewLine & """-End-""" & vbNewLine
-                        metaData(11) = "BOT" & vbNewLine & "1,0" & vbNewLine & """Session 1""" & vbNewLine
-                        For i = 0 To dTable.Columns.Count - 2
-                            metaData(0) = metaData(0) & "1,0" & vbNewLine & """""" & vbNewLine
-                            ' metaData(1) already holds one value cell from its initializer.
-                            ' Skipping i = 0 keeps it the same width as the other rows.
-                            If i >= 1 Then
-                                metaData(1) = metaData(1) & "1,0" & vbNewLine & """""" & vbNewLine
-                            End If
-                            metaData(2) = metaData(2) & "1,0" & vbNewLine & """""" & vbNewLine
-                            ' This needs live-data grid row i and channelMin, channelMax and
-                            ' channelGraphColor index i to exist for every channel. A cell whose
-                            ' Value is Nothing fails on ToString.
-                            metaData(3) = metaData(3) & "1,0" & vbNewLine & """" & DataGridViewLiveData(0, i).Value.ToString & """" & vbNewLine
-                            metaData(4) = metaData(4) & "1,0" & vbNewLine & """" & DataGridViewLiveData(2, i).Value.ToString & """" & vbNewLine
-                            metaData(5) = metaData(5) & "0," & channelMin(i) & vbNewLine & "V" & vbNewLine
-                            metaData(6) = metaData(6) & "0,0" & vbNewLine & "V" & vbNewLine
-                            metaData(7) = metaData(7) & "0," & channelMax(i) & vbNewLine & "V" & vbNewLine
-                            metaData(8) = metaData(8) & "0,1024" & vbNewLine & "V" & vbNewLine
-                            metaData(9) = metaData(9) & "0," & cls.Hex2Dec(channelGraphColor(i)) & vbNewLine & "V" & vbNewLine
-                            metaData(10) = metaData(10) & "1,0" & vbNewLine & """""" & vbNewLine
-                            metaData(11) = metaData(11) & "1,0" & vbNewLine & """""" & vbNewLine
-
-                        Next
-
-                        ' Each row is closed with "-1,0", the special-value header that comes
-                        ' before the next BOT.
-                        For i = 0 To UBound(metaData)
-                            metaData(i) = metaData(i) & "-1,0"
-                            fileWriter.WriteLine(metaData(i))
-                        Next
-
-                        fileWriter.WriteLine("BOT")
-
-                        ' Row 0 is written as quoted string cells and every later row as numeric
-                        ' cells. dTable must hold at least one row, or Rows(0) throws here.
-                        currentDataRow = dTable.Rows(0)
-                        For j = 0 To dTable.Columns.Count - 1
-                            fileWriter.WriteLine("1,0")
-                            fileWriter.WriteLine("""" & currentDataRow(j).ToString & """")
-                        Next
-
-                        fileWriter.WriteLine("-1,0")
-
-                        For k = 1 To dTable.Rows.Count - 1
-                            currentDataRow = dTable.Rows(k)
-                            fileWriter.WriteLine("BOT")
-                            For j = 0 To dTable.Columns.Count - 1
-                                fileWriter.WriteLine("0," & currentDataRow(j).ToString)
-                                fileWriter.WriteLine("V")
+                            ' The string is "1" plus one "2" per further column, padded with "0" to 97
+                            ' characters. For example, 3 columns give "122" followed by 94 zeros. With
+                            ' more than 97 columns no padding is added.
+                            For i = 1 To dTable.Columns.Count - 1
+                                DT_index = DT_index & "2"
                             Next
+                            DT_size = Len(DT_index)
+                            For i = DT_size + 1 To 97
+                                DT_index = DT_index & "0"
+                            Next
+                            fileWriter.WriteLine("""" & DT_index & """")
+                            fileWriter.WriteLine("DATA" & vbNewLine & "0,0" & vbNewLine & """""" & vbNewLine & "-1,0")
+
+                            metaData(0) = "BOT" & vbNewLine & "1,0" & vbNewLine & """Input Description""" & vbNewLine
+                            metaData(1) = "BOT" & vbNewLine & "1,0" & vbNewLine & """Stochiometric:""" & vbNewLine & "0,1.400000" & vbNewLine & "V" & vbNewLine
+                            metaData(2) = "BOT" & vbNewLine & "1,0" & vbNewLine & """From device:""" & vbNewLine
+                            metaData(3) = "BOT" & vbNewLine & "1,0" & vbNewLine & """Name:""" & vbNewLine
+                            metaData(4) = "BOT" & vbNewLine & "1,0" & vbNewLine & """Unit:""" & vbNewLine
+                            metaData(5) = "BOT" & vbNewLine & "1,0" & vbNewLine & """Range:""" & vbNewLine
+                            metaData(6) = "BOT" & vbNewLine & "1,0" & vbNewLine & """equiv(Sample):""" & vbNewLine
+                            metaData(7) = "BOT" & vbNewLine & "1,0" & vbNewLine & """to:""" & vbNewLine
+                            metaData(8) = "BOT" & vbNewLine & "1,0" & vbNewLine & """equiv(Sample):""" & vbNewLine
+                            metaData(9) = "BOT" & vbNewLine & "1,0" & vbNewLine & """Color:""" & vbNewLine
+                            metaData(10) = "BOT" & vbNewLine & "1,0" & vbNewLine & """-End-""" & vbNewLine
+                            metaData(11) = "BOT" & vbNewLine & "1,0" & vbNewLine & """Session 1""" & vbNewLine
+                            For i = 0 To dTable.Columns.Count - 2
+                                metaData(0) = metaData(0) & "1,0" & vbNewLine & """""" & vbNewLine
+                                ' metaData(1) already holds one value cell from its initializer.
+                                ' Skipping i = 0 keeps it the same width as the other rows.
+                                If i >= 1 Then
+                                    metaData(1) = metaData(1) & "1,0" & vbNewLine & """""" & vbNewLine
+                                End If
+                                metaData(2) = metaData(2) & "1,0" & vbNewLine & """""" & vbNewLine
+                                ' This needs live-data grid row i and channelMin, channelMax and
+                                ' channelGraphColor index i to exist for every channel. A cell whose
+                                ' Value is Nothing fails on ToString.
+                                metaData(3) = metaData(3) & "1,0" & vbNewLine & """" & DataGridViewLiveData(0, i).Value.ToString & """" & vbNewLine
+                                metaData(4) = metaData(4) & "1,0" & vbNewLine & """" & DataGridViewLiveData(2, i).Value.ToString & """" & vbNewLine
+                                metaData(5) = metaData(5) & "0," & channelMin(i) & vbNewLine & "V" & vbNewLine
+                                metaData(6) = metaData(6) & "0,0" & vbNewLine & "V" & vbNewLine
+                                metaData(7) = metaData(7) & "0," & channelMax(i) & vbNewLine & "V" & vbNewLine
+                                metaData(8) = metaData(8) & "0,1024" & vbNewLine & "V" & vbNewLine
+                                metaData(9) = metaData(9) & "0," & cls.Hex2Dec(channelGraphColor(i)) & vbNewLine & "V" & vbNewLine
+                                metaData(10) = metaData(10) & "1,0" & vbNewLine & """""" & vbNewLine
+                                metaData(11) = metaData(11) & "1,0" & vbNewLine & """""" & vbNewLine
+
+                            Next
+
+                            ' Each row is closed with "-1,0", the special-value header that comes
+                            ' before the next BOT.
+                            For i = 0 To UBound(metaData)
+                                metaData(i) = metaData(i) & "-1,0"
+                                fileWriter.WriteLine(metaData(i))
+                            Next
+
+                            fileWriter.WriteLine("BOT")
+
+                            ' Row 0 is written as quoted string cells and every later row as numeric
+                            ' cells. dTable must hold at least one row, or Rows(0) throws here.
+                            currentDataRow = dTable.Rows(0)
+                            For j = 0 To dTable.Columns.Count - 1
+                                fileWriter.WriteLine("1,0")
+                                fileWriter.WriteLine("""" & currentDataRow(j).ToString & """")
+                            Next
+
                             fileWriter.WriteLine("-1,0")
 
-                        Next k
-                        fileWriter.WriteLine("EOD")
+                            For k = 1 To dTable.Rows.Count - 1
+                                currentDataRow = dTable.Rows(k)
+                                fileWriter.WriteLine("BOT")
+                                For j = 0 To dTable.Columns.Count - 1
+                                    fileWriter.WriteLine("0," & currentDataRow(j).ToString)
+                                    fileWriter.WriteLine("V")
+                                Next
+                                fileWriter.WriteLine("-1,0")
 
-                    Case ".csv"
-                        Dim currentDataRow As DataRow
-                        ' Values are written unquoted, one line per row, with no header line.
-                        For Each currentDataRow In dTable.Rows
-                            Dim sTemp As New StringBuilder
-                            For i As Integer = 0 To dTable.Columns.Count - 1
-                                sTemp.Append(currentDataRow(i).ToString)
-                                If i < dTable.Columns.Count - 1 Then
-                                    sTemp.Append(",")
-                                End If
+                            Next k
+                            fileWriter.WriteLine("EOD")
+
+                        Case ".csv"
+                            Dim currentDataRow As DataRow
+                            ' Values are written unquoted, one line per row, with no header line.
+                            For Each currentDataRow In dTable.Rows
+                                Dim sTemp As New StringBuilder
+                                For i As Integer = 0 To dTable.Columns.Count - 1
+                                    sTemp.Append(currentDataRow(i).ToString)
+                                    If i < dTable.Columns.Count - 1 Then
+                                        sTemp.Append(",")
+                                    End If
+                                Next
+                                fileWriter.WriteLine(sTemp.ToString)
                             Next
-                            fileWriter.WriteLine(sTemp.ToString)
-                        Next
 
-                End Select
-                fileWriter.Close()
+                    End Select
+                Catch ex As Exception
+                    MsgBox("Error exporting data file: " & ex.ToString)
+                Finally
+                    fileWriter.Close()
+                End Try
 
 
         End Select

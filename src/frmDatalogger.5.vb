@@ -449,10 +449,6 @@ Partial Public Class frmDatalogger
                 Dim tempstring As String
 
                 Try
-                    ' Cleared first, so closing will not prompt about the overlay even if this
-                    ' save is cancelled or exits early.
-                    SaveOverlayToolStripMenuItem.Tag = ""
-
                     'Create file data
                     filedata = ""
                     'for each channel create a line and attach the file data
@@ -490,6 +486,7 @@ Partial Public Class frmDatalogger
                         tableOverlayLocation = SaveTemplateDialog.FileName
                         'save file data as text
                         File.WriteAllText(tableOverlayLocation, filedata)
+                        SaveOverlayToolStripMenuItem.Tag = ""
                         'Rename File Name
                         My.Forms.frmNavigation.TreeView1.Nodes("NodeFiles").Nodes("NodeOverlay").Text = "Overlay Template: " & Path.GetFileName(tableOverlayLocation)
                         My.Forms.frmNavigation.TreeView1.Nodes("NodeFiles").Nodes("NodeOverlay").Tag = tableOverlayLocation

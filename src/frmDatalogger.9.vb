@@ -147,7 +147,6 @@ Partial Public Class frmDatalogger
                 frmDataConfig.ShowDialog()
             Case "Save Template"
                 Try
-                    SaveDefToolStripMenuItem.Tag = ""
                     Dim chanDef As String = ""
                     ' Each of the first channelCount definitions is followed by a newline, so two
                     ' channels give "A" & vbNewLine & "B" & vbNewLine. channelDefinition must hold
@@ -168,6 +167,7 @@ Partial Public Class frmDatalogger
                     If SaveTemplateDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
                         defFileLocation = SaveTemplateDialog.FileName
                         File.WriteAllText(defFileLocation, chanDef)
+                        SaveDefToolStripMenuItem.Tag = ""
                         frmNavigation.TreeView1.Nodes("NodeFiles").Nodes("NodeTrending").Tag = defFileLocation
                         ' The same path gives Mid(s, 6), which is "b.tdt". With no backslash, the
                         ' start is 1 and the whole path is shown.
