@@ -66,7 +66,7 @@ Partial Public Class frmDatalogger
             iSeries2.BorderWidth = My.Settings.GChartBorderWidth + 1
             iSeries2.BorderDashStyle = DataVisualization.Charting.ChartDashStyle.Dash
             iSeries2.XValueType = DataVisualization.Charting.ChartValueType.DateTime
-            iSeries2.Tag = channelGraph(i)
+            iSeries2.Tag = iSeries.Tag
 
             If channelGraphColor(i) <> "False" And channelGraphColor(i) <> Nothing Then
                 iSeries2.Color = GetColorFromHex(channelGraphColor(i))
@@ -142,17 +142,17 @@ Partial Public Class frmDatalogger
 
 
 
-            ' The second-to-last line is taken as the last sample, and its time sets the axis
+            ' The last line is taken as the last sample, and its time sets the axis
             ' maximum.
-            comparisonFileData = Split(logfile(UBound(logfile) - 1), vbTab)
+            comparisonFileData = Split(logfile(UBound(logfile)), vbTab)
             Dim maxTime As Date = comparisonFileData(0)
 
             Chart2.ChartAreas(0).AxisX.Maximum = maxTime.ToOADate()
 
             Dim lastUpdateTime As Date = Now
 
-            'add data from highest position to lowest position -1(last line is a CRLF so line count returned from UBOUND is one number higher than the number of data lines in array
-            For j = 4 + channelSampleCount To UBound(logfile) - 1
+            'add data from highest position to lowest position (the trailing line break does not add an empty line to the array)
+            For j = 4 + channelSampleCount To UBound(logfile)
                 Dim newRow As DataRow = cTable.NewRow()
 
                 comparisonFileData = Split(logfile(j), vbTab)
@@ -269,8 +269,12 @@ Partial Public Class frmDatalogger
 
 
         Catch ex As Exception
-            ' A failure returns the same empty string as a successful load.
-            mResults = ""
+            ' A failure is shown and its message returned.
+            MsgBox("Error loading comparison file..." & vbCrLf & ex.Message)
+            frmUpdatingSplash.Hide()
+            Chart2.Series.ResumeUpdates()
+            Chart2.Series.Invalidate()
+            mResults = ex.Message
         End Try
         Return mResults
 

@@ -111,10 +111,9 @@ Partial Public Class frmDatalogger
                             If series.Tag = "True" Then series.Enabled = True Else series.Enabled = False
                         Next
 
-                        ' The last sample imported is the next-to-last line, so the axis ends at
-                        ' its timestamp. X values are OADates, so elapsed time is a fraction of a
-                        ' day.
-                        recordedData = Split(logfile(UBound(logfile) - 1), Chr(9))
+                        ' The last line is the last sample, so the axis ends at its timestamp. X
+                        ' values are OADates, so elapsed time is a fraction of a day.
+                        recordedData = Split(logfile(UBound(logfile)), Chr(9))
 
                         Dim DTime As DateTime = recordedData(0)
                         Chart1.ChartAreas(0).AxisX.Maximum = DTime.ToOADate
@@ -122,8 +121,7 @@ Partial Public Class frmDatalogger
                         Dim DTime1 As DateTime = Now
                         Dim statusInfoFirst As String
 
-                        ' The final line of the file is never imported as a sample.
-                        For lineCount = 4 + recordingFrequency To UBound(logfile) - 1
+                        For lineCount = 4 + recordingFrequency To UBound(logfile)
                             Dim newRow As Data.DataRow = dTable.NewRow()
                             recordedData = Split(logfile(lineCount), Chr(9))
                             Dim recTime As DateTime = CDate(recordedData(0))

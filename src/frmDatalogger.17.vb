@@ -204,14 +204,14 @@ Partial Public Class frmDatalogger
                         Next
 
                         'Obtain the range of recorded datalog times to dimension the x-axis
-                        recordedData = Split(logfile(UBound(logfile) - 1), vbTab, , CompareMethod.Binary)
+                        recordedData = Split(logfile(UBound(logfile)), vbTab, , CompareMethod.Binary)
                         Dim startTimeBB As Date = recordedData(0)
                         Chart1.ChartAreas(0).AxisX.Maximum = startTimeBB.ToOADate
 
                         ' Each file line becomes exactly one dTable row and one point per plotted
                         ' series. The search filter relies on this when it uses a row index as a
                         ' point index.
-                        For i = (4 + iHardwareCount) To UBound(logfile) - 1
+                        For i = (4 + iHardwareCount) To UBound(logfile)
 
                             Dim newRow As DataRow
                             newRow = dTable.NewRow

@@ -335,7 +335,7 @@ Partial Public Class frmDatalogger
                             'REFRESH SERIES
                             diff = logfile(1)
 
-                            For i = 4 + diff To UBound(logfile) - 1
+                            For i = 4 + diff To UBound(logfile)
                                 recordedData = Split(logfile(i), vbTab)
                                 oTime = CDate(recordedData(0))
                                 ' Column 0 is the time, so channel n is in column n + 1, and only

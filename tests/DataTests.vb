@@ -143,9 +143,9 @@ Public Class DataTests
     Public Sub OpenLogFillsGridsChartStatsAndXY()
         OpenLog()
         Assert.Equal("Log File", UI(Function() DL.frmDataloggerViewType))
-        ' Every sample line but the file's last is read (the loader stops one line early).
+        ' Every sample line is read, the file's last too.
         Dim rows = UI(Function() Field(Of DataTable)("dTable").Rows.Count)
-        Assert.Equal(File.ReadAllLines(Example("Example.tsv")).Length - 8, rows)
+        Assert.Equal(File.ReadAllLines(Example("Example.tsv")).Length - 7, rows)
         Assert.Equal(rows, UI(Function() DL.Chart1.Series("S0").Points.Count))
         Assert.Equal(rows, UI(Function() DL.Chart1.Series("Series0").Points.Count))
         ' Stats tab: the lambda channel's minimum and maximum over all samples.
