@@ -255,7 +255,7 @@ Partial Public Class frmDatalogger
                         Dim timeBetween As TimeSpan
                         timeBetween = DTime2 - DTime1
                         ' The reported rate is file lines divided by the seconds the import took.
-                        rxbps = CInt(UBound(logfile) / timeBetween.TotalSeconds)
+                        rxbps = If(timeBetween.TotalSeconds > 0, CInt(UBound(logfile) / timeBetween.TotalSeconds), 0)
 
                         Dim checkName As String
                         ' Takes the file name after the last "\" of the current script path, e.g.
@@ -263,14 +263,13 @@ Partial Public Class frmDatalogger
                         checkName = Mid(frmMain.currentScript, (frmMain.currentScript.LastIndexOf("\") + 2), Len(frmMain.currentScript) - (frmMain.currentScript.LastIndexOf("\")) - 1)
 
                         ' The first branch needs a non-empty logged name. The third branch is
-                        ' reached only when field 1 is empty and both the name and the handler
-                        ' differ. A matching name with a different handler falls through to the
-                        ' plain success message.
+                        ' reached by any remaining handler mismatch, including a matching name
+                        ' or an empty field 1.
                         If fileData(1) <> frmMain.FileTitle And fileData(2) <> checkName And fileData(1) <> "" Then
                             NotificationManager.Show(Me, "Binary Data & Handler do not match Logged Data..." & vbCrLf & vbCrLf & "Data Trending File Opened Successfully (@" & rxbps & " bps)", System.Drawing.Color.Red, 1800)
                         ElseIf fileData(1) <> frmMain.FileTitle And fileData(2) = checkName Then
                             NotificationManager.Show(Me, "Binary Data does not match Logged Data..." & vbCrLf & vbCrLf & "Data Trending File Opened Successfully (@" & rxbps & " bps)", System.Drawing.Color.Red, 1800)
-                        ElseIf fileData(2) <> checkName And fileData(1) <> frmMain.FileTitle Then
+                        ElseIf fileData(2) <> checkName Then
                             NotificationManager.Show(Me, "Binary Data Handler does not match Logged Data..." & vbCrLf & vbCrLf & "Data Trending File Opened Successfully (@" & rxbps & " bps)", System.Drawing.Color.Red, 1800)
                         Else
                             NotificationManager.Show(Me, "Data Trending File Opened Successfully (@" & rxbps & " bps)", System.Drawing.Color.Blue, 800)
@@ -290,6 +289,10 @@ Partial Public Class frmDatalogger
                         MsgBox("Error loading chart data..." & vbCrLf & ex1.Message)
                         Me.Text = "Data & Analysis"
                         Me.Enabled = True
+                        Chart1.Series.ResumeUpdates()
+                        frmUpdatingSplash.Hide()
+                        Me.ResumeLayout()
+                        Return "?"
                     End Try
             End Select
             Start_Overlay()
@@ -306,6 +309,8 @@ Partial Public Class frmDatalogger
             Return "OK"
 
         Catch msgError As Exception
+            frmUpdatingSplash.Hide()
+            Me.ResumeLayout()
             MessageBox.Show(msgError.Message, "Error Opening Log File", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return "?"
         End Try
@@ -395,7 +400,7 @@ Partial Public Class frmDatalogger
         Dim dataLocation As Double
         Dim dataLocationString As String
 
-        Dim locationBeforeST As String()
+        Dim locationBeforeST As Object()
         ReDim locationBeforeST(2)
 
         Dim chartRange As Int32
@@ -426,6 +431,11 @@ Partial Public Class frmDatalogger
 
             While testDate < newDate
                 locationBeforeVal = CDbl(locationBeforeVal) + 1
+                If CInt(locationBeforeVal) >= dTable.Rows.Count Then
+                    locationBeforeST(0) = "?"
+                    locationBeforeST(1) = "?"
+                    Return locationBeforeST
+                End If
                 currentVarTest = dTable.Rows(CInt(locationBeforeVal)).ItemArray
                 testDate = CDate(currentVarTest(0))
             End While
@@ -441,8 +451,8 @@ Partial Public Class frmDatalogger
             valueX0 = dTable.Rows(CInt(locationBeforeVal)).ItemArray
             valueX1 = dTable.Rows(CInt(locationAfterVal)).ItemArray
 
-            locationBeforeST(0) = dTable.Rows.Item(CInt(locationBeforeVal)).ToString
-            locationBeforeST(1) = dTable.Rows.Item(CInt(locationAfterVal)).ToString
+            locationBeforeST(0) = valueX0
+            locationBeforeST(1) = valueX1
 
             Return locationBeforeST
         End If
