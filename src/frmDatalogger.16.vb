@@ -326,12 +326,10 @@ Partial Public Class frmDatalogger
                                 If thisRow = -1 Then thisRow = 0
                             End If
 
-                            ' If either index exceeds the table size, both row and column move to
-                            ' the last cell.
-                            If thisRow > frmMain.TableRow(tableNO) - 1 Or thisCol > frmMain.TableColumn(tableNO) - 1 Then
-                                thisRow = frmMain.TableRow(tableNO) - 1
-                                thisCol = frmMain.TableColumn(tableNO) - 1
-                            End If
+                            ' An index that exceeds the table size moves to the last row or
+                            ' column on its own axis.
+                            If thisRow > frmMain.TableRow(tableNO) - 1 Then thisRow = frmMain.TableRow(tableNO) - 1
+                            If thisCol > frmMain.TableColumn(tableNO) - 1 Then thisCol = frmMain.TableColumn(tableNO) - 1
                             frmTables.Table_Trace(thisRow, thisCol, "Trace")
                         End If
                     Else
