@@ -258,7 +258,7 @@ Partial Public Class frmDatalogger
 
                         Dim datEndTime As Date = Now
                         Dim datDifference As TimeSpan = (datEndTime - datStartTime)
-                        Dim datRate As Integer = (UBound(logfile) / datDifference.TotalSeconds)
+                        Dim datRate As Integer = If(datDifference.TotalSeconds > 0, CInt(UBound(logfile) / datDifference.TotalSeconds), 0)
                         datStartTime = Nothing
                         dat1 = Nothing
                         datEndTime = Nothing
