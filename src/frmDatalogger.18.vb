@@ -173,8 +173,8 @@ Partial Public Class frmDatalogger
                 End Try
             Next
 
-            ' Entries are sorted as text, X first. For example, "10;5" comes before "9;5".
-            Array.Sort(dataTimeArray)
+            ' Entries are sorted by the numeric X value. For example, "9;5" comes before "10;5".
+            Array.Sort(Of Object)(dataTimeArray, Function(a As Object, b As Object) CDbl(Split(CStr(a), ";")(0)).CompareTo(CDbl(Split(CStr(b), ";")(0))))
             x3 = 0
 
 
@@ -184,12 +184,12 @@ Partial Public Class frmDatalogger
                 x3 += 1
                 Chart3.Series(0).Points.AddXY(CDbl(row(0)), CDbl(row(1)))
             Next
+        Catch ex As Exception
+
+        Finally
             ' Must pair with SuspendUpdates above, or the chart stops redrawing.
             Chart3.Series.ResumeUpdates()
             Chart3.Invalidate()
-
-        Catch ex As Exception
-
         End Try
     End Sub
 
@@ -227,7 +227,7 @@ Partial Public Class frmDatalogger
                     End If
                     ' A single-row selection is widened to two rows so there is a time span to
                     ' measure.
-                    If startRow = endRow Then
+                    If startRow = endRow And endRow < dTable.Rows.Count - 1 Then
                         endRow = startRow + 1
                     End If
                 Case "All"
@@ -278,6 +278,7 @@ Partial Public Class frmDatalogger
                 For j = startRow To endRow Step 1
                     If Chart1.Series("S0").Points(j).IsEmpty = True Then
                         timeArray(j - startRow) = "Null"
+                        dataArray(j - startRow) = Double.NaN
                     Else
                         row = DTable.Rows(j).ItemArray
                         dataTimePiece = Split(CStr(row(rowUpperNum)), "$")
@@ -293,12 +294,14 @@ Partial Public Class frmDatalogger
                 Next
 
                 ' Take(Length - 1) leaves out the last row of the range. Rows 10 to 20 fill 11
-                ' slots, and the statistics cover the first 10.
-                DataGridViewTabStats.Item(2, k).Value = dataArray.Take(dataArray.Length - 1).Min()
-                DataGridViewTabStats.Item(3, k).Value = dataArray.Take(dataArray.Length - 1).Max()
-                DataGridViewTabStats.Item(4, k).Value = FormatNumber(dataArray.Take(dataArray.Length - 1).Average(), 2)
-                DataGridViewTabStats.Item(5, k).Value = dataArray.Take(dataArray.Length - 1).Count
-                DataGridViewTabStats.Item(6, k).Value = dataArray.Take(dataArray.Length - 1).Sum()
+                ' slots, and the statistics cover the first 10. Empty points are marked NaN and left
+                ' out; where none is left, the statistics show 0 and a count of 0.
+                Dim shown() As Double = dataArray.Take(dataArray.Length - 1).Where(Function(d) Not Double.IsNaN(d)).ToArray()
+                DataGridViewTabStats.Item(2, k).Value = shown.DefaultIfEmpty().Min()
+                DataGridViewTabStats.Item(3, k).Value = shown.DefaultIfEmpty().Max()
+                DataGridViewTabStats.Item(4, k).Value = FormatNumber(shown.DefaultIfEmpty().Average(), 2)
+                DataGridViewTabStats.Item(5, k).Value = shown.Length
+                DataGridViewTabStats.Item(6, k).Value = shown.Sum()
 
             Next
             DataGridViewTabStats.AutoResizeColumns()
