@@ -163,7 +163,7 @@ Partial Public Class frmDatalogger
                     End If
 
                     ' A zero-width selection is widened to two rows so there is something to plot.
-                    If selectionEndPosition = selectionStartPosition Then
+                    If selectionEndPosition = selectionStartPosition And selectionEndPosition < dTable.Rows.Count - 1 Then
                         selectionEndPosition = selectionStartPosition + 1
                     End If
                 Case "All"
@@ -192,7 +192,7 @@ Partial Public Class frmDatalogger
             End If
 
 
-            Chart3.ChartAreas(0).AxisX.Title = X_ToolStripComboBox.Text & " (" & selectionEndPosition - selectionStartPosition & " samples)                {Type: " & XYToolStripComboBox.Text & "}"
+            Chart3.ChartAreas(0).AxisX.Title = X_ToolStripComboBox.Text & " (" & selectionEndPosition - selectionStartPosition + 1 & " samples)                {Type: " & XYToolStripComboBox.Text & "}"
 
             'Get the number of visible data points
             Dim visiblePoints As Integer = 0
@@ -219,10 +219,11 @@ Partial Public Class frmDatalogger
                 Application.DoEvents()
 
                 'Fill in the 'x' array with data from the datalogger
+                ReDim xArray(selectionEndPosition - selectionStartPosition), yArray(selectionEndPosition - selectionStartPosition), unitArray(selectionEndPosition - selectionStartPosition)
                 For t = selectionStartPosition To selectionEndPosition
                     If Chart1.Series("S0").Points.Item(t).IsEmpty Then
-                        ' Only unitArray is marked. The x and y slots keep whatever they held
-                        ' before, so later steps must check for "Null" before using them.
+                        ' Only unitArray is marked. The x and y slots stay 0, so later steps must
+                        ' check for "Null" before using them.
                         unitArray(t - selectionStartPosition) = "Null"
                     Else
                         Dim currentRowIndex As Integer = t
@@ -328,21 +329,22 @@ Partial Public Class frmDatalogger
 
                 ' Ordered data was compacted to visiblePoints entries starting at 0. Otherwise
                 ' indexes are row numbers, and the array slot is t - firstYValue.
-                If XYOrderedDataToolStripMenuItem.Checked Then
+                If XYOrderedDataToolStripMenuItem.Checked And XYToolStripComboBox.Text <> "Histogram" Then
 
                     firstYValue = 0
                     lastYValue = visiblePoints - 1
 
                 Else
-                    ' Without ordering the loop stops at selectionEndPosition - 1, so the last
-                    ' selected row is not plotted.
+                    ' Without ordering the loop runs through selectionEndPosition, so the last
+                    ' selected row is plotted.
                     firstYValue = selectionStartPosition
-                    lastYValue = selectionEndPosition - 1
+                    lastYValue = selectionEndPosition
                 End If
 
-                ' Widened so first and last differ. The first-point and last-point branches below
-                ' assume distinct ends.
-                If firstYValue = lastYValue Then
+                ' Widened so first and last differ when the arrays hold a second slot. The
+                ' first-point and last-point branches below assume distinct ends, so a single
+                ' sample is plotted without averaging.
+                If firstYValue = lastYValue And UBound(xArray) > 0 Then
                     lastYValue = firstYValue + 1
                 End If
 
@@ -356,7 +358,7 @@ Partial Public Class frmDatalogger
                     If unitArray(t - firstYValue) = "Null" Then Continue For
 
                     'Average Points
-                    If XYAveragedDataToolStripMenuItem.Checked And XYToolStripComboBox.Text <> "Histogram" Then
+                    If XYAveragedDataToolStripMenuItem.Checked And XYToolStripComboBox.Text <> "Histogram" And firstYValue <> lastYValue Then
                         'First data point
                         If t = firstYValue Then
 
@@ -566,6 +568,9 @@ Partial Public Class frmDatalogger
 
         Catch ex As Exception
             frmUpdatingSplash.Hide()
+            Chart3.ResumeLayout()
+            Chart3.Series.ResumeUpdates()
+            Chart3.Invalidate()
             MessageBox.Show("Error creating XY Data Chart." & vbLf &
                             ex.Message, "XY Data", MessageBoxButtons.OK)
         End Try
