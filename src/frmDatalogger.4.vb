@@ -320,13 +320,13 @@ Partial Public Class frmDatalogger
             ' form opens in that mode.
             PerformToolClick(PanToolStripButton)
 
-            ' ResumeLayout is inside the Try, so when an exception occurs the form's layout stays
-            ' suspended.
-            Me.ResumeLayout()
         Catch ex As Exception
             ' ex.ToString() includes the exception type and stack trace along with the errLoc
             ' checkpoint.
             MsgBox("Error loading form (" & errLoc & ": " & ex.ToString())
+        Finally
+            ' The form's layout resumes even when an exception occurs.
+            Me.ResumeLayout()
         End Try
 
     End Sub
