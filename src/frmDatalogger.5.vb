@@ -304,89 +304,92 @@ Partial Public Class frmDatalogger
         Dim i As Integer
         Dim oTime As DateTime
         Try
-            Select Case frmDataloggerViewType
-                Case "Connect Enabled"
-                    SaveDefToolStripMenuItem.Tag = "edited"
-                    SaveDefToolStripMenuItem.Enabled = True
+            Try
+                Select Case frmDataloggerViewType
+                    Case "Connect Enabled"
+                        SaveDefToolStripMenuItem.Tag = "edited"
+                        SaveDefToolStripMenuItem.Enabled = True
 
-                Case "Log File"
-                    'Update chart
-                    SaveToolStripButton.Tag = "edited"
-                    SaveToolStripButton.Enabled = True
+                    Case "Log File"
+                        'Update chart
+                        SaveToolStripButton.Tag = "edited"
+                        SaveToolStripButton.Enabled = True
 
-                    ' Chart updates only happen for a log file. With a live connection only the
-                    ' definition is flagged as edited.
-                    Select Case iType
-                        Case "Color"
-                            'CHANGE GRAPH LINE COLOR
-                            Chart1.Series("S" & currentRow).Color = GetColorFromHex(channelGraphColor(currentRow))
-                        Case "Plot"
-                            'ENABLE OR DISABLE SERIES
-                            If channelGraph(currentRow) = "True" Then
-                                'Turn series on
-                                Chart1.Series("S" & currentRow).Enabled = True
-                                Chart1.Series("O" & currentRow).Enabled = True
-                            Else
-                                'Turn series off
-                                Chart1.Series("S" & currentRow).Enabled = False
-                                Chart1.Series("O" & currentRow).Enabled = False
-                            End If
-                        Case "Min/Max"
-                            'REFRESH SERIES
-                            diff = logfile(1)
-
-                            For i = 4 + diff To UBound(logfile)
-                                recordedData = Split(logfile(i), vbTab)
-                                oTime = CDate(recordedData(0))
-                                ' Column 0 is the time, so channel n is in column n + 1, and only
-                                ' the part before "$" is plotted.
-                                temp = Split(recordedData(currentRow + 1), "$")
-
-                                If IsNumeric(temp(0)) Then
-                                    ' Scaled to a percent of the channel range and clamped to
-                                    ' 0..100. For example, min 0, max 8000 and value 2000 give 25.
-                                    ' A value that is not numeric plots as 0.
-                                    dataPoint = ((temp(0) - channelMin(currentRow)) / (channelMax(currentRow) - channelMin(currentRow))) * 100
+                        ' Chart updates only happen for a log file. With a live connection only the
+                        ' definition is flagged as edited.
+                        Select Case iType
+                            Case "Color"
+                                'CHANGE GRAPH LINE COLOR
+                                Chart1.Series("S" & currentRow).Color = GetColorFromHex(channelGraphColor(currentRow))
+                            Case "Plot"
+                                'ENABLE OR DISABLE SERIES
+                                If channelGraph(currentRow) = "True" Then
+                                    'Turn series on
+                                    Chart1.Series("S" & currentRow).Enabled = True
+                                    Chart1.Series("O" & currentRow).Enabled = True
                                 Else
-                                    dataPoint = 0
+                                    'Turn series off
+                                    Chart1.Series("S" & currentRow).Enabled = False
+                                    Chart1.Series("O" & currentRow).Enabled = False
                                 End If
-                                If dataPoint > 100 Then
-                                    dataPoint = 100
-                                End If
-                                If dataPoint < 0 Then
-                                    dataPoint = 0
-                                End If
+                            Case "Min/Max"
+                                'REFRESH SERIES
+                                diff = logfile(1)
 
-                                addY = True
-                                ' Each pass takes the oldest point from the front and appends the
-                                ' new one at the back, so after the loop the points are back in
-                                ' file order. Empty points are removed but not replaced, so the
-                                ' series gets one point shorter for each of them.
-                                If Chart1.Series("S" & currentRow).Points(0).IsEmpty Then
-                                    addY = False
-                                End If
+                                For i = 4 + diff To UBound(logfile)
+                                    recordedData = Split(logfile(i), vbTab)
+                                    oTime = CDate(recordedData(0))
+                                    ' Column 0 is the time, so channel n is in column n + 1, and only
+                                    ' the part before "$" is plotted.
+                                    temp = Split(recordedData(currentRow + 1), "$")
 
-                                Chart1.Series("S" & currentRow).Points.RemoveAt(0)
-                                If addY = True Then
-                                    Chart1.Series("S" & currentRow).Points.AddXY(oTime.ToOADate, dataPoint)
-                                End If
-                            Next
+                                    If IsNumeric(temp(0)) Then
+                                        ' Scaled to a percent of the channel range and clamped to
+                                        ' 0..100. For example, min 0, max 8000 and value 2000 give 25.
+                                        ' A value that is not numeric plots as 0.
+                                        dataPoint = ((temp(0) - channelMin(currentRow)) / (channelMax(currentRow) - channelMin(currentRow))) * 100
+                                    Else
+                                        dataPoint = 0
+                                    End If
+                                    If dataPoint > 100 Then
+                                        dataPoint = 100
+                                    End If
+                                    If dataPoint < 0 Then
+                                        dataPoint = 0
+                                    End If
 
-                        Case "Slide Overlay"
-                            Dim oPoint, overlayPoint As Integer
-                            ' SLIDE CHARTS FORWARD
-                            For oPoint = 0 To DataGridViewLiveData.RowCount - 2
-                                overlayPoint = CType(Chart1.Series("O" & oPoint).Points(0).YValues(0), Integer)
-                                Chart1.Series("O" & oPoint).Points.RemoveAt(0)
-                                ijTime = CType(oTable.Rows(oPoint)(0), DateTime)
-                                Chart1.Series("O" & oPoint).Points.AddXY(ijTime.ToOADate, overlayPoint)
-                                Chart1.Series("O" & oPoint).Points(Chart1.Series("O" & oPoint).Points.Count - 1).ToolTip = channelName(oPoint) & " {overlay}"
-                            Next
-                    End Select
-            End Select
+                                    addY = True
+                                    ' Each pass takes the oldest point from the front and appends the
+                                    ' new one at the back, so after the loop the points are back in
+                                    ' file order. Empty points are removed but not replaced, so the
+                                    ' series gets one point shorter for each of them.
+                                    If Chart1.Series("S" & currentRow).Points(0).IsEmpty Then
+                                        addY = False
+                                    End If
+
+                                    Chart1.Series("S" & currentRow).Points.RemoveAt(0)
+                                    If addY = True Then
+                                        Chart1.Series("S" & currentRow).Points.AddXY(oTime.ToOADate, dataPoint)
+                                    End If
+                                Next
+
+                            Case "Slide Overlay"
+                                Dim oPoint, overlayPoint As Integer
+                                ' SLIDE CHARTS FORWARD
+                                For oPoint = 0 To DataGridViewLiveData.RowCount - 2
+                                    overlayPoint = CType(Chart1.Series("O" & oPoint).Points(0).YValues(0), Integer)
+                                    Chart1.Series("O" & oPoint).Points.RemoveAt(0)
+                                    ijTime = CType(oTable.Rows(oPoint)(0), DateTime)
+                                    Chart1.Series("O" & oPoint).Points.AddXY(ijTime.ToOADate, overlayPoint)
+                                    Chart1.Series("O" & oPoint).Points(Chart1.Series("O" & oPoint).Points.Count - 1).ToolTip = channelName(oPoint) & " {overlay}"
+                                Next
+                        End Select
+                End Select
+            Catch ex As Exception
+            End Try
 
             ' This rebuilds the stored definition line from the field arrays: ten fields, each
-            ' followed by ";". It is skipped if anything above threw.
+            ' followed by ";". It runs even if a chart update above threw.
             channelDefinition(currentRow) = hardwareName(currentRow) & ";" & channelName(currentRow) & ";" & channelNumb(currentRow) & ";" & channelMin(currentRow) & ";" & channelMax(currentRow) & ";" & _
                 channelGraph(currentRow).ToString & ";" & channelGraphColor(currentRow).ToString & ";" & channelGaugeWarnLow(currentRow) & ";" & channelGaugeWarnHigh(currentRow) & ";" & channelGaugeColor(currentRow).ToString & ";"
         Catch ex As Exception
@@ -568,10 +571,10 @@ Partial Public Class frmDatalogger
                 End If
                 'update screen
 
-                If currentChart > chartTemplateLoaded Then
+                If currentChart >= chartTemplateLoaded Then
                     TreeView1.SelectedNode = TreeView1.Nodes(0)
                 Else
-                    TreeView1.SelectedNode = TreeView1.Nodes(currentChart)
+                    TreeView1.SelectedNode = TreeView1.Nodes(currentChart + 1)
 
                 End If
                 TreeView1.Refresh()
