@@ -34,6 +34,7 @@ Partial Public Class frmDatalogger
                 For r = 0 To AvgDataGridView.RowCount - 1
                     Gr = Me.CreateGraphics
                     theSize = Gr.MeasureString(rowValues(r), Me.AvgDataGridView.Font)
+                    Gr.Dispose()
                     count = theSize.Width + 30
                     If count > p Then
                         p = count
@@ -83,6 +84,7 @@ Partial Public Class frmDatalogger
                     LinkedTable = "{none}"
                 End If
             Catch ex As Exception
+                Me.ResumeLayout()
                 MsgBox("Chart change error: " & ex.ToString)
             End Try
         End If
@@ -275,7 +277,7 @@ Partial Public Class frmDatalogger
             ' leaves it False, and updateChartData then does nothing.
             DataLoaded = True
         Catch ex As Exception
-
+            MsgBox("Overlay setup error: " & ex.ToString)
         End Try
     End Sub
     ''' <summary>
