@@ -80,7 +80,7 @@ Partial Public Class frmDatalogger
 
             For Cidx As Integer = 0 To overlayCol
                 ' The column labels become DataTable column names. A repeated label makes
-                ' Columns.Add throw, and the empty Catch then ends the method quietly.
+                ' Columns.Add throw, and the Catch then logs it and ends the method.
                 newAvgTable.Columns.Add(colValues(Cidx))
                 newCountTable.Columns.Add(colValues(Cidx))
                 newMinTable.Columns.Add(colValues(Cidx))
@@ -149,7 +149,7 @@ Partial Public Class frmDatalogger
             End Select
 
         Catch ex As Exception
-
+            frmMain.WriteErrorLog("frmDatalogger-Error createBlankOverlayChart", ex.Message, ex.StackTrace)
         End Try
     End Sub
     Public Sub colorAvgDataGridView(Optional ByVal sR As Integer = -10, Optional ByVal fR As Integer = -10, Optional ByVal sC As Integer = -10, Optional ByVal fC As Integer = -10)
@@ -223,9 +223,13 @@ Partial Public Class frmDatalogger
                 For Cidx As Integer = sC To fC
                     ' Maps the value onto an index from 0 to 255 across the grid's range. For
                     ' example, with min 10 and max 20, a value of 15 gives 127.5, which CInt
-                    ' rounds to 128. If every cell is equal, this is 0/0, so CInt throws and the
-                    ' Catch below logs it.
-                    InX = CInt(((CDbl(AvgDataGridView(Cidx, Ridx).Value) - minValue) / (maxValue - minValue)) * 255)
+                    ' rounds to 128. If every cell is equal, the range is zero and the low colour
+                    ' is used.
+                    If maxValue = minValue Then
+                        InX = 0
+                    Else
+                        InX = CInt(((CDbl(AvgDataGridView(Cidx, Ridx).Value) - minValue) / (maxValue - minValue)) * 255)
+                    End If
                     ' Cells that already have the right colour are skipped, so they are not
                     ' restyled.
                     If AvgDataGridView(Cidx, Ridx).Style.BackColor = System.Drawing.Color.FromArgb(colorsR(InX), colorsG(InX), colorsB(InX)) Then Continue For
