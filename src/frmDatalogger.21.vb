@@ -380,10 +380,8 @@ Partial Public Class frmDatalogger
                                 iRowIdx = iRowIdx + 1
                             Next
                         End If
-                        If iColIdx > AvgDataGridView.ColumnCount - 1 Or iRowIdx > AvgDataGridView.RowCount - 1 Then
-                            iColIdx = AvgDataGridView.ColumnCount - 1
-                            iRowIdx = AvgDataGridView.RowCount - 1
-                        End If
+                        If iColIdx > AvgDataGridView.ColumnCount - 1 Then iColIdx = AvgDataGridView.ColumnCount - 1
+                        If iRowIdx > AvgDataGridView.RowCount - 1 Then iRowIdx = AvgDataGridView.RowCount - 1
                         AvgDataGridView(iColIdx, iRowIdx).Selected = True
                         If tablearray(1) = frmTables.CurrentTable Then frmTables.DataGridView1(iColIdx, iRowIdx).Selected = True
                     Next

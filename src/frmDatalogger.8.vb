@@ -123,6 +123,9 @@ Partial Public Class frmDatalogger
 
 
                 'Make sure you are not trying to read a value of a trace not defined\configured for this datalogger
+                rowLocation = "Undefined!"
+                colLocation = "Undefined!"
+                dataLocation = "Undefined!"
 
                 For i = 0 To DataGridViewLiveData.Rows.Count - 1
 
@@ -135,8 +138,8 @@ Partial Public Class frmDatalogger
 
                 Next i
 
-                ' These checks catch a missing channel only if the location already held
-                ' "Undefined!" before the loop, which never sets that text. Exiting here leaves
+                ' Each location is set to "Undefined!" before the loop, so a channel that is not
+                ' found keeps that text and is caught here. Exiting here leaves
                 ' the grids' previous tables in place.
                 If rowLocation = "Undefined!" Then
                     MsgBox("Row Data Undefined, please review Overlay and Trace definitions!")
@@ -165,8 +168,8 @@ Partial Public Class frmDatalogger
                                 pointStart = selectionStart
                                 pointEnd = selectionEnd
                                 ' A zero-width selection is widened so that at least two logged
-                                ' points are read.
-                                If pointStart = pointEnd Then
+                                ' points are read when a later point exists.
+                                If pointStart = pointEnd AndAlso pointEnd < dTable.Rows.Count - 1 Then
                                     pointEnd = pointStart + 1
                                 End If
                             Case "All"
@@ -190,7 +193,7 @@ Partial Public Class frmDatalogger
                             Case "Selected"
                                 pointStart = selectionStart
                                 pointEnd = selectionEnd
-                                If pointStart = pointEnd Then
+                                If pointStart = pointEnd AndAlso pointEnd < dTable.Rows.Count - 1 Then
                                     pointEnd = pointStart + 1
                                 End If
                             Case "All"
@@ -210,8 +213,7 @@ Partial Public Class frmDatalogger
                     dataArray = dTable.Rows(iIndex).ItemArray
                     cVal = Split(dataArray(colLocation + 1), "$")
                     rVal = Split(dataArray(rowLocation + 1), "$")
-                    ' A null reading becomes "". With the filter on it is dropped; with the filter
-                    ' off it counts as 1 in the average.
+                    ' A null reading becomes "". It is dropped whether or not the filter is on.
                     If IsDBNull(dataArray(dataLocation + 1)) Then
                         Dim defaultValue(1) As Object
                         defaultValue(0) = ""
@@ -228,6 +230,7 @@ Partial Public Class frmDatalogger
                             ' Both filter bounds are inclusive.
                             If Not IsNumeric(tVal(0)) OrElse CDbl(tVal(0)) > CDbl(maxOverlay) OrElse CDbl(tVal(0)) < CDbl(minOverlay) Then GoTo skipmath1
                         End If
+                        If Not IsNumeric(tVal(0)) Then GoTo skipmath1
 
                         ' "Increment" treats the logged value as the index itself. Otherwise the
                         ' scan stops at the first header at or above the value. With headers 500,
@@ -254,13 +257,10 @@ Partial Public Class frmDatalogger
                             Next
                         End If
 
-                        ' When either index overruns, both are forced to the last cell. A point
-                        ' beyond the last column therefore lands in the bottom-right corner even
-                        ' if its row was in range.
-                        If iRowIdx > frmMain.TableRow(JTable) - 1 Or iColIdx > frmMain.TableColumn(JTable) - 1 Then
-                            iRowIdx = frmMain.TableRow(JTable) - 1
-                            iColIdx = frmMain.TableColumn(JTable) - 1
-                        End If
+                        ' An index that overruns is forced to the last row or column on its own,
+                        ' so the other index keeps its position.
+                        If iRowIdx > frmMain.TableRow(JTable) - 1 Then iRowIdx = frmMain.TableRow(JTable) - 1
+                        If iColIdx > frmMain.TableColumn(JTable) - 1 Then iColIdx = frmMain.TableColumn(JTable) - 1
 
                         ' Counts are stored as text. An unset cell converts to 0, so the first hit
                         ' stores "1", and pointCount below already includes the current point.
@@ -282,16 +282,16 @@ Partial Public Class frmDatalogger
                             xValue = tVal(0)
                         End If
                         ' The running mean is (old * (n - 1) + x) / n. With old 14.0, n = 3 and x
-                        ' = 15.5, this gives (28 + 15.5) / 3 = 14.5. ySquare is read before this
-                        ' point is added.
-                        ySquare = squareArray(iColIdx, iRowIdx)
+                        ' = 15.5, this gives (28 + 15.5) / 3 = 14.5. ySquare adds this point's
+                        ' squared deviation from the previous mean, weighted by (n - 1) / n.
+                        ySquare = squareArray(iColIdx, iRowIdx) + ((xValue - dVal) ^ 2) * (pointCount - 1) / pointCount
                         'Find average
                         dVal = ((dVal * (pointCount - 1) + xValue) / pointCount)
                         'Update Table and find StDev
                         avgArray(iColIdx, iRowIdx) = FormatNumber(dVal, iDig)
-                        ' The squared deviation is taken from the updated mean and accumulated.
-                        ' The standard deviation below uses the sum from before this point.
-                        squareArray(iColIdx, iRowIdx) = ySquare + ((xValue - dVal) ^ 2)
+                        ' The accumulated squared deviation includes this point, and the
+                        ' standard deviation below uses that sum.
+                        squareArray(iColIdx, iRowIdx) = ySquare
                         If pointCount < 2 Then
                             ' The first point gives 0 / 1, so its deviation is 0. Later points use
                             ' the sample form dividing by n - 1.
@@ -410,6 +410,8 @@ skipmath:
                 e.Graphics.DrawString(rowValues(e.RowIndex), My.Settings.GDataGridFontStyle, brush, e.CellBounds, format)
                 e.Handled = True
             End If
+            brush.Dispose()
+            format.Dispose()
         Catch ex As Exception
 
         End Try
