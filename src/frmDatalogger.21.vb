@@ -71,6 +71,7 @@ Partial Public Class frmDatalogger
             LoadXY_Data()
             frmDataGauges.initialize_Gauges()
         Catch ex As Exception
+            If iType = "Definition File" Then MsgBox("Error loading definition file: " & ex.Message)
         End Try
     End Sub
 

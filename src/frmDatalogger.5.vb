@@ -468,6 +468,7 @@ Partial Public Class frmDatalogger
                     ' Failures while preparing the dialog defaults are ignored, and the dialog
                     ' still opens.
                     Try
+                        SaveTemplateDialog.Filter = "Overlay Definition Template (.odt)|*.odt|All Files|*.*"
                         tempstring = CType(My.Forms.frmNavigation.TreeView1.Nodes("NodeFiles").Nodes("NodeOverlay").Tag, String)
                         SaveTemplateDialog.FileName = Path.GetFileName(tempstring)
                         tempstring = Nothing
@@ -478,7 +479,6 @@ Partial Public Class frmDatalogger
                             'This should be used in all other cases
                             SaveTemplateDialog.InitialDirectory = Mid(tableOverlayLocation, 1, tableOverlayLocation.LastIndexOf("\"))
                         End If
-                        SaveTemplateDialog.Filter = "Overlay Definition Template (.odt)|*.odt|All Files|*.*"
                     Catch ex As Exception
 
                     End Try

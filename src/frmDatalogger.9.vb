@@ -139,7 +139,7 @@ Partial Public Class frmDatalogger
                 Try
                     OpenTrendDefinitionDialog.InitialDirectory = frmMain.userFolder
                     If OpenTrendDefinitionDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                        openTDTFile(OpenTrendDefinitionDialog.FileName)
+                        If openTDTFile(OpenTrendDefinitionDialog.FileName) = "?" Then MsgBox("Error loading definition file: " & OpenTrendDefinitionDialog.FileName)
                     End If
                 Catch ex As Exception
                 End Try
@@ -157,11 +157,11 @@ Partial Public Class frmDatalogger
                     ' This inner Try lets the dialog still open when defFileLocation is Nothing or
                     ' has no backslash, where Mid gets a length of -1 and throws.
                     Try
+                        SaveTemplateDialog.Filter = "Trending Definition Template (.tdt)|*.tdt|All Files|*.*"
                         SaveTemplateDialog.FileName = Path.GetFileName(defFileLocation)
                         ' Mid is 1-based, so "C:\a\b.tdt", with its last backslash at index 4,
                         ' gives "C:\a".
                         SaveTemplateDialog.InitialDirectory = Mid(defFileLocation, 1, defFileLocation.LastIndexOf("\"))
-                        SaveTemplateDialog.Filter = "Trending Definition Template (.tdt)|*.tdt|All Files|*.*"
                     Catch ex As Exception
                     End Try
                     If SaveTemplateDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
