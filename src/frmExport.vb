@@ -21,6 +21,7 @@ Public Class frmExport
     Private parameterRowArray() As Integer
 
     Private importArray() As String
+    Private isImporting As Boolean
 
     Private Sub frmExport_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
         CheckedListBox1.Items.Clear() 'set up arrays and List box for tables
@@ -127,6 +128,8 @@ Public Class frmExport
         Select Case Button1.Text
 
             Case "Import"
+                If isImporting Then Exit Sub
+                isImporting = True
                 Try
                     ' Checked parameters are imported before checked tables, although the file
                     ' lists tables first.
@@ -268,8 +271,10 @@ Public Class frmExport
                     End If
 
 
+                    isImporting = False
                     Me.Close()
                 Catch ex As Exception
+                    isImporting = False
                     MessageBox.Show("Error Importing Data!" & vbCrLf & ex.ToString, "Import Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
@@ -360,6 +365,10 @@ Public Class frmExport
         tblRow = Nothing : tblColumn = Nothing : tblId = Nothing : row = Nothing : col = Nothing
         tStr = Nothing : proceed = False
 
+    End Sub
+
+    Private Sub frmExport_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If isImporting Then e.Cancel = True
     End Sub
 
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
