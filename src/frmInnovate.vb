@@ -95,6 +95,7 @@ Public Class frmInnovate
                 Dim myNewRow As DataGridViewRow
                 Dim cell As DataGridViewTextBoxCell
 
+                DataGridView1.Rows.Clear()
                 For i As Integer = 0 To 7
                     myNewRow = New DataGridViewRow
                     cell = New DataGridViewTextBoxCell
@@ -143,11 +144,11 @@ Public Class frmInnovate
                 If Innovate_COM_Override = False Then
                     SearchingName = My.Settings.InnovatePortName
                 Else
-                    ' The override is one-shot. It is cleared here, so later connects go back to
-                    ' My.Settings.InnovatePortName. An empty Innovate_COM returns before
-                    ' connecting or changing the labels.
-                    Innovate_COM_Override = False
+                    ' The override is one-shot. It is cleared once the search ends, so later
+                    ' connects go back to My.Settings.InnovatePortName. An empty Innovate_COM
+                    ' returns before connecting or changing the labels.
                     If Innovate_COM = "" Then
+                        Innovate_COM_Override = False
                         Exit Sub
                     Else
                         SearchingName = Innovate_COM
@@ -160,6 +161,7 @@ Public Class frmInnovate
                 End If
 
             Next intIndex
+            Innovate_COM_Override = False
 
             If blFound Then
 
@@ -171,10 +173,10 @@ Public Class frmInnovate
                     MTS1.Connect()
                 End If
 
+                PortLabel.Text = "Connected"
+                StatusLabel.Text = "Streaming"
             End If
 
-            PortLabel.Text = "Connected"
-            StatusLabel.Text = "Streaming"
         Catch ex As Exception
             MsgBox(ex.ToString)
         End Try
@@ -237,6 +239,8 @@ Public Class frmInnovate
 
                         MTS1.CurrentInput = intIndex
                         sample = MTS1.InputSample
+                        DataGridView1.Item(2, intIndex).Value = MTS1.InputUnit
+                        frmMain.Innovate_Unit(intIndex) = MTS1.InputUnit
                         If MTS1.InputType = 2 Then
                             If MTS1.InputFunction = 9 Then
                                 d = MTS1.InputMaxValue - MTS1.InputMinValue
@@ -251,6 +255,8 @@ Public Class frmInnovate
                                 d = MTS1.InputMaxValue - MTS1.InputMinValue
                                 d = d * sample / 1024
                                 d = d + MTS1.InputMinValue
+                                DataGridView1.Item(1, intIndex).Value = Format(d, "0.0")
+                                frmMain.Innovate_Data(intIndex) = Format(d, "0.0")
 
                             End If
 
@@ -298,9 +304,6 @@ Public Class frmInnovate
                                 frmMain.Innovate_Unit(intIndex) = "Func: " & Format(MTS1.InputFunction)
                             End If
                         End If
-
-                        DataGridView1.Item(2, intIndex).Value = MTS1.InputUnit
-                        frmMain.Innovate_Unit(intIndex) = MTS1.InputUnit
                     Next
                     SampleCount = 0
                 End If
