@@ -69,9 +69,9 @@ Public Class frmLoopTest
             SerialPort1.DiscardInBuffer()
             Dim elapsed = DateTime.Now - basetime
             Data_Recieved = "Ascii: " & Ascii & vbCrLf & "Hex: " & Hex & vbCrLf & "Decimal: " & Decimalread _
-            & vbCrLf & elapsed.Ticks & " ticks" & " (" & elapsed.Milliseconds & " ms)"
+            & vbCrLf & elapsed.Ticks & " ticks" & " (" & CLng(elapsed.TotalMilliseconds) & " ms)"
             Dim P1 As PortDelegate = AddressOf Write_Data
-            P1.BeginInvoke(Nothing, Nothing)
+            Me.BeginInvoke(P1)
             SerialPort1.Close()
         Catch ex As Exception
             MsgBox(ex.Message)
