@@ -101,6 +101,8 @@ Partial Public Class frmMain
             End Select
 
         Catch ex As Exception
+            WriteErrorLog("Hardware Menu", ex.Message, ex.StackTrace)
+            MessageBox.Show(ex.Message, "Hardware Menu", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
