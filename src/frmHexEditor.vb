@@ -5,6 +5,12 @@
 Public Class frmHexEditor
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
         Dim iAddress As Integer = e.RowIndex * 16 + e.ColumnIndex
+        ' The last row of a file whose length is not a multiple of 16 has cells past the end; they
+        ' stay empty.
+        If iAddress >= frmMain.ROMData.Length Then
+            DataGridView1.Item(e.ColumnIndex, e.RowIndex).Value = DBNull.Value
+            Exit Sub
+        End If
         Dim iText As String = CStr(DataGridView1.Item(e.ColumnIndex, e.RowIndex).Value)
         ' A value that is not one hex byte (one or two hex digits) leaves the data as it was.
         If iText Like "[0-9A-Fa-f]" Or iText Like "[0-9A-Fa-f][0-9A-Fa-f]" Then

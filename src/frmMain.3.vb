@@ -92,12 +92,15 @@ Partial Public Class frmMain
                         table.Columns.Add(Hex(i))
                     Next
                     ' Each row holds 16 bytes as two-digit hex text, with the byte at offset
-                    ' i*16+j; offset &H25 lands in row 2, column "5". Any exception, for example
-                    ' with no data loaded, is swallowed and the editor still opens.
-                    For i As Integer = 0 To (CInt(ROMData.Length / 16)) - 1
+                    ' i*16+j; offset &H25 lands in row 2, column "5". A last row of fewer than 16
+                    ' bytes leaves its other cells empty. Any exception, for example with no data
+                    ' loaded, is swallowed and the editor still opens.
+                    For i As Integer = 0 To ((ROMData.Length + 15) \ 16) - 1
                         Dim newrow As DataRow = table.NewRow
                         For j As Integer = 0 To &HF
-                            newrow(j) = ROMData(j + i * 16).ToString("X2")
+                            If j + i * 16 < ROMData.Length Then
+                                newrow(j) = ROMData(j + i * 16).ToString("X2")
+                            End If
                         Next
                         table.Rows.Add(newrow)
                     Next
@@ -138,11 +141,13 @@ Partial Public Class frmMain
                 If ROM_Open = True Then
                     If ROM_Modified = True Then
                         ' Yes saves by re-entering this handler through the "&Save" case; Cancel
-                        ' leaves before any dialog opens. Yes and No both fall through and clear
-                        ' the modified flag.
+                        ' leaves before any dialog opens. Yes leaves if the data is still
+                        ' modified after the save; otherwise both fall through and clear the
+                        ' modified flag.
                         Select Case MessageBox.Show("Data File has been modified, would you like to Save before closing?", "Save before closing?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                             Case DialogResult.Yes
                                 SaveToolStripMenuItem.PerformClick()
+                                If ROM_Modified = True Then Exit Sub
                             Case DialogResult.No
                             Case DialogResult.Cancel
                                 Exit Sub
@@ -158,6 +163,7 @@ Partial Public Class frmMain
 
                     'close currently open file
                     If ROM_Open = True Then CloseFileToolStripMenuItem.PerformClick()
+                    If ROM_Open = True Then Exit Sub
                     File_Operations("Open File", OpenFileDialog.FileName, checkAutoLoad(OpenFileDialog.FileName))
                 End If
 

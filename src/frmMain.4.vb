@@ -155,11 +155,12 @@ Partial Public Class frmMain
                         If ROM_Modified = True Then
                             iResponse = MessageBox.Show("Data File has been modified, would you like to Save before closing?", "Save before closing?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
 
-                            ' Yes saves and then closes, Cancel (2) aborts, and No (7) closes
-                            ' without saving.
+                            ' Yes saves and then closes (a failed or refused save aborts), Cancel
+                            ' (2) aborts, and No (7) closes without saving.
                             Select Case iResponse
                                 Case 6
                                     SaveToolStripMenuItem.PerformClick()
+                                    If ROM_Modified = True Then Exit Sub
                                 Case 2
                                     Exit Sub
                                 Case 7
@@ -270,12 +271,14 @@ Partial Public Class frmMain
                                 For column As Integer = 0 To 15
                                     dt.Columns.Add(Hex(column))
                                 Next
-                                ' One row per 16 bytes, so 32768 bytes give 2048 rows.
-                                ' ROMData.Length is expected to be a multiple of 16.
-                                For row As Integer = 0 To CInt(ROMData.Length / 16) - 1
+                                ' One row per 16 bytes, so 32768 bytes give 2048 rows. A last
+                                ' row of fewer than 16 bytes leaves its other cells empty.
+                                For row As Integer = 0 To ((ROMData.Length + 15) \ 16) - 1
                                     dr = dt.NewRow
                                     For column As Integer = 0 To 15
-                                        dr(column) = ROMData(column + (row * 16)).ToString("X2")
+                                        If column + (row * 16) < ROMData.Length Then
+                                            dr(column) = ROMData(column + (row * 16)).ToString("X2")
+                                        End If
                                     Next
                                     dt.Rows.Add(dr)
                                 Next
