@@ -129,7 +129,7 @@ Partial Public Class frmMain
 
         Dim iResponse As Integer
 
-        ' Anything thrown and not caught below is swallowed here without a message, and state is
+        ' Anything thrown and not caught below is reported here with a message, and state is
         ' left as far as the failing step got.
         Try
 
@@ -181,7 +181,7 @@ Partial Public Class frmMain
                         Array.Clear(cls.ChildNode, 1, 60)
 
 
-                        Array.Clear(ROMData, 0, UBound(ROMData))
+                        Array.Clear(ROMData, 0, ROMData.Length)
 
                         'sets the app main caption text (if mdi setting allows).
                         frmNavigation.TreeView1.Nodes("NodeFiles").Nodes("NodeDataFile").Text = "Data File: {none}"
@@ -256,6 +256,9 @@ Partial Public Class frmMain
 
                     Try
 
+                        Dim iPreviousLocation As String = FileLocation
+                        Dim iPreviousTitle As String = FileTitle
+                        Dim iPreviousData As Byte() = ROMData
                         FileLocation = iLocation
                         FileTitle = System.IO.Path.GetFileName(iLocation)
 
@@ -292,11 +295,17 @@ Partial Public Class frmMain
                                 If My.Settings.MainDisplayName = True Then Text = "Tuner Express <" + FileTitle + ">"
 
                             Catch ex As Exception
-                                ' Any read or table failure is reported, and execution continues
-                                ' below with whatever ROMData holds. If ROMData is Nothing, UBound
-                                ' throws into the outer catch.
+                                ' Any read or table failure is reported. A failed read keeps the
+                                ' previous file's location and stops here; a table failure continues
+                                ' below with the bytes that were read.
                                 frmNavigation.TreeView1.Nodes("NodeFiles").Nodes("NodeDataFile").Text = "Data File: " + FileTitle + " (read-only)"
                                 MsgBox(ex.Message)
+                                If ROMData Is iPreviousData Then
+                                    FileLocation = iPreviousLocation
+                                    FileTitle = iPreviousTitle
+                                    frmNavigation.TreeView1.Nodes("NodeFiles").Nodes("NodeDataFile").Text = If(ROM_Open, "Data File: " + FileTitle, "Data File: {none}")
+                                    Exit Sub
+                                End If
                             End Try
 
                             ' UBound is the last index, so a 32768-byte file gives ROMLength
@@ -502,6 +511,7 @@ Save_Recent_Files:
             End Select
 
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -578,6 +588,7 @@ Save_Recent_Files:
 
         'reset all views to make menuing work way more abetter
         CloseFileToolStripMenuItem.PerformClick()
+        If ROM_Open = True Then Exit Sub
 
         'appends the new file to the top and corrects does not add duplicates
 
