@@ -217,65 +217,71 @@ SaveRecent:
                 bin = -1
 
                 For i = 0 To UBound(theFiles)
-                    t = System.IO.Path.GetExtension(theFiles(i)).ToLower
-                    If t = ".bin" Then
-                        bin = i
-                    ElseIf t = ".vdh" Then
-                        vdh = i
+                        t = System.IO.Path.GetExtension(theFiles(i)).ToLower
+                        If t = ".bin" Then
+                            bin = i
+                        ElseIf t = ".vdh" Then
+                            vdh = i
+                        End If
+                    Next
+                    ' Swap so the handler comes before the data file in the open loop, so the file is
+                    ' read with the new handler. Only the last .bin and last .vdh in the drop are
+                    ' compared. Example: {"a.bin","h.vdh"} becomes {"h.vdh","a.bin"}.
+                    If vdh > bin And bin <> -1 Then
+                        myFile = theFiles(bin)
+                        theFiles(bin) = theFiles(vdh)
+                        theFiles(vdh) = myFile
                     End If
-                Next
-                ' Swap so the handler comes before the data file in the open loop, so the file is
-                ' read with the new handler. Only the last .bin and last .vdh in the drop are
-                ' compared. Example: {"a.bin","h.vdh"} becomes {"h.vdh","a.bin"}.
-                If vdh > bin And bin <> -1 Then
-                    myFile = theFiles(bin)
-                    theFiles(bin) = theFiles(vdh)
-                    theFiles(vdh) = myFile
-                End If
 
 
-                ' This time, open all the files dropped on the form
-                For i = 0 To UBound(theFiles)
-                    t = System.IO.Path.GetExtension(theFiles(i)).ToLower
-                    Select Case t
-                        Case ".bin"
-                            ' Opening a .bin first closes the current data file through the Close
-                            ' menu item.
-                            If ROM_Open = True Then
-                                CloseFileToolStripMenuItem.PerformClick()
-                            End If
-                            optionstr = checkAutoLoad(theFiles(i))
-                            File_Operations("Open File", theFiles(i), optionstr)
-                        Case ".vdh"
-                            'add new master map file
-                            ScriptControl1.Language = "VBScript"
-                            LoadHandler(theFiles(i))
-                            ' Re-reads the open data file so its tables come from the new handler.
-                            If ROM_Open = True Then
-                                File_Operations("Reload File", "", "")
-                            End If
-                        Case ".vpf"
-                            'loaded after new bin file opens
-                        Case ".tsv"
-                            If DataloggingWindowToolStripMenuItem.Checked = False Then DataloggingWindowToolStripMenuItem.PerformClick()
-                            frmDatalogger.openTSVfile(theFiles(i))
-                        Case ".tdt"
-                            If DataloggingWindowToolStripMenuItem.Checked = False Then DataloggingWindowToolStripMenuItem.PerformClick()
-                            frmDatalogger.openTDTFile(theFiles(i))
-                        Case ".odt"
-                            If DataloggingWindowToolStripMenuItem.Checked = False Then DataloggingWindowToolStripMenuItem.PerformClick()
-                            frmDatalogger.openODTFile(theFiles(i))
-                        Case Else
-                    End Select
+                    ' This time, open all the files dropped on the form
+                    For i = 0 To UBound(theFiles)
+                        Try
+                        t = System.IO.Path.GetExtension(theFiles(i)).ToLower
+                        Select Case t
+                            Case ".bin"
+                                ' Opening a .bin first closes the current data file through the Close
+                                ' menu item.
+                                If ROM_Open = True Then
+                                    CloseFileToolStripMenuItem.PerformClick()
+                                    If ROM_Open = True Then Continue For
+                                End If
+                                optionstr = checkAutoLoad(theFiles(i))
+                                File_Operations("Open File", theFiles(i), optionstr)
+                            Case ".vdh"
+                                'add new master map file
+                                ScriptControl1.Language = "VBScript"
+                                LoadHandler(theFiles(i))
+                                ' Re-reads the open data file so its tables come from the new handler.
+                                If ROM_Open = True Then
+                                    File_Operations("Reload File", "", "")
+                                End If
+                            Case ".vpf"
+                                'loaded after new bin file opens
+                            Case ".tsv"
+                                If DataloggingWindowToolStripMenuItem.Checked = False Then DataloggingWindowToolStripMenuItem.PerformClick()
+                                frmDatalogger.openTSVfile(theFiles(i))
+                            Case ".tdt"
+                                If DataloggingWindowToolStripMenuItem.Checked = False Then DataloggingWindowToolStripMenuItem.PerformClick()
+                                frmDatalogger.openTDTFile(theFiles(i))
+                            Case ".odt"
+                                If DataloggingWindowToolStripMenuItem.Checked = False Then DataloggingWindowToolStripMenuItem.PerformClick()
+                                frmDatalogger.openODTFile(theFiles(i))
+                            Case Else
+                        End Select
 
-                    ' Shown for every dropped file, including ones with unhandled extensions.
-                    NotificationManager.Show(Me, Path.GetFileName(theFiles(i)) & " opened!", Color.Blue, 800)
+                        ' Shown for every dropped file, including ones with unhandled extensions.
+                        NotificationManager.Show(Me, Path.GetFileName(theFiles(i)) & " opened!", Color.Blue, 800)
+                    Catch fileError As Exception
+                        MessageBox.Show("Could not open " & Path.GetFileName(theFiles(i)) & vbNewLine & vbNewLine & fileError.Message, "File Open Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    End Try
 
                 Next i
             End If
         Catch oError As Exception
 
-            ' Errors during a drop are ignored, and any remaining files are not opened.
+            ' Errors outside opening a single file are reported and end the drop.
+            MessageBox.Show(oError.Message, "Drop Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
     End Sub
@@ -305,8 +311,13 @@ SaveRecent:
                         e.Cancel = True  'stop window from closing
                         Exit Sub
                     Case DialogResult.Yes 'User hit Yes
-                        ' After saving, closing continues unless a hardware port is still open.
+                        ' After saving, closing continues unless the save failed or a hardware port
+                        ' is still open.
                         SaveToolStripMenuItem.PerformClick()
+                        If ROM_Modified = True Then
+                            e.Cancel = True  'the save failed or was refused
+                            Exit Sub
+                        End If
                     Case DialogResult.No 'User hit No
                 End Select
             End If
