@@ -185,6 +185,11 @@ Public Class frmOverlayConfig
                 Exit Sub
             End If
 
+            If dgvTable.SelectedCells.Count < 2 OrElse dgvRow.SelectedCells.Count < 3 OrElse dgvColumn.SelectedCells.Count < 3 OrElse dgvData.SelectedCells.Count < 3 Then
+                NotificationManager.Show(Me, "Please select a table, row, column and data channel before adding an Overlay.", Color.Red, 2000)
+                Exit Sub
+            End If
+
             ' Table record layout is name;table name;ID;load flag;target. Field 1 is later matched
             ' against the Table Name column.
             chartTemplate(chartTemplateLoaded, 0) = dataTemp & ";" & dgvTable.SelectedCells(1).Value & ";" & dgvTable.SelectedCells(0).Value & ";" & ComboBox3.Text & ";" & cbTarget.Text
@@ -366,6 +371,10 @@ Public Class frmOverlayConfig
     Private Sub bUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bUpdate.Click
         Try
             If TreeView1.SelectedNode Is Nothing Then Exit Sub
+            If dgvTable.SelectedCells.Count < 2 OrElse dgvRow.SelectedCells.Count < 3 OrElse dgvColumn.SelectedCells.Count < 3 OrElse dgvData.SelectedCells.Count < 3 Then
+                NotificationManager.Show(Me, "Please select a table, row, column and data channel before updating an Overlay.", Color.Red, 2000)
+                Exit Sub
+            End If
             Dim selectedNode As Integer = TreeView1.SelectedNode.Index
             ' The overlay name is taken from the node text, so an update keeps it. Line breaks are
             ' stripped from the target to keep the record on one line.
