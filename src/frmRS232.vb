@@ -273,12 +273,13 @@ Public Class frmRS232
             End If
             Tx_Count = 0
         Catch tx As TimeoutException
-            Tx_Count = 1
+            Tx_Count += 1
             If Tx_Count < 4 Then
                 Send_Data()
             Else
+                Tx_Count = 0
                 MsgBox("Fourth Timeout trying to send data, closing Port!" & vbCrLf & tx.ToString())
-                Me.ConnectToolStripButton.PerformClick()
+                PerformToolClick(Me.ConnectToolStripButton)
                 frmMain.WriteErrorLog("frmRS232-Send Data Timeout", tx.Message, tx.StackTrace)
             End If
             Exit Sub
@@ -323,12 +324,13 @@ Public Class frmRS232
             Dim t As New PortDelegate(AddressOf Send_Data)
             t.BeginInvoke(Nothing, Nothing)
         Catch tx As TimeoutException
-            Rx_Count = 1
+            Rx_Count += 1
             If Rx_Count < 4 Then
                 Send_Data()
             Else
+                Rx_Count = 0
                 MsgBox("Fourth Timeout trying to recieve data, closing Port!" & vbCrLf & tx.ToString())
-                Me.ConnectToolStripButton.PerformClick()
+                PerformToolClick(Me.ConnectToolStripButton)
                 frmMain.WriteErrorLog("frmRS232-Data Recieve Timeout", tx.Message, tx.StackTrace)
             End If
             Exit Sub
@@ -345,6 +347,7 @@ Public Class frmRS232
                 DataGridView1.Visible = True
                 Me.Height = frmHeight
             Case True
+                frmHeight = Me.Height
                 DataGridView1.Visible = False
                 ' The collapsed height is the two strips plus 35 px, for example 25 + 22 + 35 =
                 ' 82.
