@@ -116,15 +116,15 @@ Partial Public Class frmTables
                     End Try
 
                 Case "&Paste"
+                    Dim pasteCount As Integer = 0
+                    Dim newString As String = ""
                     Try
                         Dim lines As String()
                         Dim rowsInClipboard As String()
                         Dim pasteType As String
                         Dim beginColumn As Integer
                         Dim tmpBeginColumn As Integer
-                        Dim pasteCount As Integer
                         Dim numLines As Integer, numRows As Integer
-                        Dim newString As String
                         Dim beginRow As Integer, lastRow As Integer
                         Dim counter As Integer, counter2 As Integer
 
@@ -161,9 +161,9 @@ Partial Public Class frmTables
 
                                 'Initialize the LastRow
                                 lastRow = rowsInClipboard.Length
-                                ' lastRow is capped at the grid's total row count, so clipboard
-                                ' rows past that are not read.
-                                If lastRow > DataGridView1.Rows.Count Then lastRow = DataGridView1.Rows.Count
+                                ' lastRow is capped at the grid rows left from the start row, so
+                                ' clipboard rows past that are not read.
+                                If lastRow > DataGridView1.Rows.Count - beginRow Then lastRow = DataGridView1.Rows.Count - beginRow
 
 
                                 'Loops through every row.
@@ -176,10 +176,9 @@ Partial Public Class frmTables
                                     For counter2 = 0 To lines.Length - 1
                                         CurrentRow = beginRow
                                         CurrentCol = tmpBeginColumn
-                                        pasteCount = pasteCount + 1
-
                                         'Store this row
                                         newString = newString & CurrentRow & ";" & CurrentCol & ";" & DataGridView1.Item(CurrentCol, CurrentRow).Value & ";"
+                                        pasteCount = pasteCount + 1
                                         ' TrimStart with an empty array removes leading
                                         ' whitespace, such as a line feed left by the row split.
                                         SetExtraTables(lines(counter2).TrimStart({}), "")
@@ -203,6 +202,13 @@ Partial Public Class frmTables
                         End Select
 
                     Catch
+                        If pasteCount > 0 Then
+                            title = "Paste @ " & pasteCount & " cells"
+                            addUndo(TablesComboBox.SelectedItem, pasteCount, newString, title)
+                            ColorDataGridViewCells(-10, -10, -10, -10)
+                            CreateGraph2()
+                        End If
+                        MsgBox("The paste could not be completed.")
                     End Try
 
 
