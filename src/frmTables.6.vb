@@ -119,9 +119,14 @@ Partial Public Class frmTables
 
     Public Sub Load_Table(ByVal iName As String)
         Try
+            Dim tableIndex As Integer = TablesComboBox.Items.IndexOf(iName)
+            If tableIndex = -1 Then
+                If TablesComboBox.Items.Count > 0 Then MsgBox("Table not found!!!")
+                Exit Sub
+            End If
             ' Clearing first makes the change event fire even when the same table is chosen again.
             TablesComboBox.SelectedIndex = -1 'need to reselect the index
-            TablesComboBox.SelectedIndex = TablesComboBox.Items.IndexOf(iName)
+            TablesComboBox.SelectedIndex = tableIndex
         Catch ex As Exception
             MsgBox("Table not found!!!")
             frmMain.WriteErrorLog("frmTables-Error Load Table", ex.Message, ex.StackTrace)
@@ -173,7 +178,9 @@ Partial Public Class frmTables
                 sf.LineAlignment = StringAlignment.Center
                 ' Draws the zero-based column index.
                 e.Graphics.DrawString(i, My.Settings.GDataGridFontStyle, myBrush, rect, sf)
+                sf.Dispose()
             Next
+            myBrush.Dispose()
         Catch ex As Exception
             frmMain.WriteErrorLog("frmTables-Error Datagridview1 Paint", ex.Message, ex.StackTrace)
         End Try
@@ -199,6 +206,8 @@ Partial Public Class frmTables
                 e.Graphics.DrawString(rowValues(e.RowIndex), My.Settings.GDataGridFontStyle, myBrush, e.CellBounds, sf)
                 e.Handled = True 'tell windows not to paint-we handled it.
             End If
+            sf.Dispose()
+            myBrush.Dispose()
 
             If Not My.Settings.TableIncrementColumn Then Exit Sub
 
@@ -246,7 +255,10 @@ Partial Public Class frmTables
             rotateMatrix.RotateAt(180, t)
             e.Graphics.Transform = rotateMatrix
             Dim labelBrush As New SolidBrush(My.Settings.GDataGridFontColor)
-            e.Graphics.DrawString("  " & XAxisLabel.Text, XAxisLabel2.Font, labelBrush, t, New StringFormat(StringFormatFlags.DirectionVertical))
+            Dim labelFormat As New StringFormat(StringFormatFlags.DirectionVertical)
+            e.Graphics.DrawString("  " & XAxisLabel.Text, XAxisLabel2.Font, labelBrush, t, labelFormat)
+            labelFormat.Dispose()
+            labelBrush.Dispose()
             XAxisLabel2.ResumeLayout()
         Catch ex As Exception
 
@@ -306,6 +318,7 @@ Partial Public Class frmTables
                 DataGridView1.AutoResizeColumns()
                 changingTables = False
             Catch ex As Exception
+                changingTables = False
                 frmMain.WriteErrorLog("frmTables-Error Create CSVTable", ex.Message, ex.StackTrace)
             End Try
 
@@ -385,6 +398,8 @@ Partial Public Class frmTables
                 max_width = 0
                 w = 0
             Catch ex As Exception
+                changingTables = False
+                Me.ResumeLayout()
                 Me.Enabled = True
                 TablesComboBox.Enabled = True
                 DataGridView1.DataSource = Nothing
@@ -420,7 +435,7 @@ Partial Public Class frmTables
                 ' 1000 give a third column named "1000(2)".
                 TmpColIndex = 0
                 For i As Integer = 0 To DT.Columns.Count - 1
-                    If DT.Columns(i).ColumnName = colValue Then
+                    If DT.Columns(i).ColumnName = If(My.Settings.TableIncrementColumn, vbCrLf & colValue, colValue) Then
                         TmpColIndex = col
                     End If
                 Next
