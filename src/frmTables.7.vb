@@ -324,6 +324,7 @@ Partial Public Class frmTables
             Chart1.Series.ResumeUpdates()
             Chart1.Series.Invalidate()
         Catch ex As Exception
+            Chart1.Series.ResumeUpdates()
             ' The error is shown to the user as well as logged.
             MsgBox(ex.ToString)
             frmMain.WriteErrorLog("frmTables-Error CreateGraph2", ex.Message, ex.StackTrace)
