@@ -85,6 +85,7 @@ Partial Public Class frmTables
 
                     Catch ex As Exception
                         MsgBox(ex.ToString)
+                        Return
                     End Try
                 Case Else
             End Select
@@ -132,11 +133,12 @@ Partial Public Class frmTables
                                             ' max 100 and iVal 10 add 100 / 4 * (10 / 150) = 1.67.
                                             CurrentVal = CDbl(DataGridView1.Item(col, row).Value) + (tableMax - tableMin) / 4 * (iVal / 150)
                                         Else
-                                            If CDbl(DataGridView1.Item(col, row).Value) < 0 Then iVal = iVal * -1
+                                            Dim pVal As Double = CDbl(iVal)
+                                            If CDbl(DataGridView1.Item(col, row).Value) < 0 Then pVal = pVal * -1
                                             ' Outside the band the value is multiplied. 50 at 10
                                             ' gives 55; -50 with the sign flipped to -10 gives -50
                                             ' * 0.9 = -45.
-                                            CurrentVal = CDbl(DataGridView1.Item(col, row).Value) * (1 + iVal / 100)
+                                            CurrentVal = CDbl(DataGridView1.Item(col, row).Value) * (1 + pVal / 100)
                                         End If
 
                                         SetExtraTables(CurrentVal, "")
@@ -347,19 +349,21 @@ Partial Public Class frmTables
                 DataGridView1.FirstDisplayedScrollingColumnIndex = iCol
             End If
 
-            d = frmDatalogger.AvgDataGridView.DisplayedRowCount(False)
-            If frmDatalogger.AvgDataGridView.FirstDisplayedScrollingRowIndex + frmDatalogger.AvgDataGridView.DisplayedRowCount(False) - 1 < iRow Then
-                frmDatalogger.AvgDataGridView.FirstDisplayedScrollingRowIndex = iRow - frmDatalogger.AvgDataGridView.DisplayedRowCount(False) + 1
-            End If
-            If frmDatalogger.AvgDataGridView.FirstDisplayedScrollingRowIndex > iRow Then
-                frmDatalogger.AvgDataGridView.FirstDisplayedScrollingRowIndex = iRow
-            End If
-            d = frmDatalogger.AvgDataGridView.DisplayedColumnCount(False)
-            If frmDatalogger.AvgDataGridView.FirstDisplayedScrollingColumnIndex + frmDatalogger.AvgDataGridView.DisplayedColumnCount(False) - 1 < iCol Then
-                frmDatalogger.AvgDataGridView.FirstDisplayedScrollingColumnIndex = iCol - frmDatalogger.AvgDataGridView.DisplayedColumnCount(False) + 1
-            End If
-            If frmDatalogger.AvgDataGridView.FirstDisplayedScrollingColumnIndex > iCol Then
-                frmDatalogger.AvgDataGridView.FirstDisplayedScrollingColumnIndex = iCol
+            If frmDatalogger.AvgDataGridView.RowCount > 0 Then
+                d = frmDatalogger.AvgDataGridView.DisplayedRowCount(False)
+                If frmDatalogger.AvgDataGridView.FirstDisplayedScrollingRowIndex + frmDatalogger.AvgDataGridView.DisplayedRowCount(False) - 1 < iRow Then
+                    frmDatalogger.AvgDataGridView.FirstDisplayedScrollingRowIndex = iRow - frmDatalogger.AvgDataGridView.DisplayedRowCount(False) + 1
+                End If
+                If frmDatalogger.AvgDataGridView.FirstDisplayedScrollingRowIndex > iRow Then
+                    frmDatalogger.AvgDataGridView.FirstDisplayedScrollingRowIndex = iRow
+                End If
+                d = frmDatalogger.AvgDataGridView.DisplayedColumnCount(False)
+                If frmDatalogger.AvgDataGridView.FirstDisplayedScrollingColumnIndex + frmDatalogger.AvgDataGridView.DisplayedColumnCount(False) - 1 < iCol Then
+                    frmDatalogger.AvgDataGridView.FirstDisplayedScrollingColumnIndex = iCol - frmDatalogger.AvgDataGridView.DisplayedColumnCount(False) + 1
+                End If
+                If frmDatalogger.AvgDataGridView.FirstDisplayedScrollingColumnIndex > iCol Then
+                    frmDatalogger.AvgDataGridView.FirstDisplayedScrollingColumnIndex = iCol
+                End If
             End If
             Return "OK"
         Catch ex As Exception
