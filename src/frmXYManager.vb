@@ -117,14 +117,14 @@ Public Class frmXYManager
                     End If
                 Next
                 NumLoaded = NumLoaded - 1
+                System.IO.File.WriteAllLines(iXYFile, NewStrArray)
+                iFileArray = System.IO.File.ReadAllLines(iXYFile)
                 TreeView1.SelectedNode.Remove()
                 If NumLoaded <= 0 Then
                     bRemove.Enabled = False
                     bRename.Enabled = False
                     bSave.Enabled = False
                 End If
-                System.IO.File.WriteAllLines(iXYFile, NewStrArray)
-                iFileArray = System.IO.File.ReadAllLines(iXYFile)
                 NotificationManager.Show(Me, "Removed Successfully", Color.Blue, 800)
                 Erase NewStrArray
                 iCount = 0
@@ -142,7 +142,7 @@ Public Class frmXYManager
             Dim iHolder As String = iArray(0)
             Dim iResult As String
             Dim iFileName As String = InputBox("Please enter a new Template Name.", "XY-Data", iHolder)
-            If iFileName = iHolder Then Exit Sub
+            If iFileName = iHolder OrElse iFileName = "" Then Exit Sub
             iResult = MessageBox.Show("Are you sure you would like to permanently rename the current XY-Data Template to " & iFileName & "?", "Hardware", MessageBoxButtons.YesNo, MessageBoxIcon.Error)
             ' 7 is DialogResult.No.
             If iResult = 7 Then
@@ -216,7 +216,7 @@ Public Class frmXYManager
             Dim iArray() As String = Split(iFileArray(currentTreeView), ";")
             Dim iNum As Integer = UBound(iArray)
             XComboBox1.Text = iArray(1)
-            Dim iYAXISArray() As String = Split(iArray(2), ",")
+            Dim iYAXISArray() As String = iArray(2).Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries)
             ' Every item is cleared first, then only items whose text equals a stored Y name are
             ' checked again.
             For [iN] = 0 To YCheckedListBox1.Items.Count - 1
