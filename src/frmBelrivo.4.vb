@@ -128,19 +128,19 @@ Partial Public Class frmBelrivo
 
                     ' A setting made only of digits, such as "8000", is taken as decimal 8000
                     ' rather than hex. Anything else, such as "C000", goes through Hex2Dec.
-                    If Not IsNumeric(My.Settings.BelrivoWriteOffset) Then
+                    If Not IsNumeric(My.Settings.BelrivoWriteOffset) OrElse InStr(My.Settings.BelrivoWriteOffset, "E", CompareMethod.Text) > 0 Then
                         Belrivo_Offset = cls.Hex2Dec(My.Settings.BelrivoWriteOffset)
                     Else
                         Belrivo_Offset = My.Settings.BelrivoWriteOffset
                     End If
 
-                    If Not IsNumeric(My.Settings.BelrivoTraceStartWindow) Then
+                    If Not IsNumeric(My.Settings.BelrivoTraceStartWindow) OrElse InStr(My.Settings.BelrivoTraceStartWindow, "E", CompareMethod.Text) > 0 Then
                         tmp_window_start = cls.Hex2Dec(My.Settings.BelrivoTraceStartWindow)
                     Else
                         tmp_window_start = My.Settings.BelrivoTraceStartWindow
                     End If
 
-                    If Not IsNumeric(My.Settings.BelrivoTraceEndWindow) Then
+                    If Not IsNumeric(My.Settings.BelrivoTraceEndWindow) OrElse InStr(My.Settings.BelrivoTraceEndWindow, "E", CompareMethod.Text) > 0 Then
                         tmp_window_end = cls.Hex2Dec(My.Settings.BelrivoTraceEndWindow)
                     Else
                         tmp_window_end = My.Settings.BelrivoTraceEndWindow
@@ -176,7 +176,7 @@ Partial Public Class frmBelrivo
                     Write_Address = Write_Addr
                     Command_Type = itype
 
-                    If Not IsNumeric(My.Settings.BelrivoWriteOffset) Then
+                    If Not IsNumeric(My.Settings.BelrivoWriteOffset) OrElse InStr(My.Settings.BelrivoWriteOffset, "E", CompareMethod.Text) > 0 Then
                         Belrivo_Offset = cls.Hex2Dec(My.Settings.BelrivoWriteOffset)
                     Else
                         Belrivo_Offset = My.Settings.BelrivoWriteOffset
@@ -205,7 +205,7 @@ Partial Public Class frmBelrivo
                     Send_Packet = 0
                     Send_Location = 0
 
-                    If Not IsNumeric(My.Settings.BelrivoWriteOffset) Then
+                    If Not IsNumeric(My.Settings.BelrivoWriteOffset) OrElse InStr(My.Settings.BelrivoWriteOffset, "E", CompareMethod.Text) > 0 Then
                         Belrivo_Offset = cls.Hex2Dec(My.Settings.BelrivoWriteOffset)
                     Else
                         Belrivo_Offset = My.Settings.BelrivoWriteOffset
@@ -273,7 +273,7 @@ Partial Public Class frmBelrivo
                     Read_Packet = 0
                     Read_Location = 0
 
-                    If Not IsNumeric(My.Settings.BelrivoReadOffset) Then
+                    If Not IsNumeric(My.Settings.BelrivoReadOffset) OrElse InStr(My.Settings.BelrivoReadOffset, "E", CompareMethod.Text) > 0 Then
                         Belrivo_Offset = cls.Hex2Dec(My.Settings.BelrivoReadOffset)
                     Else
                         Belrivo_Offset = My.Settings.BelrivoReadOffset
@@ -309,7 +309,7 @@ Partial Public Class frmBelrivo
 
                     Command_Type = itype
 
-                    If Not IsNumeric(My.Settings.BelrivoWriteOffset) Then
+                    If Not IsNumeric(My.Settings.BelrivoWriteOffset) OrElse InStr(My.Settings.BelrivoWriteOffset, "E", CompareMethod.Text) > 0 Then
                         Belrivo_Offset = cls.Hex2Dec(My.Settings.BelrivoWriteOffset)
                     Else
                         Belrivo_Offset = My.Settings.BelrivoWriteOffset
@@ -384,7 +384,7 @@ Partial Public Class frmBelrivo
 
                     Command_Type = itype
 
-                    If Not IsNumeric(My.Settings.BelrivoReadOffset) Then
+                    If Not IsNumeric(My.Settings.BelrivoReadOffset) OrElse InStr(My.Settings.BelrivoReadOffset, "E", CompareMethod.Text) > 0 Then
                         Belrivo_Offset = cls.Hex2Dec(My.Settings.BelrivoReadOffset)
                     Else
                         Belrivo_Offset = My.Settings.BelrivoReadOffset

@@ -76,7 +76,7 @@ Partial Public Class frmBelrivo
                         Send_Location = 0
                         ' A setting made only of digits is used as a decimal number. Anything
                         ' else, such as text with hex letters, is passed to cls.Hex2Dec.
-                        If Not IsNumeric(My.Settings.BelrivoWriteOffset) Then
+                        If Not IsNumeric(My.Settings.BelrivoWriteOffset) OrElse InStr(My.Settings.BelrivoWriteOffset, "E", CompareMethod.Text) > 0 Then
                             Belrivo_Offset = cls.Hex2Dec(My.Settings.BelrivoWriteOffset)
                         Else
                             Belrivo_Offset = My.Settings.BelrivoWriteOffset
@@ -183,7 +183,7 @@ Partial Public Class frmBelrivo
                         Command_Type = itype
                         Read_Packet = 0
                         Read_Location = 0
-                        If Not IsNumeric(My.Settings.BelrivoReadOffset) Then
+                        If Not IsNumeric(My.Settings.BelrivoReadOffset) OrElse InStr(My.Settings.BelrivoReadOffset, "E", CompareMethod.Text) > 0 Then
                             Belrivo_Offset = cls.Hex2Dec(My.Settings.BelrivoReadOffset)
                         Else
                             Belrivo_Offset = My.Settings.BelrivoReadOffset
@@ -247,7 +247,7 @@ Partial Public Class frmBelrivo
 
                         Read_Packet = 0
                         Read_Location = 0
-                        If Not IsNumeric(My.Settings.BelrivoReadOffset) Then
+                        If Not IsNumeric(My.Settings.BelrivoReadOffset) OrElse InStr(My.Settings.BelrivoReadOffset, "E", CompareMethod.Text) > 0 Then
                             Belrivo_Offset = cls.Hex2Dec(My.Settings.BelrivoReadOffset)
                         Else
                             Belrivo_Offset = My.Settings.BelrivoReadOffset

@@ -102,10 +102,10 @@ Public Class pBelrivo
             Return My.Settings.BelrivoWriteOffset
         End Get
         Set(ByVal value As String)
-            ' Text that is not numeric, such as "FFFF", is stored exactly as typed, but only if
-            ' Hex2Dec can turn it into a number. Otherwise the value is dropped and the previous
-            ' offset stays.
-            If IsNumeric(value) = False Then
+            ' Text that is not numeric, such as "FFFF", or that holds an E, such as "8E00" (which
+            ' IsNumeric reads as 8), is stored exactly as typed, but only if Hex2Dec can turn it
+            ' into a number. Otherwise the value is dropped and the previous offset stays.
+            If IsNumeric(value) = False OrElse InStr(value, "E", CompareMethod.Text) > 0 Then
                 If IsNumeric(cls.Hex2Dec(value)) = True Then
                     My.Settings.BelrivoWriteOffset = value
                 End If
@@ -130,7 +130,7 @@ Public Class pBelrivo
         Set(ByVal value As String)
             ' Same rule as the write offset: hex text is kept as typed if Hex2Dec accepts it, and
             ' unreadable text leaves the stored value alone.
-            If IsNumeric(value) = False Then
+            If IsNumeric(value) = False OrElse InStr(value, "E", CompareMethod.Text) > 0 Then
                 If IsNumeric(cls.Hex2Dec(value)) = True Then
                     My.Settings.BelrivoReadOffset = value
                 End If
@@ -312,7 +312,7 @@ Public Class pBelrivo
         Set(ByVal value As String)
             ' The window start follows the offset rule: hex text is kept as typed if Hex2Dec
             ' accepts it, digits go through CInt, and anything else is ignored.
-            If IsNumeric(value) = False Then
+            If IsNumeric(value) = False OrElse InStr(value, "E", CompareMethod.Text) > 0 Then
                 If IsNumeric(cls.Hex2Dec(value)) = True Then
                     My.Settings.BelrivoTraceStartWindow = value
                 End If
@@ -332,7 +332,7 @@ Public Class pBelrivo
         End Get
         Set(ByVal value As String)
             ' The window end uses the same rule as the window start, so "0000" is saved as "0".
-            If IsNumeric(value) = False Then
+            If IsNumeric(value) = False OrElse InStr(value, "E", CompareMethod.Text) > 0 Then
                 If IsNumeric(cls.Hex2Dec(value)) = True Then
                     My.Settings.BelrivoTraceEndWindow = value
                 End If
