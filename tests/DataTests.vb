@@ -159,6 +159,23 @@ Public Class DataTests
                CType(DL.YAxisDataToolStripMenuItem.DropDownItems(0), ToolStripMenuItem).Checked = True
            End Sub)
         Assert.True(UI(Function() DL.Chart3.Series(0).Points.Count) > 0)
+        ' Without ordering every sample is plotted, the last one too.
+        UI(Sub() Click(DL.XYOrderedDataToolStripMenuItem))
+        Assert.Equal(rows, UI(Function() DL.Chart3.Series(0).Points.Count))
+        UI(Sub() Click(DL.XYAveragedDataToolStripMenuItem))
+    End Sub
+
+    <Fact>
+    Public Sub OpenLogWithABadLineIsNotLoaded()
+        OpenModule()
+        Dim tsv = TempCopy("Example.tsv")
+        Dim lines = File.ReadAllLines(tsv)
+        lines(12) = "xx:yy" & vbTab & "1.0$Lambda" & vbTab & "0.1$Volts" & vbTab
+        File.WriteAllLines(tsv, lines)
+        Dim result = ""
+        AppHost.Modal(Sub() result = DL.openTSVfile(tsv), Sub(d) d.Close())
+        Assert.Equal("?", result)
+        Assert.False(UI(Function() DL.DataLoaded))
     End Sub
 
     <Fact>
@@ -260,7 +277,11 @@ Public Class DataTests
                channel.MaxVal = 6
            End Sub)
         Assert.True(UI(Function() DL.SaveDefToolStripMenuItem.Enabled))
+        ' A cancelled save dialog leaves the template marked edited.
+        AppHost.Modal(Sub() Pick(DL.DataToolStripDropDownButton, "Save Template"), Sub(d) d.Close())
+        Assert.Equal("edited", UI(Function() CStr(DL.SaveDefToolStripMenuItem.Tag)))
         Assert.Equal("", WithFile(Sub() Pick(DL.DataToolStripDropDownButton, "Save Template"), saved))
+        Assert.Equal("", UI(Function() CStr(DL.SaveDefToolStripMenuItem.Tag)))
         Dim lines = File.ReadAllLines(saved)
         Assert.Equal(2, lines.Length)
         Assert.StartsWith("Innovate;LM-2 Lambda;0;0.5;1.5;True;FF0000", lines(0))
@@ -436,6 +457,8 @@ Public Class DataTests
                       End Sub)
         Assert.EndsWith(";0.9;1.5", UI(Function() DL.chartTemplate(0, 3)))
         Assert.True(UI(Function() DL.SaveOverlayToolStripMenuItem.Enabled))
+        AppHost.Modal(Sub() Pick(DL.ChartToolStripDropDownButton, "Save Template"), Sub(d) d.Close())
+        Assert.Equal("edited", UI(Function() CStr(DL.SaveOverlayToolStripMenuItem.Tag)))
         Assert.Equal("", WithFile(Sub() Pick(DL.ChartToolStripDropDownButton, "Save Template"), saved))
         Dim lines = File.ReadAllLines(saved)
         Assert.Equal(4, lines.Length)
@@ -464,6 +487,13 @@ Public Class DataTests
         ' Average of the first column (Aux 1 up to 0.5 V): 1.037, 1.074, 0.968, 0.931, 0.895.
         UI(Sub() DL.OverlayToolStripComboBox.SelectedIndex = 0)
         Assert.Equal(0.981, UI(Function() CDbl(DL.AvgDataGridView(0, 0).Value)), 3)
+        ' Their standard deviation (sample form) is 0.074.
+        UI(Sub() DL.OverlayToolStripComboBox.SelectedIndex = 4)
+        Assert.Equal(0.074, UI(Function() CDbl(DL.AvgDataGridView(0, 0).Value)), 3)
+        ' Loading the template again keeps the picked overlay on.
+        UI(Sub() DL.openODTFile(odt))
+        Assert.Equal("C0", UI(Function() DL.TreeView1.SelectedNode.Name))
+        Assert.StartsWith("LM-2 Lambda", UI(Function() DL.DataLabel.Text))
     End Sub
 
     <Fact>
@@ -593,6 +623,33 @@ Public Class DataTests
         AppHost.LastMessage = ""
         AppHost.Modal(Sub() Click(DL.ExportToolStripMenuItem), Sub(d) d.Close())
         Assert.Equal("Please Register software to enable saving of data.", AppHost.LastMessage)
+        ' A comparison file with a bad sample time: the program says so and the splash goes.
+        Dim bad = TempCopy("Example.tsv")
+        File.WriteAllText(bad, File.ReadAllText(bad).Replace("00:00:05.000", "bad time"))
+        Assert.StartsWith("Error loading comparison file", WithFile(Sub() Click(DL.OpenComparisonFileToolStripMenuItem), bad))
+        Assert.False(UI(Function() Frm.frmUpdatingSplash.Visible))
+    End Sub
+
+    <Fact>
+    Public Sub RelocatedRS232ChannelKeepsItsGaugeFieldsInTheTemplate()
+        OpenModule()
+        Dim before = UI(Function() Frm.frmRS232.DataGridView1.RowCount)
+        UI(Sub()
+               AppHost.Main.cls.addRS232Channel("RPM")
+               AppHost.Main.cls.addRS232Channel("Boost")
+           End Sub)
+        Dim tdt = TempCopy("Example.tdt")
+        File.WriteAllText(tdt, "RS-232;Boost;40;0;30;True;00FF00;5;25;FF0000;" & vbCrLf)
+        ' The channel is found at a new position; Yes saves that to the template.
+        AppHost.Modal(Sub() DL.openTDTFile(tdt), Sub(d) Press(d, "Yes"))
+        Dim moved = "RS-232;Boost;" & (before + 1) & ";0;30;True;00FF00;5;25;FF0000;"
+        Assert.Equal(moved, File.ReadAllLines(tdt)(0))
+        Assert.Equal(moved, UI(Function() DL.channelDefinition(0)))
+        UI(Sub()
+               Frm.frmRS232.DataGridView1.Rows.RemoveAt(before + 1)
+               Frm.frmRS232.DataGridView1.Rows.RemoveAt(before)
+               DL.openTDTFile(TempCopy("Example.tdt"))
+           End Sub)
     End Sub
 
     <Fact>
@@ -638,6 +695,17 @@ Public Class DataTests
                Click(DL.GoToPreviousToolStripMenuItem)
            End Sub)
         Assert.Equal(UI(Function() RowTime(18)) - 5 / 86400.0, UI(Function() DL.Chart1.ChartAreas(0).CursorX.Position), 8)
+        ' Statistics and the ordered X-Y chart leave the hidden samples out: the lambda minimum
+        ' is above 1.2, and both Y channels are drawn.
+        UI(Sub() Click(DL.TabStats))
+        Assert.True(UI(Function() CDbl(DL.DataGridViewTabStats(2, 0).Value)) > 1.2)
+        Assert.Equal("", Answer(Sub()
+                                    Click(DL.TabXY)
+                                    DL.X_ToolStripComboBox.SelectedIndex = 1
+                                    CType(DL.YAxisDataToolStripMenuItem.DropDownItems(0), ToolStripMenuItem).Checked = True
+                                    CType(DL.YAxisDataToolStripMenuItem.DropDownItems(1), ToolStripMenuItem).Checked = True
+                                End Sub))
+        Assert.True(UI(Function() DL.Chart3.Series(1).Points.Count) > 0)
         UI(Sub() Click(DL.RemoveFilterToolStripMenuItem))
         Assert.Equal(0, UI(Function() EmptyPoints()))
         Assert.Equal("Time (mm:ss)", UI(Function() DL.Chart1.ChartAreas(0).AxisX.Title))
@@ -765,5 +833,114 @@ Public Class DataTests
         Assert.Equal("LM-2 Lambda", UI(Function() DL.Chart3.Series(0).Name))
         Dim rows = UI(Function() Field(Of DataTable)("dTable").Rows.Count)
         Assert.InRange(UI(Function() DL.Chart3.Series(0).Points.Count), rows - 1, rows)
+    End Sub
+
+    <Fact>
+    Public Sub XYDataManagerRemoveShowsTheTemplateLeftAndACancelledRenameKeepsTheName()
+        OpenLog()
+        Dim xym = TempCopy("XYData.xym")
+        File.WriteAllLines(xym, {"First;LM-2 Aux 1;LM-2 Lambda,;Point Chart;0;0;", "Second;LM-2 Lambda;LM-2 Aux 1,;Point Chart;0;0;", "Third;LM-2 Aux 1;LM-2 Lambda,;Point Chart;0;0;"})
+        Dim saved = UI(Function() Frm.frmXYManager.iXYFile)
+        UI(Sub() Frm.frmXYManager.iXYFile = xym)
+        Try
+            Dim warned As Boolean, xShown As String = ""
+            AppHost.Modal(Sub() Click(DL.XYDataManagerToolStripMenuItem),
+                          Sub(d)
+                              Dim mgr = TryCast(d, frmXYManager)
+                              If mgr Is Nothing Then
+                                  Press(d, "Yes")
+                                  Return
+                              End If
+                              mgr.TreeView1.SelectedNode = mgr.TreeView1.Nodes(0)
+                              warned = System.Windows.Forms.Application.OpenForms.Cast(Of Form).Any(Function(f) f.Controls.OfType(Of Label).Any(Function(l) l.Text.StartsWith("Some Y-Axis")))
+                              mgr.BeginInvoke(New Action(Sub()
+                                                               mgr.bRemove.PerformClick()
+                                                               xShown = mgr.XComboBox1.Text
+                                                               mgr.Close()
+                                                           End Sub))
+                          End Sub)
+            Assert.False(warned)
+            Assert.Equal(2, File.ReadAllLines(xym).Length)
+            Assert.Equal("LM-2 Lambda", xShown)
+            AppHost.Modal(Sub() Click(DL.XYDataManagerToolStripMenuItem),
+                          Sub(d)
+                              Dim mgr = TryCast(d, frmXYManager)
+                              If mgr Is Nothing Then
+                                  Press(d, If(d.Controls.OfType(Of TextBox).Any(), "Cancel", "Yes"))
+                                  Return
+                              End If
+                              mgr.TreeView1.SelectedNode = mgr.TreeView1.Nodes(0)
+                              mgr.BeginInvoke(New Action(Sub()
+                                                               mgr.bRename.PerformClick()
+                                                               mgr.Close()
+                                                           End Sub))
+                          End Sub)
+            Assert.StartsWith("Second;", File.ReadAllLines(xym)(0))
+        Finally
+            UI(Sub() Frm.frmXYManager.iXYFile = saved)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OverlayCellsTakeEachPointsOwnRowAndColumn()
+        AppHost.OpenExample()
+        OpenModule()
+        ' The first sample reads 5000 on Aux 1, past the last column of both tables; the second
+        ' has no lambda.
+        Dim tsv = TempCopy("Example.tsv")
+        Dim lines = File.ReadAllLines(tsv)
+        lines(7) = lines(7).Replace(vbTab & "0.2$Volts", vbTab & "5000$Volts")
+        lines(8) = lines(8).Replace("1.074$Lambda", "")
+        File.WriteAllLines(tsv, lines)
+        ' Fuel Map by lambda (rows) and Aux 1 (columns); Lambda Target by Aux 1 with no data filter.
+        Dim odt = Path.Combine(Path.GetDirectoryName(tsv), "Two.odt")
+        File.WriteAllLines(odt, {"Fuel Overlay;Fuel Map;0;False;{none}", "Innovate;LM-2 Lambda;0;Value", "Innovate;LM-2 Aux 1;1;Value", "Innovate;LM-2 Lambda;0;0.5;1.5",
+                                 "Lambda Overlay;Lambda Target;1;False;{none}", "Innovate;LM-2 Aux 1;1;Value", "Innovate;LM-2 Aux 1;1;Value", "Innovate;LM-2 Lambda;0"})
+        UI(Sub()
+               DL.openTSVfile(tsv)
+               Click(DL.TabOverlay)
+               DL.openODTFile(odt)
+               DL.TreeView1.SelectedNode = DL.TreeView1.Nodes(1)
+               DL.OverlayToolStripComboBox.SelectedIndex = 1
+           End Sub)
+        ' Its lambda (1.037, under the first row's 20) keeps the 5000 V sample in row 0.
+        Assert.Equal("1", UI(Function() DL.AvgDataGridView(7, 0).Value.ToString))
+        Assert.Equal("", UI(Function() DL.AvgDataGridView(7, 7).Value.ToString))
+        ' Up to 0.5 V: rows 26..28 (0.968, 0.931, 0.895); row 1, with no lambda, is not counted.
+        UI(Sub() DL.TreeView1.SelectedNode = DL.TreeView1.Nodes(2))
+        Assert.Equal("3", UI(Function() DL.AvgDataGridView(0, 0).Value.ToString))
+        UI(Sub() DL.OverlayToolStripComboBox.SelectedIndex = 0)
+        Assert.Equal(0.93, UI(Function() CDbl(DL.AvgDataGridView(0, 0).Value)), 2)
+    End Sub
+
+    <Fact>
+    Public Sub OverlayOnALogWithoutItsChannelSaysSo()
+        AppHost.OpenExample()
+        OpenLog()
+        UI(Sub()
+               Click(DL.TabOverlay)
+               DL.openODTFile(TempCopy("Example.odt"))
+               DL.TreeView1.SelectedNode = DL.TreeView1.Nodes(1)
+           End Sub)
+        Dim tsv = TempCopy("Example.tsv")
+        File.WriteAllText(tsv, File.ReadAllText(tsv).Replace("LM-2 Aux 1", "LM-2 Aux 2"))
+        Assert.Equal("Row Data Undefined, please review Overlay and Trace definitions!", Answer(Sub() DL.openTSVfile(tsv)))
+    End Sub
+
+    <Fact>
+    Public Sub TemplatesSavedWithoutAnExtensionGetTheirOwn()
+        AppHost.OpenExample()
+        OpenLog()
+        Dim odt = TempCopy("Example.odt")
+        Dim folder = Path.GetDirectoryName(odt)
+        UI(Sub()
+               DL.openODTFile(odt)
+               DL.SaveOverlayToolStripMenuItem.Enabled = True
+           End Sub)
+        WithFile(Sub() Pick(DL.ChartToolStripDropDownButton, "Save Template"), Path.Combine(folder, "Overlay"))
+        Assert.True(File.Exists(Path.Combine(folder, "Overlay.odt")))
+        UI(Sub() DL.SaveDefToolStripMenuItem.Enabled = True)
+        WithFile(Sub() Pick(DL.DataToolStripDropDownButton, "Save Template"), Path.Combine(folder, "Trending"))
+        Assert.True(File.Exists(Path.Combine(folder, "Trending.tdt")))
     End Sub
 End Class

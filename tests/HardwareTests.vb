@@ -193,6 +193,27 @@ Public Class HardwareTests
     End Sub
 
     <Fact>
+    Public Sub BelrivoTrace_PacketCountOver255_ReleasesTheTraceFile()
+        UI(Sub() Main.BelrivoProductsToolStripMenuItem.PerformClick())
+        Dim csv = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".csv")
+        UI(Sub() Global.Tuner_Express.My.Settings.BelrivoTracePackets = 300)
+        AppHost.Modal(Sub() Frm.frmBelrivo.Emulation("Enable ROM Tracing To File"), Sub(d) AnswerFile(d, csv))
+        UI(Sub() Global.Tuner_Express.My.Settings.BelrivoTracePackets = 10)
+        Assert.Contains("Trace Settings,", File.ReadAllText(csv))
+    End Sub
+
+    <Fact>
+    Public Sub BelrivoSettings_HexOffsetWithE_IsKeptAsHex()
+        UI(Sub() Main.BelrivoProductsToolStripMenuItem.PerformClick())
+        Dim page = Assert.IsType(Of pBelrivo)(SettingsPage(Sub() Frm.frmBelrivo.SettingsToolStripButton.PerformClick()))
+        UI(Sub() page.BelrivoWriteOffset = "8E00")
+        Assert.Equal("8E00", UI(Function() page.BelrivoWriteOffset))
+        Answer(Sub() Frm.frmBelrivo.Emulation("Write Value", 0, 0))
+        Assert.Equal(&H8E00, UI(Function() Frm.frmBelrivo.Belrivo_Offset))
+        UI(Sub() page.BelrivoWriteOffset = "0x8000")
+    End Sub
+
+    <Fact>
     Public Sub LoopbackTest_ShowsItsPortSettings_AndTestReportsThePortFailure()
         Dim page As Object = Nothing
         AppHost.LastMessage = ""

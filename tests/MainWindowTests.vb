@@ -121,11 +121,13 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub ToolsOptions_ListsTheSettingsPages_AndShowsThePickedOne()
-        Dim pages As New List(Of String), picked As Object = Nothing, collapsed As Boolean = True
+        Dim pages As New List(Of String), picked As Object = Nothing, collapsed As Boolean = True, general As String = ""
         AppHost.Modal(Sub() Main.OptionsToolStripMenuItem.PerformClick(),
                       Sub(d)
                           collapsed = Frm.frmAppOptions.SplitContainer1.Panel1Collapsed
                           pages.AddRange(Frm.frmAppOptions.ListBox1.Items.Cast(Of String))
+                          Frm.frmAppOptions.ListBox1.SelectedItem = "General"
+                          general = CType(Frm.frmAppOptions.PropertyGrid1.SelectedObject, GeneralSettings).StartupPosition
                           Frm.frmAppOptions.ListBox1.SelectedItem = "RS-232"
                           picked = Frm.frmAppOptions.PropertyGrid1.SelectedObject
                           d.Close()
@@ -133,6 +135,8 @@ Public Class MainWindowTests
         Assert.False(collapsed)
         Assert.Equal(10, pages.Count)
         Assert.IsType(Of pRS232)(picked)
+        ' The General page names the main window's start position.
+        Assert.Equal(UI(Function() Main.StartPosition.ToString()), general)
     End Sub
 
     <Fact>
@@ -204,6 +208,80 @@ Public Class MainWindowTests
         Assert.Equal(before, UI(Function() Main.ROMData(&H25).ToString("X2")))
         Assert.False(UI(Function() Main.ROM_Modified))
         CloseDataFile()
+    End Sub
+
+    <Fact>
+    Public Sub HexEditor_AFileWhoseLengthIsNotAMultipleOf16_ShowsItsLastBytes()
+        CloseDataFile()
+        Dim bin = TempCopy("Example.bin")
+        File.WriteAllBytes(bin, File.ReadAllBytes(bin).Concat({CByte(1), CByte(2), CByte(3)}).ToArray())
+        AppHost.OpenExample(bin)
+        Dim rows As Integer, lastRow As String = "", past As Object = Nothing
+        AppHost.Modal(Sub() Main.HexEditorToolStripMenuItem.PerformClick(),
+                      Sub(d)
+                          Dim grid = Frm.frmHexEditor.DataGridView1
+                          rows = grid.RowCount
+                          lastRow = String.Join(" ", Enumerable.Range(0, 3).Select(Function(c) CStr(grid.Item(c, 16).Value)))
+                          ' A cell past the last byte takes no value.
+                          grid.Item(3, 16).Value = "FF"
+                          Raise(grid, "OnCellEndEdit", New DataGridViewCellEventArgs(3, 16))
+                          past = grid.Item(3, 16).Value
+                          d.Close()
+                      End Sub)
+        Assert.Equal(17, rows)
+        Assert.Equal("01 02 03", lastRow)
+        Assert.IsType(Of DBNull)(past)
+        Assert.Equal(259, UI(Function() Main.ROMData.Length))
+        CloseDataFile()
+    End Sub
+
+    <Fact>
+    Public Sub OpenDataFile_YesToSaveButTheSaveIsRefused_KeepsTheEdits()
+        OpenThroughMenu()
+        UI(Sub() Main.cls.WriteByte("16", "99"))
+        Dim fileDialog = False
+        AppHost.Modal(Sub() Main.OpenToolStripMenuItem.PerformClick(),
+                      Sub(d)
+                          If IsFileDialog(d) Then fileDialog = True
+                          If AppHost.LastMessage.StartsWith("Data File has been modified") AndAlso Not IsFileDialog(d) Then
+                              AppHost.LastMessage = ""
+                              Press(d, "Yes")
+                          Else
+                              d.Close()
+                          End If
+                      End Sub)
+        Assert.Equal("Please Register software to enable saving of data.", AppHost.LastMessage)
+        Assert.False(fileDialog)
+        Assert.True(UI(Function() Main.ROM_Modified))
+        Assert.Equal(99, CInt(UI(Function() Main.ROMData(16))))
+        CloseDataFile()
+    End Sub
+
+    <Fact>
+    Public Sub RecentFile_CancelOnTheSavePrompt_KeepsTheOpenFileAndItsEdits()
+        Dim first = OpenThroughMenu()
+        CloseDataFile()
+        Dim second = OpenThroughMenu()
+        UI(Sub() Main.cls.WriteByte("16", "99"))
+        AppHost.Modal(Sub() Main.RecentToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = first).PerformClick(),
+                      Sub(d) Press(d, "Cancel"))
+        Assert.Equal(second, UI(Function() Main.FileLocation))
+        Assert.Equal(99, CInt(UI(Function() Main.ROMData(16))))
+        Assert.True(UI(Function() Main.ROM_Modified))
+        CloseDataFile()
+    End Sub
+
+    <Fact>
+    Public Sub OpenDataFile_ThatCannotBeRead_LeavesNoFileOpenUnderItsName()
+        Dim first = OpenThroughMenu()
+        Dim locked = TempCopy("Example.bin")
+        Using hold As New FileStream(locked, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+            AppHost.Modal(Sub() Main.OpenToolStripMenuItem.PerformClick(), Sub(d) If IsFileDialog(d) Then AnswerFile(d, locked) Else d.Close())
+        End Using
+        Assert.Contains(Path.GetFileName(locked), AppHost.LastMessage)
+        Assert.False(UI(Function() Main.ROM_Open))
+        Assert.NotEqual(locked, UI(Function() Main.FileLocation))
+        Assert.Equal("Data File: {none}", NodeText("NodeDataFile"))
     End Sub
 
     <Fact>
@@ -382,6 +460,36 @@ Public Class MainWindowTests
         UI(Sub() Main.loadDashBoard())
         Assert.Equal(saved, panels())
         File.Delete(folder & "Test Layout.config")
+    End Sub
+
+    <Fact>
+    Public Sub Dashboards_AddingAnExistingNameAsksAndRenamingToItselfDoesNothing()
+        Dim folder = UI(Function() Frm.frmDashboardManager.iDashBoardFolder)
+        Dim listed = 0, messages As New List(Of String)
+        AppHost.Modal(Sub() Main.DashboardManagerToolStripMenuItem.PerformClick(),
+                      Sub(d)
+                          Dim manager = TryCast(d, frmDashboardManager)
+                          If manager IsNot Nothing Then
+                              d.BeginInvoke(New Action(Sub()
+                                                           Press(d, "Add")
+                                                           Press(d, "Add")
+                                                           manager.TreeView1.SelectedNode = manager.TreeView1.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Twice")
+                                                           Press(d, "Rename")
+                                                           listed = manager.TreeView1.Nodes.Cast(Of TreeNode).Count(Function(n) n.Text = "Twice")
+                                                           d.Close()
+                                                       End Sub))
+                          ElseIf d.Controls.OfType(Of TextBox).Any() Then
+                              d.Controls.OfType(Of TextBox).First().Text = "Twice"
+                              Press(d, "OK")
+                          Else
+                              messages.Add(AppHost.LastMessage)
+                              Press(d, "Yes", "OK")
+                          End If
+                      End Sub)
+        ' The second Add asks before overwriting and lists the layout once; OK on the same name renames nothing.
+        Assert.Equal(1, listed)
+        Assert.Equal({"A Dash Board with this name already exists. Would you like to overwrite it?"}, messages)
+        File.Delete(folder & "Twice.config")
     End Sub
 
     <Fact>

@@ -236,6 +236,112 @@ Public Class TablesTests
             Next
         Next
         Assert.Equal("Paste @ 4 cells", UI(Function() T.UndoToolStripMenuItem.DropDownItems(0).Text))
+        ' On the last row the block keeps to the rows that are left, with its undo entry.
+        SelectBlock(0, 0, 1, 1)
+        UI(Sub() Click(T.CopyToolStripMenuItem))
+        SelectBlock(7, 5, 7, 5)
+        UI(Sub() Click(T.PasteToolStripMenuItem))
+        Assert.Equal(Data(FuelMap + 1), Data(FuelMap + 7 * 8 + 6))
+        Assert.Equal("Paste @ 2 cells", UI(Function() T.UndoToolStripMenuItem.DropDownItems(0).Text))
+    End Sub
+
+    ''' <summary>Opens the example with its handler changed by edit; Fuel Map shows.</summary>
+    Private Shared Sub OpenWithHandler(edit As Func(Of String, String), Optional loadMessage As Boolean = False)
+        Dim bin = TempCopy("Example.bin")
+        Dim vdh = Path.Combine(Path.GetDirectoryName(bin), "Example.vdh")
+        File.WriteAllText(vdh, edit(File.ReadAllText(vdh)))
+        If loadMessage Then
+            UI(Sub()
+                   If Main.ROM_Open Then
+                       Main.ROM_Modified = False
+                       Main.File_Operations("Close File")
+                   End If
+                   Main.LoadHandler(vdh, False)
+                   Main.File_Operations("Open File", bin, vdh)
+               End Sub)
+            CloseLoadMessage()
+        Else
+            AppHost.OpenExample(bin)
+        End If
+        WaitForTable("Fuel Map")
+    End Sub
+
+    ''' <summary>Waits for the message box that a table load shows, closes it and returns its text.</summary>
+    Private Shared Function CloseLoadMessage() As String
+        WaitFor(Function() System.Windows.Forms.Application.OpenForms.Cast(Of Form).Any(Function(f) f.Visible AndAlso f.Modal), "no message shown")
+        Return UI(Function() CloseDialogs())
+    End Function
+
+    Private Shared Sub Pick2(name As String)
+        UI(Sub()
+               T.Text = ""
+               T.TablesComboBox.SelectedIndex = -1
+               T.TablesComboBox.SelectedItem = name
+           End Sub)
+        WaitForTable(name)
+    End Sub
+
+    <Fact>
+    Public Sub PercentageOnNegativeCellsMovesEachTheSameWay()
+        OpenWithHandler(Function(h) h.Replace("CellText(FUEL_MAP + row * 8 + col, 1)", "CellText(FUEL_MAP + row * 8 + col, -1)").Replace("WriteCell(FUEL_MAP + row * 8 + col, value, 1)", "WriteCell(FUEL_MAP + row * 8 + col, value, -1)"))
+        Dim before = {Data(FuelMap + 5 * 8 + 1), Data(FuelMap + 5 * 8 + 2)}
+        SelectBlock(5, 1, 5, 2)
+        UI(Sub()
+               T.MathToolStripComboBox1.Text = "Percentage (+/-)"
+               T.MathToolStripTextBox1.Text = "10"
+           End Sub)
+        UI(Sub() Click(T.ToolStripButton1))
+        ' -109 and -118 at +10% give -98 and -106 (see the comment at the Percentage case).
+        Assert.Equal(CLng(before(0) * 0.9), Data(FuelMap + 5 * 8 + 1))
+        Assert.Equal(CLng(before(1) * 0.9), Data(FuelMap + 5 * 8 + 2))
+    End Sub
+
+    <Fact>
+    Public Sub SmoothingOverANonNumericCellChangesNothing()
+        OpenWithHandler(Function(h) h.Replace("DisplayData = CellText(FUEL_MAP + row * 8 + col, 1)", "DisplayData = CellText(FUEL_MAP + row * 8 + col, 1)" & vbCrLf & "                If row = 2 And col = 3 Then DisplayData = ""n/a"""), True)
+        Dim before = Data(FuelMap + 2 * 8 + 4)
+        SelectBlock(1, 2, 3, 4)
+        UI(Sub()
+               T.MathToolStripComboBox1.Text = "Smooth by Row"
+               T.MathToolStripTextBox1.Text = "0"
+           End Sub)
+        AppHost.Answer(Sub() Click(T.ToolStripButton1))
+        Assert.Equal(before, Data(FuelMap + 2 * 8 + 4))
+    End Sub
+
+    <Fact>
+    Public Sub ATableWhoseScriptFailsLeavesTheModuleUsable()
+        OpenWithHandler(Function(h) h.Replace("Call File.SetTableAxis(""Aux 1 (V)""", "x = CInt(""none"")" & vbCrLf & "            Call File.SetTableAxis(""Aux 1 (V)"""))
+        UI(Sub() T.TablesComboBox.SelectedItem = "Lambda Target")
+        Assert.Contains("Error loading table", CloseLoadMessage())
+        WaitFor(Function() Not T.changingTables, "the Table module stays in its loading state")
+    End Sub
+
+    <Fact>
+    Public Sub EqualColumnHeadersLoadWithIncrementNumbering()
+        Dim saved = Global.Tuner_Express.My.Settings.TableIncrementColumn
+        Try
+            Global.Tuner_Express.My.Settings.TableIncrementColumn = True
+            OpenWithHandler(Function(h) h.Replace("""0.5;1.0;1.5;2.0;2.5;3.0;4.0;5.0""", """0.5;1.0;1.0;2.0;2.5;3.0;4.0;5.0"""))
+            Pick2("Lambda Target")
+            Assert.Equal(8, UI(Function() T.DataGridView1.ColumnCount))
+            Assert.Equal(vbCrLf & "1.0(2)", UI(Function() T.DataGridView1.Columns(2).HeaderText))
+        Finally
+            Global.Tuner_Express.My.Settings.TableIncrementColumn = saved
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ChartRedrawsAfterATableItCouldNotDraw()
+        Dim bin = TempCopy("Example.bin")
+        Dim csv = Path.Combine(Path.GetDirectoryName(bin), "Example Table.csv")
+        File.WriteAllText(csv, File.ReadAllText(csv).Replace("40,15,18", "40,15,"))
+        AppHost.OpenExample(bin)
+        WaitForTable("Fuel Map")
+        UI(Sub() T.TablesComboBox.SelectedItem = "Example Table")
+        CloseLoadMessage()
+        Pick2("Fuel Map")
+        Assert.Equal(0, UI(Function() CInt(T.Chart1.GetType().GetField("_suspendCount", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(T.Chart1))))
     End Sub
 
     <Fact>
@@ -387,5 +493,30 @@ Public Class TablesTests
         Pick("Example Table")
         UI(Sub() Main.File_Operations("Reload File"))
         WaitForTable("Example Table")
+    End Sub
+
+    <Fact>
+    Public Sub ColumnIncrementWithNoFileOpenShowsNoMessage()
+        Pick("Fuel Map")
+        UI(Sub()
+               Main.ROM_Modified = False
+               Main.File_Operations("Close File")
+           End Sub)
+        Dim shown = AppHost.Answer(Sub()
+                                        Dim p As New pTables()
+                                        p.IncrementColumnHeader = Global.Tuner_Express.My.Settings.TableIncrementColumn
+                                    End Sub)
+        Assert.Equal("", shown)
+    End Sub
+
+    <Fact>
+    Public Sub ACsvTableWithAShortRowLeavesTheModuleUsable()
+        Dim bin = TempCopy("Example.bin")
+        Dim csv = Path.Combine(Path.GetDirectoryName(bin), "Example Table.csv")
+        File.WriteAllText(csv, File.ReadAllText(csv).Replace("40,15,18,21,24,27", "40,15,18"))
+        AppHost.OpenExample(bin)
+        WaitForTable("Fuel Map")
+        UI(Sub() T.TablesComboBox.SelectedItem = "Example Table")
+        WaitFor(Function() T.Text = "Tables: Example Table" AndAlso Not T.changingTables, "the Table module stays in its loading state")
     End Sub
 End Class
