@@ -129,7 +129,7 @@ Partial Public Class frmMain
 
         Dim iResponse As Integer
 
-        ' Anything thrown and not caught below is swallowed here without a message, and state is
+        ' Anything thrown and not caught below is reported here with a message, and state is
         ' left as far as the failing step got.
         Try
 
@@ -155,11 +155,12 @@ Partial Public Class frmMain
                         If ROM_Modified = True Then
                             iResponse = MessageBox.Show("Data File has been modified, would you like to Save before closing?", "Save before closing?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
 
-                            ' Yes saves and then closes, Cancel (2) aborts, and No (7) closes
-                            ' without saving.
+                            ' Yes saves and then closes (a failed or refused save aborts), Cancel
+                            ' (2) aborts, and No (7) closes without saving.
                             Select Case iResponse
                                 Case 6
                                     SaveToolStripMenuItem.PerformClick()
+                                    If ROM_Modified = True Then Exit Sub
                                 Case 2
                                     Exit Sub
                                 Case 7
@@ -180,7 +181,7 @@ Partial Public Class frmMain
                         Array.Clear(cls.ChildNode, 1, 60)
 
 
-                        Array.Clear(ROMData, 0, UBound(ROMData))
+                        Array.Clear(ROMData, 0, ROMData.Length)
 
                         'sets the app main caption text (if mdi setting allows).
                         frmNavigation.TreeView1.Nodes("NodeFiles").Nodes("NodeDataFile").Text = "Data File: {none}"
@@ -255,6 +256,9 @@ Partial Public Class frmMain
 
                     Try
 
+                        Dim iPreviousLocation As String = FileLocation
+                        Dim iPreviousTitle As String = FileTitle
+                        Dim iPreviousData As Byte() = ROMData
                         FileLocation = iLocation
                         FileTitle = System.IO.Path.GetFileName(iLocation)
 
@@ -270,12 +274,14 @@ Partial Public Class frmMain
                                 For column As Integer = 0 To 15
                                     dt.Columns.Add(Hex(column))
                                 Next
-                                ' One row per 16 bytes, so 32768 bytes give 2048 rows.
-                                ' ROMData.Length is expected to be a multiple of 16.
-                                For row As Integer = 0 To CInt(ROMData.Length / 16) - 1
+                                ' One row per 16 bytes, so 32768 bytes give 2048 rows. A last
+                                ' row of fewer than 16 bytes leaves its other cells empty.
+                                For row As Integer = 0 To ((ROMData.Length + 15) \ 16) - 1
                                     dr = dt.NewRow
                                     For column As Integer = 0 To 15
-                                        dr(column) = ROMData(column + (row * 16)).ToString("X2")
+                                        If column + (row * 16) < ROMData.Length Then
+                                            dr(column) = ROMData(column + (row * 16)).ToString("X2")
+                                        End If
                                     Next
                                     dt.Rows.Add(dr)
                                 Next
@@ -289,11 +295,17 @@ Partial Public Class frmMain
                                 If My.Settings.MainDisplayName = True Then Text = "Tuner Express <" + FileTitle + ">"
 
                             Catch ex As Exception
-                                ' Any read or table failure is reported, and execution continues
-                                ' below with whatever ROMData holds. If ROMData is Nothing, UBound
-                                ' throws into the outer catch.
+                                ' Any read or table failure is reported. A failed read keeps the
+                                ' previous file's location and stops here; a table failure continues
+                                ' below with the bytes that were read.
                                 frmNavigation.TreeView1.Nodes("NodeFiles").Nodes("NodeDataFile").Text = "Data File: " + FileTitle + " (read-only)"
                                 MsgBox(ex.Message)
+                                If ROMData Is iPreviousData Then
+                                    FileLocation = iPreviousLocation
+                                    FileTitle = iPreviousTitle
+                                    frmNavigation.TreeView1.Nodes("NodeFiles").Nodes("NodeDataFile").Text = If(ROM_Open, "Data File: " + FileTitle, "Data File: {none}")
+                                    Exit Sub
+                                End If
                             End Try
 
                             ' UBound is the last index, so a 32768-byte file gives ROMLength
@@ -499,6 +511,7 @@ Save_Recent_Files:
             End Select
 
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -575,6 +588,7 @@ Save_Recent_Files:
 
         'reset all views to make menuing work way more abetter
         CloseFileToolStripMenuItem.PerformClick()
+        If ROM_Open = True Then Exit Sub
 
         'appends the new file to the top and corrects does not add duplicates
 
