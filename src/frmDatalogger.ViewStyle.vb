@@ -1,12 +1,10 @@
 Option Explicit On
-Imports Tuner_Express.cls
 
 Imports System.Security.Permissions
 
 Imports System
 Imports System.Drawing
 Imports System.Windows.Forms
-Imports Tuner_Express.GlobalVariables
 
 
 Partial Public Class frmDatalogger
