@@ -55,7 +55,7 @@ Partial Public Class frmDatalogger
                 ' Any exception ends the search without a message. This covers a filterSelection
                 ' past the end of the file, a missing field, or a value CDbl cannot read.
                 Try
-                    If Not File.Exists(frmDataloggerSearch.iHardwareFile) Then
+                    If Not File.Exists(frmDataloggerSearch.filterFile) Then
                         MessageBox.Show("Search.dsm cannot be found!", "Search Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End If
@@ -64,7 +64,7 @@ Partial Public Class frmDatalogger
                     Dim found(), tuneFile(), command, channelList() As String
                     Dim i, ii As Integer
 
-                    tuneFile = File.ReadAllLines(frmDataloggerSearch.iHardwareFile)
+                    tuneFile = File.ReadAllLines(frmDataloggerSearch.filterFile)
                     ' The filter line is read fresh from the file on every search, at index
                     ' filterSelection. Its ";" fields come in groups of four starting at index 1:
                     ' combiner, channel name, operator, value. Condition 0 uses fields 1-4 and
@@ -201,7 +201,7 @@ Partial Public Class frmDatalogger
                 DGVContextMenuStrip.Hide()
 
                 Try
-                    If Not File.Exists(frmDataloggerSearch.iHardwareFile) Then
+                    If Not File.Exists(frmDataloggerSearch.filterFile) Then
                         MessageBox.Show("Search.dsm cannot be found!", "Search Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End If
@@ -210,7 +210,7 @@ Partial Public Class frmDatalogger
                     Dim found(), tuneFile(), command, channelList() As String
                     Dim i, ii As Integer
 
-                    tuneFile = File.ReadAllLines(frmDataloggerSearch.iHardwareFile)
+                    tuneFile = File.ReadAllLines(frmDataloggerSearch.filterFile)
                     found = Split(tuneFile(filterSelection), ";")  ' make sure this is breaking up benchmark and filter equations correctly.
 
                     command = ""

@@ -17,12 +17,12 @@ Partial Public Class frmDatalogger
         Dim iSearchPart As ToolStripMenuItem
 
         'Check if Hardware file exists and, if it doesn't, create it
-        If IO.File.Exists(My.Forms.frmDataloggerSearch.iHardwareFile) Then
+        If IO.File.Exists(My.Forms.frmDataloggerSearch.filterFile) Then
             'continue -- frmDataloggerSearch will create file if it doesn't exist and a previous version exists
         Else
             'If file doesn't exist then create an empty file
             Try
-                File.Create(My.Forms.frmDataloggerSearch.iHardwareFile).Close()
+                File.Create(My.Forms.frmDataloggerSearch.filterFile).Close()
                 ' A newly created file is empty, so there is nothing to load and the existing menu
                 ' items are left as they are.
                 Exit Sub
@@ -45,7 +45,7 @@ Partial Public Class frmDatalogger
                 SearchToolStripMenuItem.DropDownItems.RemoveAt(0)
             Next i
             'Read in hardware file
-            iLines = System.IO.File.ReadAllLines(My.Forms.frmDataloggerSearch.iHardwareFile)
+            iLines = System.IO.File.ReadAllLines(My.Forms.frmDataloggerSearch.filterFile)
             'Initialize count
             iCount = 0
             'Iterate through each line in the file

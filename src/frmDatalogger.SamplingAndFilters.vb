@@ -321,7 +321,7 @@ Partial Public Class frmDatalogger
         Dim logic, logic1 As String
         Dim ChannelName As String = e.ClickedItem.Text
         'make sure that the search file actually exists before attempting to read it
-        If IO.File.Exists(frmDataloggerSearch.iHardwareFile) Then
+        If IO.File.Exists(frmDataloggerSearch.filterFile) Then
         Else
             filterSelection = 0
             MessageBox.Show("Search.dsm cannot be found!", "Search Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -341,7 +341,7 @@ Partial Public Class frmDatalogger
                 End If
             Next
 
-            Dim listOfDefinedSearches() As String = File.ReadAllLines(frmDataloggerSearch.iHardwareFile)
+            Dim listOfDefinedSearches() As String = File.ReadAllLines(frmDataloggerSearch.filterFile)
 
 
             Dim logicfilter() As String = Split(listOfDefinedSearches(e.ClickedItem.Tag), ";")

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Filter Manager. Filters are kept one per line in iHardwareFile as "name;" followed by one
+''' Filter Manager. Filters are kept one per line in filterFile as "name;" followed by one
 ''' "logic;channel;condition;value;" group per condition, the form loadSearch and the Go to
 ''' Next/Previous searches read.
 ''' </summary>
@@ -13,7 +13,7 @@ Public Class frmDataloggerSearch
     ''' </summary>
     Private currentTreeView As Integer = 0
     Private iFileArray() As String
-    Public iHardwareFile As String = frmMain.userFolder & "\User Files\Search.dsm"
+    Public filterFile As String = frmMain.userFolder & "\User Files\Search.dsm"
 
     Private Sub frmDataloggerSearch_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
         ' Rebuilds the datalogger's filter menu from the file as saved here.
@@ -29,7 +29,7 @@ Public Class frmDataloggerSearch
             Next
             DataGridView1.Rows.Clear()
             NumLoaded = 0
-            iFileArray = IO.File.ReadAllLines(iHardwareFile)
+            iFileArray = IO.File.ReadAllLines(filterFile)
             TreeView1.Nodes.Clear()
             For Each element In iFileArray
                 TreeView1.Nodes.Add(Split(element, ";")(0))
@@ -62,8 +62,8 @@ Public Class frmDataloggerSearch
             ReDim Preserve iFileArray(NumLoaded)
             iFileArray(NumLoaded) = filterLine(iFileName)
             NumLoaded = NumLoaded + 1
-            IO.File.WriteAllLines(iHardwareFile, iFileArray)
-            iFileArray = IO.File.ReadAllLines(iHardwareFile)
+            IO.File.WriteAllLines(filterFile, iFileArray)
+            iFileArray = IO.File.ReadAllLines(filterFile)
             NotificationManager.Show(Me, "Addition Saved Successfully", Color.Blue, 800)
         Catch ex As Exception
             MessageBox.Show("Error adding Filter: " & vbCrLf & ex.Message, "Filter Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -89,8 +89,8 @@ Public Class frmDataloggerSearch
                 bRename.Enabled = False
                 bSave.Enabled = False
             End If
-            IO.File.WriteAllLines(iHardwareFile, NewStrArray)
-            iFileArray = IO.File.ReadAllLines(iHardwareFile)
+            IO.File.WriteAllLines(filterFile, NewStrArray)
+            iFileArray = IO.File.ReadAllLines(filterFile)
             NotificationManager.Show(Me, "Removed Successfully", Color.Blue, 800)
         Catch ex As Exception
             MessageBox.Show("Error removing Filter: " & vbCrLf & ex.Message, "Filter Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -105,8 +105,8 @@ Public Class frmDataloggerSearch
             ' Only the name before the first ";" changes.
             iFileArray(currentTreeView) = iFileName & Mid(iFileArray(currentTreeView), Len(iHolder) + 1)
             TreeView1.SelectedNode.Text = iFileName
-            IO.File.WriteAllLines(iHardwareFile, iFileArray)
-            iFileArray = IO.File.ReadAllLines(iHardwareFile)
+            IO.File.WriteAllLines(filterFile, iFileArray)
+            iFileArray = IO.File.ReadAllLines(filterFile)
             NotificationManager.Show(Me, "Rename Saved Successfully", Color.Blue, 800)
         Catch ex As Exception
             MessageBox.Show("Error renaming Filter: " & vbCrLf & ex.Message, "Filter Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -117,8 +117,8 @@ Public Class frmDataloggerSearch
         Try
             ' The name is kept; the conditions are rebuilt from the grid.
             iFileArray(currentTreeView) = filterLine(Split(iFileArray(currentTreeView), ";")(0))
-            IO.File.WriteAllLines(iHardwareFile, iFileArray)
-            iFileArray = IO.File.ReadAllLines(iHardwareFile)
+            IO.File.WriteAllLines(filterFile, iFileArray)
+            iFileArray = IO.File.ReadAllLines(filterFile)
             NotificationManager.Show(Me, "Updates Saved Successfully", Color.Blue, 800)
         Catch ex As Exception
             MessageBox.Show("Error updating Filter: " & vbCrLf & ex.Message, "Filter Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -670,7 +670,7 @@ Public Class DataTests
                               AnswerName(d, "Lean")
                           End If
                       End Sub)
-        Assert.Contains("Lean;;LM-2 Lambda;is greater than >;1.2;", File.ReadAllLines(UI(Function() Frm.frmDataloggerSearch.iHardwareFile)))
+        Assert.Contains("Lean;;LM-2 Lambda;is greater than >;1.2;", File.ReadAllLines(UI(Function() Frm.frmDataloggerSearch.filterFile)))
         ' Select Filter hides every sample with lambda 1.2 or less, and Chart1 repaints.
         Dim repaints = 0
         Dim repainted As InvalidateEventHandler = Sub(s, e) repaints += 1
