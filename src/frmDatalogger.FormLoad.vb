@@ -229,7 +229,7 @@ Partial Public Class frmDatalogger
             DataGridViewTabStats.AlternatingRowsDefaultCellStyle.BackColor = My.Settings.GDataGridBackColorAlternating
 
             'Setup initial Search Combo Box
-            loadSearch()
+            LoadFilterMenu()
 
             'Setup initial X and Y axis units
             LoadXY_Data()

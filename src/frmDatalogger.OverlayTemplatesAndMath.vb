@@ -8,15 +8,15 @@ Partial Public Class frmDatalogger
     Inherits DockContent
 
     ''++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
-    '' Hardware parameters storage and retrieval
+    '' Filter menu: the saved filters of the filter file
 
-    Sub loadSearch()
+    Sub LoadFilterMenu()
         Dim iCount As Integer ' Counts different channels as programator reads definitions
         Dim iLines() As String ' Array that stores definition lines from file
         Dim i, iii As Integer
-        Dim iSearchPart As ToolStripMenuItem
+        Dim filterItem As ToolStripMenuItem
 
-        'Check if Hardware file exists and, if it doesn't, create it
+        'Check if the filter file exists and, if it doesn't, create it
         If IO.File.Exists(My.Forms.frmDataloggerSearch.filterFile) Then
             'continue -- frmDataloggerSearch will create file if it doesn't exist and a previous version exists
         Else
@@ -44,7 +44,7 @@ Partial Public Class frmDatalogger
             For i = 0 To iCount - 1
                 SearchToolStripMenuItem.DropDownItems.RemoveAt(0)
             Next i
-            'Read in hardware file
+            'Read in the filter file
             iLines = System.IO.File.ReadAllLines(My.Forms.frmDataloggerSearch.filterFile)
             'Initialize count
             iCount = 0
@@ -55,16 +55,16 @@ Partial Public Class frmDatalogger
                 Dim part() As String = Split(current_line, ";")
                 'CREATE A MENU ITEM IN MENU SEARCH BAR
 
-                iSearchPart = New ToolStripMenuItem()
+                filterItem = New ToolStripMenuItem()
                 ' Split always returns at least one element, even for an empty line, so part(0)
                 ' exists for every line.
-                iSearchPart.Text = part(0)
+                filterItem.Text = part(0)
                 ' The tag is the line's position in the file, counted even for lines that add no
                 ' item, so tags keep matching file lines when blank entries are skipped.
-                iSearchPart.Tag = iCount
+                filterItem.Tag = iCount
                 iCount = iCount + 1
                 If part(0) <> "" Then
-                    SearchToolStripMenuItem.DropDownItems.Add(iSearchPart)
+                    SearchToolStripMenuItem.DropDownItems.Add(filterItem)
                 End If
 
                 part = Nothing

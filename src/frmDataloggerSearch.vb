@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Filter Manager. Filters are kept one per line in filterFile as "name;" followed by one
-''' "logic;channel;condition;value;" group per condition, the form loadSearch and the Go to
+''' "logic;channel;condition;value;" group per condition, the form LoadFilterMenu and the Go to
 ''' Next/Previous searches read.
 ''' </summary>
 Public Class frmDataloggerSearch
@@ -17,7 +17,7 @@ Public Class frmDataloggerSearch
 
     Private Sub frmDataloggerSearch_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
         ' Rebuilds the datalogger's filter menu from the file as saved here.
-        frmDatalogger.loadSearch()
+        frmDatalogger.LoadFilterMenu()
     End Sub
 
     Private Sub frmDataloggerSearch_Load(sender As Object, e As EventArgs) Handles MyBase.Load
