@@ -55,12 +55,12 @@ Public Class frmDataloggerSearch
 
     Private Sub bAdd_Click(sender As Object, e As EventArgs) Handles bAdd.Click
         Try
-            Dim iFileName As String = InputBox("Please Name the new Filter.", "Filter Manager", "Filter" & NumLoaded)
+            Dim filterName As String = InputBox("Please Name the new Filter.", "Filter Manager", "Filter" & NumLoaded)
             ' Cancel and an empty name both return "", so nothing is added.
-            If iFileName = "" Then Exit Sub
-            TreeView1.Nodes.Add(iFileName)
+            If filterName = "" Then Exit Sub
+            TreeView1.Nodes.Add(filterName)
             ReDim Preserve iFileArray(NumLoaded)
-            iFileArray(NumLoaded) = filterLine(iFileName)
+            iFileArray(NumLoaded) = filterLine(filterName)
             NumLoaded = NumLoaded + 1
             IO.File.WriteAllLines(filterFile, iFileArray)
             iFileArray = IO.File.ReadAllLines(filterFile)
@@ -99,12 +99,12 @@ Public Class frmDataloggerSearch
 
     Private Sub bRename_Click(sender As Object, e As EventArgs) Handles bRename.Click
         Try
-            Dim iHolder As String = Split(iFileArray(currentTreeView), ";")(0)
-            Dim iFileName As String = InputBox("Please enter a new Filter Name.", "Filter Manager", iHolder)
-            If iFileName = iHolder Or iFileName = "" Then Exit Sub
+            Dim oldName As String = Split(iFileArray(currentTreeView), ";")(0)
+            Dim newName As String = InputBox("Please enter a new Filter Name.", "Filter Manager", oldName)
+            If newName = oldName Or newName = "" Then Exit Sub
             ' Only the name before the first ";" changes.
-            iFileArray(currentTreeView) = iFileName & Mid(iFileArray(currentTreeView), Len(iHolder) + 1)
-            TreeView1.SelectedNode.Text = iFileName
+            iFileArray(currentTreeView) = newName & Mid(iFileArray(currentTreeView), Len(oldName) + 1)
+            TreeView1.SelectedNode.Text = newName
             IO.File.WriteAllLines(filterFile, iFileArray)
             iFileArray = IO.File.ReadAllLines(filterFile)
             NotificationManager.Show(Me, "Rename Saved Successfully", Color.Blue, 800)
