@@ -87,12 +87,12 @@ Partial Public Class frmDatalogger
             Dim tmpSplit() As String
 
             'opens file from user selection and reads into an array
-            Dim channelSampleCount As Integer = 0
+            Dim fileChannelCount As Integer = 0
             Dim channelNames As String = ""
 
             logfile = File.ReadAllLines(iFileName)
 
-            channelSampleCount = logfile(1)
+            fileChannelCount = logfile(1)
 
             tmpSplit = Split(logfile(0), ";")
             If UBound(tmpSplit) = 0 Then
@@ -110,9 +110,9 @@ Partial Public Class frmDatalogger
 
             Dim tmpData As String = ""
 
-            For i As Integer = 0 To channelSampleCount - 2
+            For i As Integer = 0 To fileChannelCount - 2
                 channelNames &= logfile(i + 3)
-                If i <> channelSampleCount - 1 Then
+                If i <> fileChannelCount - 1 Then
                     channelNames &= "$"
                 End If
 
@@ -152,7 +152,7 @@ Partial Public Class frmDatalogger
             Dim lastUpdateTime As Date = Now
 
             'add data from highest position to lowest position (the trailing line break does not add an empty line to the array)
-            For j = 4 + channelSampleCount To UBound(logfile)
+            For j = 4 + fileChannelCount To UBound(logfile)
                 Dim newRow As DataRow = cTable.NewRow()
 
                 comparisonFileData = Split(logfile(j), vbTab)
@@ -201,18 +201,18 @@ Partial Public Class frmDatalogger
 
                         'Insert '-3' Data point to clip conduction.
                     ElseIf series.Name = "Series0" Then
-                        If comparisonFileData.Length > channelSampleCount Then
+                        If comparisonFileData.Length > fileChannelCount Then
 
-                            If comparisonFileData(channelSampleCount) <> "" Then
+                            If comparisonFileData(fileChannelCount) <> "" Then
                                 Chart2.Series("Series0").Points.AddXY(tmpTime.ToOADate(), -3)
-                                newRow(channelSampleCount) = comparisonFileData(channelSampleCount)
+                                newRow(fileChannelCount) = comparisonFileData(fileChannelCount)
                             Else
-                                newRow(channelSampleCount - 1) = Nothing
+                                newRow(fileChannelCount - 1) = Nothing
                                 Chart2.Series("Series0").Points.AddXY(tmpTime.ToOADate(), -10)
 
                             End If
                         Else
-                            newRow(channelSampleCount - 1) = Nothing
+                            newRow(fileChannelCount - 1) = Nothing
                             Chart2.Series("Series0").Points.AddXY(tmpTime.ToOADate(), -10)
                         End If
                     End If

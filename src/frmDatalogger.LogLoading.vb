@@ -57,7 +57,7 @@ Partial Public Class frmDatalogger
             ' keeps three lowercased characters, e.g. "run.TSV" gives "tsv". Any other extension
             ' skips the parsing block but still reaches Start_Overlay and sets DataLoaded.
             AnalysisType = LCase(Mid(LogFileName, LogFileName.LastIndexOf(".") + 2, 3))
-            Dim recordingFrequency As Integer = 0
+            Dim fileChannelCount As Integer = 0
             Dim conversionFrequency As Integer = 0
             Dim channelIterator As Integer = 0
 
@@ -69,7 +69,7 @@ Partial Public Class frmDatalogger
             Select Case AnalysisType
                 Case "tsv"
                     Try
-                        recordingFrequency = logfile(1)
+                        fileChannelCount = logfile(1)
                         Dim fileDataRead As String()
                         fileDataRead = Split(logfile(0), ";")
                         ' A header with no ';' keeps the whole line as field 0 and blanks fields 1
@@ -85,9 +85,9 @@ Partial Public Class frmDatalogger
 
                         Dim statusLength As String
                         statusLength = ""
-                        For channelIterator = 0 To recordingFrequency - 2
+                        For channelIterator = 0 To fileChannelCount - 2
                             datalogString += logfile(channelIterator + 3)
-                            If channelIterator <> recordingFrequency - 1 Then
+                            If channelIterator <> fileChannelCount - 1 Then
                                 datalogString += "$"
                             End If
 
@@ -121,7 +121,7 @@ Partial Public Class frmDatalogger
                         Dim DTime1 As DateTime = Now
                         Dim statusInfoFirst As String
 
-                        For lineCount = 4 + recordingFrequency To UBound(logfile)
+                        For lineCount = 4 + fileChannelCount To UBound(logfile)
                             Dim newRow As Data.DataRow = dTable.NewRow()
                             recordedData = Split(logfile(lineCount), Chr(9))
                             Dim recTime As DateTime = CDate(recordedData(0))
@@ -156,11 +156,11 @@ Partial Public Class frmDatalogger
 
 
                                 ElseIf series.Name = "Series0" Then
-                                    ' The status text sits in column recordingFrequency and may be
+                                    ' The status text sits in column fileChannelCount and may be
                                     ' absent. Rows with text plot at -3, rows without plot at -10,
                                     ' which keeps both below the 0..100 channel band.
-                                    If recordedData.Length > recordingFrequency Then
-                                        If recordedData(recordingFrequency) <> "" Then
+                                    If recordedData.Length > fileChannelCount Then
+                                        If recordedData(fileChannelCount) <> "" Then
                                             Chart1.Series.Item("Series0").Points.AddXY(recTime.ToOADate, -3)
                                             Dim statusString As String
                                             statusString = ""
@@ -168,7 +168,7 @@ Partial Public Class frmDatalogger
                                             ' the first line break. Past the end of a shorter
                                             ' string, Mid returns "" and adds nothing.
                                             For iii As Int32 = 1 To 10
-                                                Select Case Mid(recordedData(recordingFrequency), iii, 1)
+                                                Select Case Mid(recordedData(fileChannelCount), iii, 1)
                                                     Case Is = vbLf
                                                         Exit For
                                                     Case Is = vbCrLf
@@ -178,21 +178,21 @@ Partial Public Class frmDatalogger
                                                     Case Is = vbFormFeed
                                                         Exit For
                                                     Case Else
-                                                        statusString += Mid(recordedData(recordingFrequency), iii, 1)
+                                                        statusString += Mid(recordedData(fileChannelCount), iii, 1)
                                                 End Select
                                             Next
                                             If statusString <> "" Then
                                                 statusString += "..."
                                             End If
                                             Chart1.Series.Item("Series0").Points.Item(Chart1.Series.Item("Series0").Points.Count - 1).ToolTip = statusString
-                                            newRow(recordingFrequency) = recordedData(recordingFrequency)
+                                            newRow(fileChannelCount) = recordedData(fileChannelCount)
                                         Else
-                                            newRow(recordingFrequency - 1) = Nothing
+                                            newRow(fileChannelCount - 1) = Nothing
                                             Chart1.Series.Item("Series0").Points.AddXY(recTime.ToOADate, -10)
                                             Chart1.Series.Item("Series0").ToolTip = "Nothing"
                                         End If
                                     Else
-                                        newRow(recordingFrequency - 1) = Nothing
+                                        newRow(fileChannelCount - 1) = Nothing
                                         Chart1.Series.Item("Series0").Points.AddXY(recTime.ToOADate, -10)
                                         Chart1.Series.Item("Series0").ToolTip = "Nothing2"
                                     End If

@@ -155,9 +155,9 @@ Partial Public Class frmDatalogger
             'Determine the type of log file being read, tsv, csv, json, etc.
             AnalysisType = LCase(Mid(LogFileName, LogFileName.LastIndexOf(".") + 2, 3))
 
-            Dim iHardwareCount, iNumbAnalog As Integer
+            Dim fileChannelCount, iNumbAnalog As Integer
             Dim i As Integer
-            iHardwareCount = 0
+            fileChannelCount = 0
             iNumbAnalog = 0
             i = 0
             Dim channelList As String = ""
@@ -168,7 +168,7 @@ Partial Public Class frmDatalogger
                         Dim datStartTime As Date = Now
                         Dim dat1 As String
 
-                        iHardwareCount = logfile(1)
+                        fileChannelCount = logfile(1)
 
                         ToolStripProgressBar.Maximum = UBound(logfile)
                         ToolStripProgressBar.Visible = True
@@ -176,11 +176,11 @@ Partial Public Class frmDatalogger
 
                         dat1 = ""
 
-                        For i = 0 To iHardwareCount - 2
+                        For i = 0 To fileChannelCount - 2
                             'Capture the channel names from the log file
                             channelList &= logfile(i + 3)
 
-                            If i <> (iHardwareCount - 1) Then channelList &= "$"
+                            If i <> (fileChannelCount - 1) Then channelList &= "$"
 
                         Next
 
@@ -211,7 +211,7 @@ Partial Public Class frmDatalogger
                         ' Each file line becomes exactly one dTable row and one point per plotted
                         ' series. The search filter relies on this when it uses a row index as a
                         ' point index.
-                        For i = (4 + iHardwareCount) To UBound(logfile)
+                        For i = (4 + fileChannelCount) To UBound(logfile)
 
                             Dim newRow As DataRow
                             newRow = dTable.NewRow
