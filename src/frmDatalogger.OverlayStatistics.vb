@@ -10,20 +10,20 @@ Partial Public Class frmDatalogger
         Dim sData As String
         Dim i As Integer
         Dim iDig As Integer
-        Dim dVal As Double
+        Dim runningAverage As Double
         Dim sVal() As String
-        Dim tVal() As Object
-        Dim rVal() As Object
-        Dim cVal() As Object
-        Dim JTable As Integer
+        Dim valueFields() As Object
+        Dim rowFields() As Object
+        Dim colFields() As Object
+        Dim overlayTableNumber As Integer
 
-        Dim sDataPoint() As String
+        Dim templateFields() As String
         Dim dataArray() As Object
 
         Dim pointStart As Integer
         Dim pointEnd As Integer
 
-        Dim xValue As Double
+        Dim sample As Double
 
         Dim ySquare As Double
         Dim yStdev As Double
@@ -40,24 +40,24 @@ Partial Public Class frmDatalogger
         Else
 
             'Split template to get data to find points in Table Manager
-            sDataPoint = Split(chartTemplate(currentChart, 0), ";")
+            templateFields = Split(chartTemplate(currentChart, 0), ";")
 
             ' Fields of the template's first entry are split on ";". Index 1 is the trace name,
             ' index 2 the table number and index 4 (when present) the target table.
-            JTable = sDataPoint(2)
+            overlayTableNumber = templateFields(2)
 
             'Find trace name for table command
-            traceName = sDataPoint(1)
+            traceName = templateFields(1)
 
             'Purpose: Setups up column header and row header for data mining process
 
             TargetTable = "{none}"
 
-            iColNum = frmMain.TableColumn(JTable) - 1
-            iRowNum = frmMain.TableRow(JTable) - 1
+            iColNum = frmMain.TableColumn(overlayTableNumber) - 1
+            iRowNum = frmMain.TableRow(overlayTableNumber) - 1
 
             'Get Target Table for Evaluation if Configured
-            If sDataPoint.Length > 4 Then TargetTable = sDataPoint(4)
+            If templateFields.Length > 4 Then TargetTable = templateFields(4)
 
             ' ReDim without Preserve resets every array to Nothing on each call. The statistics
             ' therefore cover only the points processed in this call, and all arrays share one
@@ -96,8 +96,8 @@ Partial Public Class frmDatalogger
                         'Obtain Target Table
                         If Not TargetTable = "{none}" Then
                             sData = frmMain.ScriptControl1.Run("DisplayData", TargetTable, j, i)
-                            tVal = Split(sData, ";")
-                            targetArray(i, j) = tVal(0)
+                            valueFields = Split(sData, ";")
+                            targetArray(i, j) = valueFields(0)
                         End If
                     Next
                 Next
@@ -211,16 +211,16 @@ Partial Public Class frmDatalogger
                     ' Channel i sits in column i + 1 of the logged row. Cells hold text split on
                     ' "$", and only the part before the first "$" is used.
                     dataArray = dTable.Rows(iIndex).ItemArray
-                    cVal = Split(dataArray(colLocation + 1), "$")
-                    rVal = Split(dataArray(rowLocation + 1), "$")
+                    colFields = Split(dataArray(colLocation + 1), "$")
+                    rowFields = Split(dataArray(rowLocation + 1), "$")
                     ' A null reading becomes "". It is dropped whether or not the filter is on.
                     If IsDBNull(dataArray(dataLocation + 1)) Then
                         Dim defaultValue(1) As Object
                         defaultValue(0) = ""
                         defaultValue(1) = ""
-                        tVal = defaultValue
+                        valueFields = defaultValue
                     Else
-                        tVal = Split(dataArray(dataLocation + 1), "$")
+                        valueFields = Split(dataArray(dataLocation + 1), "$")
                     End If
                     'Add Quantity to existing cell
                     'Determine Average grid location
@@ -228,67 +228,67 @@ Partial Public Class frmDatalogger
                         'Filter Logic
                         If IsNumeric(minOverlay) And IsNumeric(maxOverlay) Then
                             ' Both filter bounds are inclusive.
-                            If Not IsNumeric(tVal(0)) OrElse CDbl(tVal(0)) > CDbl(maxOverlay) OrElse CDbl(tVal(0)) < CDbl(minOverlay) Then GoTo skipmath1
+                            If Not IsNumeric(valueFields(0)) OrElse CDbl(valueFields(0)) > CDbl(maxOverlay) OrElse CDbl(valueFields(0)) < CDbl(minOverlay) Then GoTo skipmath1
                         End If
-                        If Not IsNumeric(tVal(0)) Then GoTo skipmath1
+                        If Not IsNumeric(valueFields(0)) Then GoTo skipmath1
 
                         ' "Increment" treats the logged value as the index itself. Otherwise the
                         ' scan stops at the first header at or above the value. With headers 500,
                         ' 1000, 1500, a value of 1200 lands in index 2.
                         If colarray(3) = "Increment" Then
-                            iColIdx = CInt(cVal(0))
+                            iColIdx = CInt(colFields(0))
                         Else
                             iColIdx = 0
                             For iDig = 0 To iColNum
                                 'Note - Original code here was ">" changed to ">="
-                                If colValues(iDig) >= CDbl(cVal(0)) Then Exit For
+                                If colValues(iDig) >= CDbl(colFields(0)) Then Exit For
                                 iColIdx = iColIdx + 1
                             Next
                         End If
 
                         If rowarray(3) = "Increment" Then
-                            iRowIdx = CInt(rVal(0))
+                            iRowIdx = CInt(rowFields(0))
                         Else
                             iRowIdx = 0
                             For iDig = 0 To iRowNum
                                 'Note - Original code here was ">" changed to ">="
-                                If rowValues(iDig) >= CDbl(rVal(0)) Then Exit For
+                                If rowValues(iDig) >= CDbl(rowFields(0)) Then Exit For
                                 iRowIdx = iRowIdx + 1
                             Next
                         End If
 
                         ' An index that overruns is forced to the last row or column on its own,
                         ' so the other index keeps its position.
-                        If iRowIdx > frmMain.TableRow(JTable) - 1 Then iRowIdx = frmMain.TableRow(JTable) - 1
-                        If iColIdx > frmMain.TableColumn(JTable) - 1 Then iColIdx = frmMain.TableColumn(JTable) - 1
+                        If iRowIdx > frmMain.TableRow(overlayTableNumber) - 1 Then iRowIdx = frmMain.TableRow(overlayTableNumber) - 1
+                        If iColIdx > frmMain.TableColumn(overlayTableNumber) - 1 Then iColIdx = frmMain.TableColumn(overlayTableNumber) - 1
 
                         ' Counts are stored as text. An unset cell converts to 0, so the first hit
                         ' stores "1", and pointCount below already includes the current point.
                         countArray(iColIdx, iRowIdx) = CStr(CInt(countArray(iColIdx, iRowIdx)) + 1)
                         'Update Average Table
-                        If InStr(tVal(0), ".") = 0 Then
+                        If InStr(valueFields(0), ".") = 0 Then
                             iDig = 0
                         Else
                             ' Results keep the decimals of the raw reading: "14.70" gives 5 - 3 =
                             ' 2 places.
-                            iDig = Len(tVal(0)) - InStr(tVal(0), ".")
+                            iDig = Len(valueFields(0)) - InStr(valueFields(0), ".")
                         End If
                         'Get From Existing Data Types
-                        dVal = avgArray(iColIdx, iRowIdx)
+                        runningAverage = avgArray(iColIdx, iRowIdx)
                         pointCount = countArray(iColIdx, iRowIdx)
-                        If tVal(0) = "" Or Not IsNumeric(tVal(0)) Then
-                            xValue = 1
+                        If valueFields(0) = "" Or Not IsNumeric(valueFields(0)) Then
+                            sample = 1
                         Else
-                            xValue = tVal(0)
+                            sample = valueFields(0)
                         End If
                         ' The running mean is (old * (n - 1) + x) / n. With old 14.0, n = 3 and x
                         ' = 15.5, this gives (28 + 15.5) / 3 = 14.5. ySquare adds this point's
                         ' squared deviation from the previous mean, weighted by (n - 1) / n.
-                        ySquare = squareArray(iColIdx, iRowIdx) + ((xValue - dVal) ^ 2) * (pointCount - 1) / pointCount
+                        ySquare = squareArray(iColIdx, iRowIdx) + ((sample - runningAverage) ^ 2) * (pointCount - 1) / pointCount
                         'Find average
-                        dVal = ((dVal * (pointCount - 1) + xValue) / pointCount)
+                        runningAverage = ((runningAverage * (pointCount - 1) + sample) / pointCount)
                         'Update Table and find StDev
-                        avgArray(iColIdx, iRowIdx) = FormatNumber(dVal, iDig)
+                        avgArray(iColIdx, iRowIdx) = FormatNumber(runningAverage, iDig)
                         ' The accumulated squared deviation includes this point, and the
                         ' standard deviation below uses that sum.
                         squareArray(iColIdx, iRowIdx) = ySquare
@@ -305,25 +305,25 @@ Partial Public Class frmDatalogger
                         If maxArray(iColIdx, iRowIdx) = Nothing Then
                             ' Max and min keep the raw reading text. The first point in a cell
                             ' sets both.
-                            maxArray(iColIdx, iRowIdx) = tVal(0)
-                        ElseIf CDbl(tVal(0)) > CDbl(maxArray(iColIdx, iRowIdx)) Then
-                            maxArray(iColIdx, iRowIdx) = tVal(0)
+                            maxArray(iColIdx, iRowIdx) = valueFields(0)
+                        ElseIf CDbl(valueFields(0)) > CDbl(maxArray(iColIdx, iRowIdx)) Then
+                            maxArray(iColIdx, iRowIdx) = valueFields(0)
                         End If
 
                         If minArray(iColIdx, iRowIdx) = Nothing Then
-                            minArray(iColIdx, iRowIdx) = tVal(0)
-                        ElseIf CDbl(tVal(0)) < CDbl(minArray(iColIdx, iRowIdx)) Then
-                            minArray(iColIdx, iRowIdx) = tVal(0)
+                            minArray(iColIdx, iRowIdx) = valueFields(0)
+                        ElseIf CDbl(valueFields(0)) < CDbl(minArray(iColIdx, iRowIdx)) Then
+                            minArray(iColIdx, iRowIdx) = valueFields(0)
                         End If
 
                         If Not TargetTable = "{none}" Then
-                            Dim qtyRatio As Double
+                            Dim targetRatio As Double
                             ' Ratio of measured average to target, applied to the existing table
                             ' value. With average 13.2 and target 12.0, the ratio is 1.1, so an
                             ' existing 50 becomes 55.
-                            qtyRatio = avgArray(iColIdx, iRowIdx) / targetArray(iColIdx, iRowIdx)
+                            targetRatio = avgArray(iColIdx, iRowIdx) / targetArray(iColIdx, iRowIdx)
                             'Apply Ratio to Existing Target Table
-                            calcArray(iColIdx, iRowIdx) = FormatNumber((existingArray(iColIdx, iRowIdx) * qtyRatio), iDig)
+                            calcArray(iColIdx, iRowIdx) = FormatNumber((existingArray(iColIdx, iRowIdx) * targetRatio), iDig)
                         End If
                     Catch ex As Exception
                         ' A failing point is only logged and the loop moves on. Its cell count has
@@ -336,60 +336,60 @@ skipmath1:
 
 skipmath:
                 'Create Data Tables for Grid Based on Data Array
-                Dim qtyTable As New DataTable
+                Dim newAvgTable As New DataTable
                 ' Header text becomes the column name in every table, so repeated header values
                 ' make Columns.Add throw. The catch below then leaves the previous tables in
                 ' place.
-                Dim cntTable As New DataTable
-                Dim minTable As New DataTable
-                Dim maxTable As New DataTable
-                Dim stdevTable As New DataTable
-                Dim calcTable As New DataTable
-                Dim drV As DataRow
-                Dim drQ As DataRow
-                Dim drA As DataRow
-                Dim drS As DataRow
-                Dim drC As DataRow
-                Dim drM As DataRow
+                Dim newCountTable As New DataTable
+                Dim newMinTable As New DataTable
+                Dim newMaxTable As New DataTable
+                Dim newStdevTable As New DataTable
+                Dim newCalcTable As New DataTable
+                Dim avgRow As DataRow
+                Dim countRow As DataRow
+                Dim maxRow As DataRow
+                Dim stdevRow As DataRow
+                Dim calcRow As DataRow
+                Dim minRow As DataRow
                 For i = 0 To iColNum
-                    qtyTable.Columns.Add(colValues(i))
-                    cntTable.Columns.Add(colValues(i))
-                    minTable.Columns.Add(colValues(i))
-                    maxTable.Columns.Add(colValues(i))
-                    stdevTable.Columns.Add(colValues(i))
-                    calcTable.Columns.Add(colValues(i))
+                    newAvgTable.Columns.Add(colValues(i))
+                    newCountTable.Columns.Add(colValues(i))
+                    newMinTable.Columns.Add(colValues(i))
+                    newMaxTable.Columns.Add(colValues(i))
+                    newStdevTable.Columns.Add(colValues(i))
+                    newCalcTable.Columns.Add(colValues(i))
                 Next
                 For j = 0 To iRowNum
-                    drV = qtyTable.NewRow
-                    drQ = cntTable.NewRow
-                    drM = minTable.NewRow
-                    drA = maxTable.NewRow
-                    drS = stdevTable.NewRow
-                    drC = calcTable.NewRow
+                    avgRow = newAvgTable.NewRow
+                    countRow = newCountTable.NewRow
+                    minRow = newMinTable.NewRow
+                    maxRow = newMaxTable.NewRow
+                    stdevRow = newStdevTable.NewRow
+                    calcRow = newCalcTable.NewRow
                     For i = 0 To iColNum
-                        drV(i) = avgArray(i, j)
-                        drQ(i) = countArray(i, j)
-                        drM(i) = minArray(i, j)
-                        drA(i) = maxArray(i, j)
-                        drS(i) = stdevArray(i, j)
-                        drC(i) = calcArray(i, j)
+                        avgRow(i) = avgArray(i, j)
+                        countRow(i) = countArray(i, j)
+                        minRow(i) = minArray(i, j)
+                        maxRow(i) = maxArray(i, j)
+                        stdevRow(i) = stdevArray(i, j)
+                        calcRow(i) = calcArray(i, j)
                     Next
-                    qtyTable.Rows.Add(drV)
-                    cntTable.Rows.Add(drQ)
-                    minTable.Rows.Add(drM)
-                    maxTable.Rows.Add(drA)
-                    stdevTable.Rows.Add(drS)
-                    calcTable.Rows.Add(drC)
+                    newAvgTable.Rows.Add(avgRow)
+                    newCountTable.Rows.Add(countRow)
+                    newMinTable.Rows.Add(minRow)
+                    newMaxTable.Rows.Add(maxRow)
+                    newStdevTable.Rows.Add(stdevRow)
+                    newCalcTable.Rows.Add(calcRow)
                 Next
 
                 ' Members are replaced only after all six tables are fully built, so the grids
                 ' never see a half-filled set.
-                Me.avgTable = qtyTable
-                Me.countTable = cntTable
-                Me.minTable = minTable
-                Me.maxTable = maxTable
-                Me.stdevTable = stdevTable
-                Me.calcTable = calcTable
+                Me.avgTable = newAvgTable
+                Me.countTable = newCountTable
+                Me.minTable = newMinTable
+                Me.maxTable = newMaxTable
+                Me.stdevTable = newStdevTable
+                Me.calcTable = newCalcTable
             Catch ex As Exception
                 If frmDebug.Visible Then frmDebug.debug("createChartData Error3" & Chr(13) & ex.ToString, "Data", "Overwrite")
             End Try
