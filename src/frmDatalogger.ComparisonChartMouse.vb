@@ -59,18 +59,18 @@ Partial Public Class frmDatalogger
                 If xFractionStr < 0 Then Exit Sub
 
                 If left < cTable.Rows.Count Then
-                    Dim lrArray() As Object = cTable.Rows.Item(left).ItemArray
-                    Dim tp As Date = lrArray(0)
+                    Dim rowItems() As Object = cTable.Rows.Item(left).ItemArray
+                    Dim rowTime As Date = rowItems(0)
                     ' Column 0 holds Date values whose ticks are compared directly with the
                     ' cursor's elapsed ticks.
-                    Dim tc As New Date(myTimeSpan.Ticks)
+                    Dim cursorTime As New Date(myTimeSpan.Ticks)
 
                     ' Advances to the first row whose time is at or after the cursor. Running past
                     ' the last row throws, and the grid then keeps its previous values.
-                    While tp < tc
+                    While rowTime < cursorTime
                         left = left + 1
-                        lrArray = cTable.Rows.Item(left).ItemArray
-                        tp = lrArray(0)
+                        rowItems = cTable.Rows.Item(left).ItemArray
+                        rowTime = rowItems(0)
                     End While
 
                     ' Steps back one row so that left and right bracket the cursor time.
@@ -95,37 +95,37 @@ Partial Public Class frmDatalogger
                         ' Cells may hold a number and a unit joined by "$", such as 12.5$psi. Only
                         ' the part before "$" is interpolated, and the unit is appended again
                         ' afterwards.
-                        Dim rs() As Object = Split(leftArray(i + 1), "$")
-                        Dim ls() As Object = Split(rightArray(i + 1), "$")
+                        Dim leftFields() As Object = Split(leftArray(i + 1), "$")
+                        Dim rightFields() As Object = Split(rightArray(i + 1), "$")
                         ' If either row's value is not numeric, the left row's text is shown
                         ' without interpolation.
-                        If Not IsNumeric(rs(0)) Or Not IsNumeric(ls(0)) Then
+                        If Not IsNumeric(leftFields(0)) Or Not IsNumeric(rightFields(0)) Then
                             Dim myString As String = leftArray(i + 1)
                             DataGridViewOverlayData.Item(2, i).Value = myString
                         Else
-                            Dim fround As Integer
+                            Dim decimals As Integer
                             ' Keeps the decimal places of the left value: "12.50" gives 2 and "12"
                             ' gives 0.
-                            If InStr(rs(0), ".") = 0 Then
-                                fround = 0
+                            If InStr(leftFields(0), ".") = 0 Then
+                                decimals = 0
                             Else
-                                fround = Len(rs(0)) - InStr(rs(0), ".")
+                                decimals = Len(leftFields(0)) - InStr(leftFields(0), ".")
                             End If
                             ' Equal timestamps would divide by zero, so the left value is shown as
                             ' is.
                             If right - left = 0 Then
-                                Dim newString As String = rs(0)
-                                DataGridViewOverlayData.Item(2, i).Value = FormatNumber(newString, fround)
+                                Dim newString As String = leftFields(0)
+                                DataGridViewOverlayData.Item(2, i).Value = FormatNumber(newString, decimals)
                             Else
                                 ' Linear interpolation in ticks between the two bracketing rows.
                                 ' With the left row at 1.0 s holding 10, the right row at 1.5 s
                                 ' holding 20 and the cursor at 1.2 s, the result is 10 + 0.2 × (10
                                 ' / 0.5) = 14.
-                                Dim newString As String = CDbl(rs(0)) + ((xFractionStr - left) * ((CDbl(ls(0)) - CDbl(rs(0))) / (right - left)))
-                                If UBound(rs) = 0 Then
-                                    DataGridViewOverlayData.Item(2, i).Value = FormatNumber(newString, fround)
+                                Dim newString As String = CDbl(leftFields(0)) + ((xFractionStr - left) * ((CDbl(rightFields(0)) - CDbl(leftFields(0))) / (right - left)))
+                                If UBound(leftFields) = 0 Then
+                                    DataGridViewOverlayData.Item(2, i).Value = FormatNumber(newString, decimals)
                                 Else
-                                    DataGridViewOverlayData.Item(2, i).Value = FormatNumber(newString, fround) & " " & rs(1)
+                                    DataGridViewOverlayData.Item(2, i).Value = FormatNumber(newString, decimals) & " " & leftFields(1)
                                 End If
                             End If
                         End If
@@ -195,14 +195,14 @@ Partial Public Class frmDatalogger
                 If xFractionStr < 0 Then Exit Sub
 
                 If left < dTable.Rows.Count Then
-                    Dim lrArray() As Object = dTable.Rows.Item(left).ItemArray
-                    Dim tp As Date = lrArray(0)
-                    Dim tc As New Date(myTimeSpan.Ticks)
+                    Dim rowItems() As Object = dTable.Rows.Item(left).ItemArray
+                    Dim rowTime As Date = rowItems(0)
+                    Dim cursorTime As New Date(myTimeSpan.Ticks)
 
-                    While tp < tc
+                    While rowTime < cursorTime
                         left = left + 1
-                        lrArray = dTable.Rows.Item(left).ItemArray
-                        tp = lrArray(0)
+                        rowItems = dTable.Rows.Item(left).ItemArray
+                        rowTime = rowItems(0)
                     End While
 
                     If left > 0 Then
@@ -218,28 +218,28 @@ Partial Public Class frmDatalogger
                     right = time.Ticks.ToString
                     xFractionStr = myTimeSpan.Ticks.ToString
                     For i = 0 To DataGridViewLiveData.RowCount - 2
-                        Dim rs() As Object = Split(leftArray(i + 1), "$")
-                        Dim ls() As Object = Split(rightArray(i + 1), "$")
-                        If Not IsNumeric(rs(0)) Or Not IsNumeric(ls(0)) Then
+                        Dim leftFields() As Object = Split(leftArray(i + 1), "$")
+                        Dim rightFields() As Object = Split(rightArray(i + 1), "$")
+                        If Not IsNumeric(leftFields(0)) Or Not IsNumeric(rightFields(0)) Then
                             Dim myString As String = leftArray(i + 1)
                             DataGridViewLiveData.Item(2, i).Value = myString
                         Else
-                            Dim fround As Integer
-                            If InStr(rs(0), ".") = 0 Then
-                                fround = 0
+                            Dim decimals As Integer
+                            If InStr(leftFields(0), ".") = 0 Then
+                                decimals = 0
                             Else
-                                fround = Len(rs(0)) - InStr(rs(0), ".")
+                                decimals = Len(leftFields(0)) - InStr(leftFields(0), ".")
                             End If
                             If right - left = 0 Then
-                                Dim newString As String = rs(0)
-                                DataGridViewLiveData.Item(2, i).Value = FormatNumber(newString, fround)
+                                Dim newString As String = leftFields(0)
+                                DataGridViewLiveData.Item(2, i).Value = FormatNumber(newString, decimals)
                             Else
-                                Dim newString As String = CDbl(rs(0)) + ((xFractionStr - left) * ((CDbl(ls(0)) - CDbl(rs(0))) / (right - left)))
+                                Dim newString As String = CDbl(leftFields(0)) + ((xFractionStr - left) * ((CDbl(rightFields(0)) - CDbl(leftFields(0))) / (right - left)))
 
-                                If UBound(rs) = 0 Then
-                                    DataGridViewLiveData.Item(2, i).Value = FormatNumber(newString, fround)
+                                If UBound(leftFields) = 0 Then
+                                    DataGridViewLiveData.Item(2, i).Value = FormatNumber(newString, decimals)
                                 Else
-                                    DataGridViewLiveData.Item(2, i).Value = FormatNumber(newString, fround) & " " & rs(1)
+                                    DataGridViewLiveData.Item(2, i).Value = FormatNumber(newString, decimals) & " " & leftFields(1)
                                 End If
                             End If
                         End If
