@@ -7,7 +7,7 @@ Partial Public Class frmDatalogger
     ''' comparison overlay when the move button is checked, and otherwise show each channel's value
     ''' at the cursor. The cursor pixel location is always stored first.
     ''' </summary>
-    Private Sub Chart1_MouseMove_Test(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Chart1.MouseMove
+    Private Sub Chart1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Chart1.MouseMove
         xChartLocation = e.X
         yChartLocation = e.Y
         ' InStr returns 0 when the title lacks "Analysis:", so only the stored location changes.
