@@ -181,8 +181,8 @@ Partial Public Class frmDatalogger
                         Dim myT As String = dTime.Ticks
                         charPosition = myT.ToString
 
-                        Dim myRPMdata() As String
-                        Dim myRPM2data() As String
+                        Dim lowerFields() As String
+                        Dim upperFields() As String
                         Dim cellValue As String
                         Dim tValue As String
                         For t = 0 To DataGridViewLiveData.RowCount - 2
@@ -193,17 +193,17 @@ Partial Public Class frmDatalogger
                             Else
 
                             End If
-                            myRPMdata = Split(data(t + 1), "$")
+                            lowerFields = Split(data(t + 1), "$")
                             If data2(t + 1).ToString = "" Then
                                 data2(t + 1) = "1$-"
                             Else
                             End If
-                            myRPM2data = Split(data2(t + 1), "$")
+                            upperFields = Split(data2(t + 1), "$")
 
                             Dim myDigits As Integer
                             ' If either bracketing value is non-numeric, the raw lower cell is
                             ' shown.
-                            If Not IsNumeric(myRPMdata(0)) Or Not IsNumeric(myRPM2data(0)) Then
+                            If Not IsNumeric(lowerFields(0)) Or Not IsNumeric(upperFields(0)) Then
                                 cellValue = data(t + 1)
                                 DataGridViewLiveData.Item(2, t).Value = cellValue
                                 tValue = ""
@@ -214,18 +214,18 @@ Partial Public Class frmDatalogger
                             Else
                                 ' Decimal places follow the lower sample's text. "14.70" gives 5 -
                                 ' 3 = 2 digits.
-                                If InStr(myRPMdata(0), ".") = 0 Then
+                                If InStr(lowerFields(0), ".") = 0 Then
                                     myDigits = 0
                                 Else
-                                    myDigits = (Len(myRPMdata(0))) - InStr(myRPMdata(0), ".")
+                                    myDigits = (Len(lowerFields(0))) - InStr(lowerFields(0), ".")
                                 End If
                                 ' Equal timestamps would divide by zero, so the lower value is
                                 ' shown as is.
                                 If (CDbl(clPosition) - CDbl(flPosition)) = 0 Then
-                                    cellValue = myRPMdata(0)
+                                    cellValue = lowerFields(0)
                                     DataGridViewLiveData.Item(2, t).Value = FormatNumber(cellValue, myDigits)
-                                    If myRPMdata.Length > 2 Then
-                                        tValue = myRPMdata(2)
+                                    If lowerFields.Length > 2 Then
+                                        tValue = lowerFields(2)
                                     Else
                                         tValue = ""
                                     End If
@@ -236,12 +236,12 @@ Partial Public Class frmDatalogger
                                 Else
                                     ' Linear interpolation by time. With ticks 0 and 100, a cursor
                                     ' at 25, and values 1000 and 2000, the result is 1250.
-                                    cellValue = CDbl(myRPMdata(0)) + ((CDbl(charPosition) - CDbl(flPosition)) * ((CDbl(myRPM2data(0)) - CDbl(myRPMdata(0))) / (CDbl(clPosition) - CDbl(flPosition))))
+                                    cellValue = CDbl(lowerFields(0)) + ((CDbl(charPosition) - CDbl(flPosition)) * ((CDbl(upperFields(0)) - CDbl(lowerFields(0))) / (CDbl(clPosition) - CDbl(flPosition))))
                                     ' A single part means there is no unit, so none is appended.
-                                    If UBound(myRPMdata) = 0 Then
+                                    If UBound(lowerFields) = 0 Then
                                         DataGridViewLiveData.Item(2, t).Value = FormatNumber(cellValue, myDigits)
-                                        If myRPMdata.Length > 2 Then
-                                            tValue = myRPMdata(2)
+                                        If lowerFields.Length > 2 Then
+                                            tValue = lowerFields(2)
                                         Else
                                             tValue = ""
                                         End If
@@ -250,14 +250,14 @@ Partial Public Class frmDatalogger
                                             logTrigger += 1
                                         End If
                                     Else
-                                        DataGridViewLiveData.Item(2, t).Value = FormatNumber(cellValue, myDigits) & " " & myRPMdata(1)
-                                        If myRPMdata.Length > 2 Then
-                                            tValue = myRPMdata(2)
+                                        DataGridViewLiveData.Item(2, t).Value = FormatNumber(cellValue, myDigits) & " " & lowerFields(1)
+                                        If lowerFields.Length > 2 Then
+                                            tValue = lowerFields(2)
                                         Else
                                             tValue = ""
                                         End If
                                         If channelGraph(t) = True Then
-                                            traceString = traceString & logTrigger & ";" & channelName(t) & ";" & FormatNumber(cellValue, myDigits) & ";" & myRPMdata(1) & ";" & t & tValue & vbLf
+                                            traceString = traceString & logTrigger & ";" & channelName(t) & ";" & FormatNumber(cellValue, myDigits) & ";" & lowerFields(1) & ";" & t & tValue & vbLf
                                             logTrigger += 1
                                         End If
                                     End If
