@@ -29,7 +29,7 @@ Public Class frmDataGauges
             Dim channelnames() As String
             Dim gs As Size
             Dim cc As Integer
-            Dim RichTextBox1 As RichTextBox
+            Dim gaugeBox As RichTextBox
 
             For Each gb2 As GroupBox In FlowLayoutPanel1.Controls
                 gb2.Visible = False
@@ -81,18 +81,18 @@ Public Class frmDataGauges
                     gb2.Text = channelnames(gb2.Tag - 1)
                     gb2.Font = My.Settings.DataGaugeLabelFont
                     gb2.Visible = True
-                    For Each RichTextBox1 In gb2.Controls
-                        RichTextBox1.Size = My.Settings.DataGaugeSize
-                        RichTextBox1.Visible = True
-                        RichTextBox1.BackColor = My.Settings.DataGaugeBackColor
+                    For Each gaugeBox In gb2.Controls
+                        gaugeBox.Size = My.Settings.DataGaugeSize
+                        gaugeBox.Visible = True
+                        gaugeBox.BackColor = My.Settings.DataGaugeBackColor
                         ' A leading line feed keeps the placeholder on the value line.
                         ' get_Gauge_Data returns the "-" in Tag.
-                        RichTextBox1.Text = vbLf & "-"
-                        RichTextBox1.Tag = "-"
-                        RichTextBox1.SelectAll()
-                        RichTextBox1.SelectionAlignment = HorizontalAlignment.Center
-                        RichTextBox1.SelectionLength = 0
-                    Next RichTextBox1
+                        gaugeBox.Text = vbLf & "-"
+                        gaugeBox.Tag = "-"
+                        gaugeBox.SelectAll()
+                        gaugeBox.SelectionAlignment = HorizontalAlignment.Center
+                        gaugeBox.SelectionLength = 0
+                    Next gaugeBox
                 End If
             Next
             GroupBox1.Focus()
@@ -129,98 +129,98 @@ Public Class frmDataGauges
     ''' </summary>
     Public Sub update_Gauges_Quick(ByVal gaugeinfo() As String)
         Try
-            Dim gaugeinfo2() As String
+            Dim gaugeFields() As String
             Dim num As Integer
             Dim channel As Integer
             Dim val1 As String
-            Dim val2 As String
-            Dim val3 As String
-            Dim val4 As String
-            Dim RichTextBox1 As RichTextBox
+            Dim valueText As String
+            Dim unitText As String
+            Dim topText As String
+            Dim gaugeBox As RichTextBox
             Dim iTotalLength, iFirstPart, iSecondPart As Integer
             Dim x As Integer
 
             For x = 0 To gaugeinfo.Length - 2
-                gaugeinfo2 = Split(gaugeinfo(x), ";")
-                num = CInt(gaugeinfo2(0))
-                val1 = gaugeinfo2(1)
-                val2 = gaugeinfo2(2)
-                val3 = gaugeinfo2(3)
-                channel = CInt(gaugeinfo2(4))
-                If gaugeinfo2.Length = 6 Then
-                    val4 = gaugeinfo2(5)
+                gaugeFields = Split(gaugeinfo(x), ";")
+                num = CInt(gaugeFields(0))
+                val1 = gaugeFields(1)
+                valueText = gaugeFields(2)
+                unitText = gaugeFields(3)
+                channel = CInt(gaugeFields(4))
+                If gaugeFields.Length = 6 Then
+                    topText = gaugeFields(5)
                 Else
-                    val4 = " "
+                    topText = " "
                 End If
-                RichTextBox1 = Controls.Find("RichTextBox" & x + 1, True)(0)
-                RichTextBox1.SuspendLayout()
+                gaugeBox = Controls.Find("RichTextBox" & x + 1, True)(0)
+                gaugeBox.SuspendLayout()
                 ' Mono's RichTextBox throws on SelectionFont after its Text is replaced unless the
                 ' caret is at the start first.
-                RichTextBox1.Select(0, 0)
+                gaugeBox.Select(0, 0)
 
-                If val3 <> "" Then
-                    If val4 <> " " Then
-                        RichTextBox1.Text = val4 & vbLf & val2 & " " & val3
+                If unitText <> "" Then
+                    If topText <> " " Then
+                        gaugeBox.Text = topText & vbLf & valueText & " " & unitText
                     Else
-                        RichTextBox1.Text = " " & vbLf & val2 & " " & val3
+                        gaugeBox.Text = " " & vbLf & valueText & " " & unitText
                     End If
-                    iFirstPart = val2.Length
-                    iTotalLength = RichTextBox1.TextLength
-                    iSecondPart = val4.Length
+                    iFirstPart = valueText.Length
+                    iTotalLength = gaugeBox.TextLength
+                    iSecondPart = topText.Length
                     ' Example: top text "H", value "12.5", unit "psi" give "H" & vbLf & "12.5 psi"
                     ' (length 10). Select(0, 2) right-aligns "H" plus the line feed in
                     ' DataGaugeFont2. Select(2, 4) puts "12.5" in DataGaugeFont. Selecting from
                     ' index 6 puts " psi" in DataGaugeFont2.
-                    RichTextBox1.Select(0, iSecondPart + 1)
-                    RichTextBox1.SelectionAlignment = HorizontalAlignment.Right
-                    RichTextBox1.SelectionFont = My.Settings.DataGaugeFont2
-                    RichTextBox1.Select(iSecondPart + 1, val2.Length)
-                    RichTextBox1.SelectionFont = My.Settings.DataGaugeFont
-                    RichTextBox1.Select(iFirstPart + iSecondPart + 1, iTotalLength - iFirstPart)
-                    RichTextBox1.SelectionFont = My.Settings.DataGaugeFont2
+                    gaugeBox.Select(0, iSecondPart + 1)
+                    gaugeBox.SelectionAlignment = HorizontalAlignment.Right
+                    gaugeBox.SelectionFont = My.Settings.DataGaugeFont2
+                    gaugeBox.Select(iSecondPart + 1, valueText.Length)
+                    gaugeBox.SelectionFont = My.Settings.DataGaugeFont
+                    gaugeBox.Select(iFirstPart + iSecondPart + 1, iTotalLength - iFirstPart)
+                    gaugeBox.SelectionFont = My.Settings.DataGaugeFont2
                     ' Centres everything from the value line onward, leaving only the top line
                     ' right-aligned.
-                    RichTextBox1.Select(iSecondPart + 1, iTotalLength - iSecondPart)
-                    RichTextBox1.SelectionAlignment = HorizontalAlignment.Center
+                    gaugeBox.Select(iSecondPart + 1, iTotalLength - iSecondPart)
+                    gaugeBox.SelectionAlignment = HorizontalAlignment.Center
                 Else
-                    If val4 <> " " Then
-                        RichTextBox1.Text = val4 & vbLf & val2
+                    If topText <> " " Then
+                        gaugeBox.Text = topText & vbLf & valueText
                     Else
-                        RichTextBox1.Text = " " & vbLf & val2
+                        gaugeBox.Text = " " & vbLf & valueText
                     End If
-                    iFirstPart = val2.Length
-                    iTotalLength = RichTextBox1.TextLength
-                    iSecondPart = val4.Length
-                    RichTextBox1.Select(0, iSecondPart + 1)
-                    RichTextBox1.SelectionAlignment = HorizontalAlignment.Right
-                    RichTextBox1.SelectionFont = My.Settings.DataGaugeFont2
-                    RichTextBox1.Select(iSecondPart + 1, val2.Length)
-                    RichTextBox1.SelectionFont = My.Settings.DataGaugeFont
-                    RichTextBox1.Select(iFirstPart + iSecondPart + 1, iTotalLength - iFirstPart)
-                    RichTextBox1.SelectionFont = My.Settings.DataGaugeFont2
-                    RichTextBox1.Select(iSecondPart + 1, iTotalLength - iSecondPart)
-                    RichTextBox1.SelectionAlignment = HorizontalAlignment.Center
+                    iFirstPart = valueText.Length
+                    iTotalLength = gaugeBox.TextLength
+                    iSecondPart = topText.Length
+                    gaugeBox.Select(0, iSecondPart + 1)
+                    gaugeBox.SelectionAlignment = HorizontalAlignment.Right
+                    gaugeBox.SelectionFont = My.Settings.DataGaugeFont2
+                    gaugeBox.Select(iSecondPart + 1, valueText.Length)
+                    gaugeBox.SelectionFont = My.Settings.DataGaugeFont
+                    gaugeBox.Select(iFirstPart + iSecondPart + 1, iTotalLength - iFirstPart)
+                    gaugeBox.SelectionFont = My.Settings.DataGaugeFont2
+                    gaugeBox.Select(iSecondPart + 1, iTotalLength - iSecondPart)
+                    gaugeBox.SelectionAlignment = HorizontalAlignment.Center
                 End If
 
                 ' Text that is not numeric always shows the default background. Otherwise a value
                 ' above WarnHigh or below WarnLow takes the channel's warning colour.
-                If IsNumeric(val2) = False Then
-                    RichTextBox1.BackColor = My.Settings.DataGaugeBackColor
+                If IsNumeric(valueText) = False Then
+                    gaugeBox.BackColor = My.Settings.DataGaugeBackColor
                 Else
-                    Debug.WriteLine(val2 & " " & frmDatalogger.channelGaugeWarnHigh(channel) & " " & frmDatalogger.channelGaugeWarnLow(channel) & " " & frmDatalogger.GetColorFromHex(frmDatalogger.channelGaugeColor(channel)).ToString)
-                    If CDbl(val2) > CDbl(frmDatalogger.channelGaugeWarnHigh(channel)) Or CDbl(val2) < CDbl(frmDatalogger.channelGaugeWarnLow(channel)) Then
+                    Debug.WriteLine(valueText & " " & frmDatalogger.channelGaugeWarnHigh(channel) & " " & frmDatalogger.channelGaugeWarnLow(channel) & " " & frmDatalogger.GetColorFromHex(frmDatalogger.channelGaugeColor(channel)).ToString)
+                    If CDbl(valueText) > CDbl(frmDatalogger.channelGaugeWarnHigh(channel)) Or CDbl(valueText) < CDbl(frmDatalogger.channelGaugeWarnLow(channel)) Then
                         ' The colour is compared first so an unchanged background is not
                         ' reassigned on every update.
-                        If RichTextBox1.BackColor <> frmDatalogger.GetColorFromHex(frmDatalogger.channelGaugeColor(channel)) Then
-                            RichTextBox1.BackColor = frmDatalogger.GetColorFromHex(frmDatalogger.channelGaugeColor(channel))
+                        If gaugeBox.BackColor <> frmDatalogger.GetColorFromHex(frmDatalogger.channelGaugeColor(channel)) Then
+                            gaugeBox.BackColor = frmDatalogger.GetColorFromHex(frmDatalogger.channelGaugeColor(channel))
                         End If
                     Else
-                        If RichTextBox1.BackColor <> My.Settings.DataGaugeBackColor Then
-                            RichTextBox1.BackColor = My.Settings.DataGaugeBackColor
+                        If gaugeBox.BackColor <> My.Settings.DataGaugeBackColor Then
+                            gaugeBox.BackColor = My.Settings.DataGaugeBackColor
                         End If
                     End If
                 End If
-                RichTextBox1.ResumeLayout()
+                gaugeBox.ResumeLayout()
             Next
         Catch err_msg As Exception
         End Try
