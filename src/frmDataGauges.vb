@@ -123,7 +123,7 @@ Public Class frmDataGauges
         End Try
     End Function
     ''' <summary>
-    ''' Each entry is "num;val1;value;unit;channel[;top text]" and drives gauge x + 1, found by
+    ''' Each entry is "num;name;value;unit;channel[;top text]" and drives gauge x + 1, found by
     ''' name. The last array element is skipped. Any error silently ends the update for the
     ''' remaining entries.
     ''' </summary>
@@ -132,7 +132,6 @@ Public Class frmDataGauges
             Dim gaugeFields() As String
             Dim num As Integer
             Dim channel As Integer
-            Dim val1 As String
             Dim valueText As String
             Dim unitText As String
             Dim topText As String
@@ -143,7 +142,6 @@ Public Class frmDataGauges
             For x = 0 To gaugeinfo.Length - 2
                 gaugeFields = Split(gaugeinfo(x), ";")
                 num = CInt(gaugeFields(0))
-                val1 = gaugeFields(1)
                 valueText = gaugeFields(2)
                 unitText = gaugeFields(3)
                 channel = CInt(gaugeFields(4))
