@@ -318,8 +318,7 @@ Partial Public Class frmDatalogger
 
         'read a list of defined filters from the saved search file. This file is created
         'from the search properties dialog.
-        Dim logic, logic1 As String
-        Dim ChannelName As String = e.ClickedItem.Text
+        Dim operatorText, conjunction As String
         'make sure that the search file actually exists before attempting to read it
         If IO.File.Exists(frmDataloggerSearch.filterFile) Then
         Else
@@ -387,9 +386,9 @@ Partial Public Class frmDatalogger
                 For channels = 0 To UBound(channelList) - 1
                     Dim m() As Object
                     m = Split(ItemList(channelList(channels) + 1), "$")
-                    logic = logicFilter1((channels * 4) + 3)
+                    operatorText = logicFilter1((channels * 4) + 3)
                     Result = True
-                    Select Case logic
+                    Select Case operatorText
                         ' Result is cleared when "sample op saved value" does not hold; e.g. ">"
                         ' with 100 saved and a sample of 100 clears it. Unknown operators always
                         ' clear it.
@@ -420,14 +419,14 @@ Partial Public Class frmDatalogger
                         Case Else
                             Result = False
                     End Select
-                    logic1 = logicFilter1((channels * 4) + 1)
-                    If logic1 = "and" Then
+                    conjunction = logicFilter1((channels * 4) + 1)
+                    If conjunction = "and" Then
                         If Filter And Result = True Then
                             Filter = Filter
                         Else
                             Filter = False
                         End If
-                    ElseIf logic1 = "or" Then
+                    ElseIf conjunction = "or" Then
                         If Filter Or Result = True Then
                             Filter = True
                         Else
