@@ -413,7 +413,7 @@ Partial Public Class frmDatalogger
         frmTables.selectLogCells = False
 
         If Me.OverlaySelectToolStripButton.Checked = True And Me.TabXY.Checked = True Then
-            Me.CreateXYGraph2()
+            Me.CreateXYGraph()
         End If
         If Me.OverlaySelectToolStripButton.Checked = True And Me.TabStats.Checked = True Then
             Me.CreateStats()

@@ -45,7 +45,7 @@ Partial Public Class frmDatalogger
                 ' rebuilt from them.
                 createChartData("")
 
-                CreateXYGraph2()
+                CreateXYGraph()
                 CreateStats()
 
             Case "Go to Next..."

@@ -224,7 +224,7 @@ Partial Public Class frmDatalogger
             YAxisDataToolStripMenuItem.DropDownItems.Add(menuitem)
         Next
 
-        CreateXYGraph2()
+        CreateXYGraph()
 
         ' When the XY template file is missing it is created and the method returns, leaving the
         ' template menu as it was.
@@ -272,13 +272,13 @@ Partial Public Class frmDatalogger
     End Sub
     Private Sub Y_Changed()
         If holdXY = False Then
-            CreateXYGraph2()
+            CreateXYGraph()
         End If
     End Sub
 
     Private Sub X_ToolStripComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles X_ToolStripComboBox.SelectedIndexChanged
         If holdXY = False Then
-            CreateXYGraph2()
+            CreateXYGraph()
         End If
     End Sub
 
@@ -287,7 +287,7 @@ Partial Public Class frmDatalogger
 
     Private Sub XYBinCountToolStripComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles XYBinCountToolStripComboBox.SelectedIndexChanged
         If holdXY = False Then
-            CreateXYGraph2()
+            CreateXYGraph()
         End If
     End Sub
 
@@ -307,7 +307,7 @@ Partial Public Class frmDatalogger
                 XYBinCountToolStripComboBox.Enabled = False
         End Select
         If holdXY = False Then
-            CreateXYGraph2()
+            CreateXYGraph()
         End If
     End Sub
 
@@ -319,7 +319,7 @@ Partial Public Class frmDatalogger
             End If
         End If
         If holdXY = False Then
-            CreateXYGraph2()
+            CreateXYGraph()
         End If
     End Sub
 
@@ -333,12 +333,12 @@ Partial Public Class frmDatalogger
                 XYOrderedDataToolStripMenuItem.PerformClick()
             Else
                 If holdXY = False Then
-                    CreateXYGraph2()
+                    CreateXYGraph()
                 End If
             End If
         Else
             If holdXY = False Then
-                CreateXYGraph2()
+                CreateXYGraph()
             End If
         End If
     End Sub
@@ -540,7 +540,7 @@ Partial Public Class frmDatalogger
 
             Me.SuspendLayout()
             ' While holdXY is True the change handlers fired by the steps below skip
-            ' CreateXYGraph2, so the graph is drawn only once, at the end.
+            ' CreateXYGraph, so the graph is drawn only once, at the end.
             holdXY = True
             X_ToolStripComboBox.Text = rowFields(1)
 
@@ -565,7 +565,7 @@ Partial Public Class frmDatalogger
             XYAveragedDataToolStripMenuItem.CheckState = rowFields(5)
 
             holdXY = False
-            CreateXYGraph2()
+            CreateXYGraph()
             Me.ResumeLayout()
 
         Catch ex As Exception

@@ -451,7 +451,7 @@ Partial Public Class frmDatalogger
             Chart1.ChartAreas(0).AxisX.Title = "Time (mm:ss)                {Filtered: " & e.ClickedItem.Text & "}"
 
             createChartData("")
-            CreateXYGraph2()
+            CreateXYGraph()
 
             RemoveFilterToolStripMenuItem.Enabled = True
             GoToNextToolStripMenuItem.Enabled = True

@@ -87,7 +87,7 @@ Partial Public Class frmDatalogger
                         OverlayClearToolStripButton.Visible = False
                         ChartToolStripDropDownButton.Visible = False
                         If TabXY.Checked Then
-                            CreateXYGraph2()
+                            CreateXYGraph()
                         End If
 
                     Case "Stats"
@@ -126,7 +126,7 @@ Partial Public Class frmDatalogger
                     AvgDataGridView.Columns(i).DisplayIndex = AvgDataGridView.Columns(i).Index
                 Next
                 updateChartData()
-                CreateXYGraph2()
+                CreateXYGraph()
                 CreateStats()
                 Return
 

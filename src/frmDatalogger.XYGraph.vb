@@ -9,7 +9,7 @@ Partial Public Class frmDatalogger
     ''' range is either the overlay selection or every row. Any exception shows a message box
     ''' instead of a chart.
     ''' </summary>
-    Public Sub CreateXYGraph2()
+    Public Sub CreateXYGraph()
         Try
             Dim currentYAxis As String = ""
 

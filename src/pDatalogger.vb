@@ -146,7 +146,7 @@ Public Class pChannel
             ' Save the new bound into the definition first, then redraw the XY graph with it.
             frmDatalogger.channelMin(frmDatalogger.currentRow) = CStr(value)
             frmDatalogger.UpdateDefinition("Min/Max")
-            frmDatalogger.CreateXYGraph2()
+            frmDatalogger.CreateXYGraph()
         End Set
     End Property
 
@@ -157,7 +157,7 @@ Public Class pChannel
         Set(ByVal value As Double)
             frmDatalogger.channelMax(frmDatalogger.currentRow) = CStr(value)
             frmDatalogger.UpdateDefinition("Min/Max")
-            frmDatalogger.CreateXYGraph2()
+            frmDatalogger.CreateXYGraph()
         End Set
     End Property
 
@@ -204,7 +204,7 @@ Public Class pChannel
             ' Only R, G and B are stored, so any alpha chosen in the editor is lost.
             frmDatalogger.channelGraphColor(frmDatalogger.currentRow) = cls.Dec2Hex(value.R.ToString, 2) + cls.Dec2Hex(value.G.ToString, 2) + cls.Dec2Hex(value.B.ToString, 2)
             frmDatalogger.UpdateDefinition("Color")
-            frmDatalogger.CreateXYGraph2()
+            frmDatalogger.CreateXYGraph()
         End Set
     End Property
     <Category("Gauge Settings"), DisplayName("Warning: Minimum"), Description("Warning light is enabled below this channel value.")> Public Property GaugeWarnLow() As Double
