@@ -137,7 +137,7 @@ Partial Public Class frmDatalogger
         End Try
     End Sub
 
-    Public Sub CreateXYGraph23()
+    Public Sub CreateSortedXYLine()
         Try
             Chart3.Series.SuspendUpdates()
             Chart3.Series(0).Points.Clear()
