@@ -11,35 +11,35 @@ Partial Public Class frmDatalogger
     Private Function findCommentLocation(ByVal xPixel As Integer, ByVal yPixel As Integer)
 
         'Get the PixelPosition of the right click pointer convert it to a Datevalue
-        Dim xValuerightClick As Double = Me.Chart1.ChartAreas(0).AxisX.PixelPositionToValue(xPixel)
+        Dim clickedX As Double = Me.Chart1.ChartAreas(0).AxisX.PixelPositionToValue(xPixel)
 
         Dim xValueTime As TimeSpan
-        xValueTime = TimeSpan.FromDays(xValuerightClick)
+        xValueTime = TimeSpan.FromDays(clickedX)
 
         'Get a binary search range for the table (This is a procedure to find the comments).
         'Get the range (number of records) of the table
         Dim rangeHigh As Integer = Me.Chart1.Series("S0").Points.Count - 2
 
         'Convert the low value to TimeSpan
-        Dim RangeLowDate As Date = "00:00:00.000"
+        Dim firstTime As Date = "00:00:00.000"
         ' This is the time of the last counted point. The click is placed as a fraction of the
         ' span from 0 to this time.
-        Dim rangeHighDate As Date = TimeSpan.FromDays(Chart1.Series(1).Points(rangeHigh).GetValueByName("X").ToString).ToString
+        Dim lastTime As Date = TimeSpan.FromDays(Chart1.Series(1).Points(rangeHigh).GetValueByName("X").ToString).ToString
         'Find the percentage
-        Dim RangePercentage As Double = (xValueTime.Ticks - RangeLowDate.Ticks) / (rangeHighDate.Ticks - RangeLowDate.Ticks)
+        Dim clickFraction As Double = (xValueTime.Ticks - firstTime.Ticks) / (lastTime.Ticks - firstTime.Ticks)
         ' Scaling the estimate down keeps it at or before the click, so the walk below only has to
         ' move forward. Example: with 998 points and a click halfway through the log, 0.5 becomes
         ' 0.4 and the walk starts at row 399.
-        RangePercentage = RangePercentage * 0.8 'This is an adjustment
+        clickFraction = clickFraction * 0.8 'This is an adjustment
 
-        Dim rangeHigh2Points As Double = rangeHigh * RangePercentage
+        Dim estimatedRow As Double = rangeHigh * clickFraction
 
         ' These numbers are held as strings. The comparisons and arithmetic below rely on implicit
         ' conversion back to numbers.
-        Dim rangeHigh2 As String = rangeHigh2Points
-        Dim rangeLow2 As String = Math.Floor(CDbl(rangeHigh2))
-        Dim rangeHighLow2 As String = rangeHigh2 - rangeLow2
-        Dim rangeHigh22 As String = Math.Ceiling(CDbl(rangeHigh2))
+        Dim estimatedRowText As String = estimatedRow
+        Dim rowBefore As String = Math.Floor(CDbl(estimatedRowText))
+        Dim rangeHighLow2 As String = estimatedRowText - rowBefore
+        Dim rowAfter As String = Math.Ceiling(CDbl(estimatedRowText))
 
         Dim rows As Object()
         Dim rows2 As Object()
@@ -47,7 +47,7 @@ Partial Public Class frmDatalogger
 
         ' A click left of the first point gives a negative estimate. In that case 0 is returned
         ' and commentLocation is left as it was.
-        If rangeHigh2 < 0 Then
+        If estimatedRowText < 0 Then
             Return 0
         End If
 
@@ -55,28 +55,28 @@ Partial Public Class frmDatalogger
         Dim increment As Integer
 
         'Create the datetime object of the mouse click
-        If rangeLow2 < dTable.Rows.Count Then
-            rows = dTable.Rows(rangeLow2).ItemArray  'This is a variant that will hold the Log Fields
+        If rowBefore < dTable.Rows.Count Then
+            rows = dTable.Rows(rowBefore).ItemArray  'This is a variant that will hold the Log Fields
             Dim dateval As Date = rows(0)
             Dim xValueTime2 As New System.DateTime(xValueTime.Ticks)
 
             ' Rows are in time order, with the row time in column 0. The walk stops only at a row
             ' at or after the click time, and these reads are outside the Try.
             Do While DateTime.Compare(dateval, xValueTime2) < 0
-                rangeLow2 = rangeLow2 + 1
-                rows = dTable.Rows(rangeLow2).ItemArray  'This is a variant that will hold the Log Fields
+                rowBefore = rowBefore + 1
+                rows = dTable.Rows(rowBefore).ItemArray  'This is a variant that will hold the Log Fields
                 dateval = rows(0)
             Loop
 
             ' Step back one row so that rows is the last row before the click and rows2 the first
             ' row at or after it.
-            If rangeLow2 > 0 Then
-                rangeLow2 = rangeLow2 - 1
+            If rowBefore > 0 Then
+                rowBefore = rowBefore - 1
             End If
 
-            rangeHigh22 = rangeLow2 + 1
-            rows = dTable.Rows(rangeLow2).ItemArray  'This is a variant that will hold the Log Fields
-            rows2 = dTable.Rows(rangeHigh22).ItemArray  'This is a variant that will hold the Log Fields
+            rowAfter = rowBefore + 1
+            rows = dTable.Rows(rowBefore).ItemArray  'This is a variant that will hold the Log Fields
+            rows2 = dTable.Rows(rowAfter).ItemArray  'This is a variant that will hold the Log Fields
 
             Debug.WriteLine(rows(UBound(rows)) & "=" & rows2(UBound(rows2)))
 
@@ -90,24 +90,24 @@ Partial Public Class frmDatalogger
                 If rows(UBound(rows)).ToString = "" And rows2(UBound(rows2)).ToString = "" Then
                     'Find the next comment before this second;
                     For increment = 1 To 6
-                        rows = dTable.Rows(rangeLow2 + increment).ItemArray  'This is a variant that will hold the Log Fields
-                        rows2 = dTable.Rows(rangeHigh22 + increment).ItemArray  'This is a variant that will hold the Log Fields
+                        rows = dTable.Rows(rowBefore + increment).ItemArray  'This is a variant that will hold the Log Fields
+                        rows2 = dTable.Rows(rowAfter + increment).ItemArray  'This is a variant that will hold the Log Fields
                         If rows2(UBound(rows2)).ToString <> "" Then
                             commentFound = True
-                            rangeLow2 = rangeLow2 + increment
-                            rangeHigh22 = rangeHigh22 + increment
+                            rowBefore = rowBefore + increment
+                            rowAfter = rowAfter + increment
                             Exit For
                         End If
                     Next
 
                     If commentFound = False Then
                         For increment = 0 To 6
-                            rows = dTable.Rows(rangeLow2 - increment).ItemArray  'This is a variant that will hold the Log Fields
-                            rows2 = dTable.Rows(rangeHigh22 - increment).ItemArray  'This is a variant that will hold the Log Fields
+                            rows = dTable.Rows(rowBefore - increment).ItemArray  'This is a variant that will hold the Log Fields
+                            rows2 = dTable.Rows(rowAfter - increment).ItemArray  'This is a variant that will hold the Log Fields
                             If rows2(UBound(rows2)).ToString <> "" Then
                                 commentFound = True
-                                rangeLow2 = rangeLow2 - increment
-                                rangeHigh22 = rangeHigh22 - increment
+                                rowBefore = rowBefore - increment
+                                rowAfter = rowAfter - increment
                                 Exit For
                             End If
                         Next
@@ -122,7 +122,7 @@ Partial Public Class frmDatalogger
             commentVal(1) = rows2
             ' commentLocation is the table index of the second row, and changeComment acts on this
             ' index.
-            commentLocation = rangeHigh22
+            commentLocation = rowAfter
         End If
 
         ' If the estimate is past the end of the table, both elements are Nothing.
