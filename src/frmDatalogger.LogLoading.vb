@@ -332,16 +332,16 @@ Partial Public Class frmDatalogger
             Dim posPercent As Double
             DTime2 = TimeSpan.FromDays(CDbl(Chart1.Series.Item(1).Points(chartRange).GetValueByName("X").ToString())).ToString
 
-            Dim tempDate As TimeSpan
+            Dim targetTime As TimeSpan
 
             If xLoc = -99 Then
                 posPercent = 1
                 Debug.WriteLine(Chart1.Series.Item(1).Points.Item(Chart1.Series.Item(1).Points.Count - 1).XValue)
-                tempDate = TimeSpan.FromDays(Chart1.Series.Item(1).Points.Item(Chart1.Series.Item(1).Points.Count - 1).XValue)
+                targetTime = TimeSpan.FromDays(Chart1.Series.Item(1).Points.Item(Chart1.Series.Item(1).Points.Count - 1).XValue)
             Else
                 Dim xxxLoc As Double = xLoc
-                tempDate = TimeSpan.FromDays(xxxLoc)
-                posPercent = ((tempDate.Ticks - DTime1.Ticks) / (DTime2.Ticks - DTime1.Ticks))
+                targetTime = TimeSpan.FromDays(xxxLoc)
+                posPercent = ((targetTime.Ticks - DTime1.Ticks) / (DTime2.Ticks - DTime1.Ticks))
                 ' The scan below only moves forward, so the 0.8 factor places the start below the
                 ' proportional estimate. With 1000 points (chartRange 998) and a target halfway,
                 ' the scan starts at row 399.
@@ -352,33 +352,33 @@ Partial Public Class frmDatalogger
 
             Dim dataLocationString As String = CStr(dataLocation)
             Dim locationBefore As String = dataLocationString
-            Dim locationBeforeVal As String = Math.Floor(CDbl(locationBefore))
-            Dim locationAfter As String = locationBefore - CDbl(locationBeforeVal)
+            Dim rowBefore As String = Math.Floor(CDbl(locationBefore))
+            Dim locationAfter As String = locationBefore - CDbl(rowBefore)
 
             If CDbl(dataLocationString) < 0 Then
                 Return 0
-            ElseIf CDbl(locationBeforeVal) < dTable.Rows.Count Then
-                Dim currentVarTest As Object()
+            ElseIf CDbl(rowBefore) < dTable.Rows.Count Then
+                Dim rowItems As Object()
 
-                currentVarTest = dTable.Rows(CInt(locationBeforeVal)).ItemArray
+                rowItems = dTable.Rows(CInt(rowBefore)).ItemArray
 
-                Dim testDate As Date = CDate(currentVarTest(0))
-                Dim newDate As New Date(tempDate.Ticks)
+                Dim testDate As Date = CDate(rowItems(0))
+                Dim newDate As New Date(targetTime.Ticks)
 
                 ' Both dates are time-only values on the same base day, so they compare as elapsed
                 ' time. The scan stops at the first row at or after the target.
                 While testDate < newDate
-                    locationBeforeVal = CDbl(locationBeforeVal) + 1
-                    currentVarTest = dTable.Rows(CInt(locationBeforeVal)).ItemArray
-                    testDate = CDate(currentVarTest(0))
+                    rowBefore = CDbl(rowBefore) + 1
+                    rowItems = dTable.Rows(CInt(rowBefore)).ItemArray
+                    testDate = CDate(rowItems(0))
                 End While
 
                 ' Steps back to the last row before the target time.
-                If locationBeforeVal > 0 Then
-                    locationBeforeVal = locationBeforeVal - 1
+                If rowBefore > 0 Then
+                    rowBefore = rowBefore - 1
                 End If
 
-                Return CInt(locationBeforeVal)
+                Return CInt(rowBefore)
             Else
                 Return 0
             End If
@@ -396,12 +396,12 @@ Partial Public Class frmDatalogger
     ''' </summary>
     Private Function findData(ByVal xLoc As Int32) As Object()
         Dim valueX As Double = Chart1.ChartAreas(0).AxisX.PixelPositionToValue(xLoc)
-        Dim tempDate As TimeSpan = TimeSpan.FromDays(valueX)
+        Dim targetTime As TimeSpan = TimeSpan.FromDays(valueX)
         Dim dataLocation As Double
         Dim dataLocationString As String
 
-        Dim locationBeforeST As Object()
-        ReDim locationBeforeST(2)
+        Dim bracketRows As Object()
+        ReDim bracketRows(2)
 
         Dim chartRange As Int32
         chartRange = Chart1.Series.Item("S0").Points.Count - 2
@@ -410,57 +410,57 @@ Partial Public Class frmDatalogger
         DTime2 = TimeSpan.FromDays(CDbl(Chart1.Series.Item(1).Points(chartRange).GetValueByName("X").ToString())).ToString
 
         ' Uses the same estimate and forward scan as findTableLocation.
-        Dim posPercent As Double = ((tempDate.Ticks - DTime1.Ticks) / (DTime2.Ticks - DTime1.Ticks))
+        Dim posPercent As Double = ((targetTime.Ticks - DTime1.Ticks) / (DTime2.Ticks - DTime1.Ticks))
         posPercent = posPercent * 0.8
         Dim locationBefore As String
         dataLocation = chartRange * posPercent
         dataLocationString = CStr(dataLocation)
         locationBefore = dataLocationString
-        Dim locationBeforeVal As String = Math.Floor(CDbl(locationBefore))
-        Dim locationAfter As String = locationBefore - CDbl(locationBeforeVal)
-        Dim locationAfterVal As String = Math.Ceiling(CDbl(locationBefore))
+        Dim rowBefore As String = Math.Floor(CDbl(locationBefore))
+        Dim locationAfter As String = locationBefore - CDbl(rowBefore)
+        Dim rowAfter As String = Math.Ceiling(CDbl(locationBefore))
 
         If CDbl(dataLocationString) < 0 Then
-        ElseIf CDbl(locationBeforeVal) < dTable.Rows.Count Then
-            Dim currentVarTest As Object()
+        ElseIf CDbl(rowBefore) < dTable.Rows.Count Then
+            Dim rowItems As Object()
 
-            currentVarTest = dTable.Rows(CInt(locationBeforeVal)).ItemArray
+            rowItems = dTable.Rows(CInt(rowBefore)).ItemArray
 
-            Dim testDate As Date = CDate(currentVarTest(0))
-            Dim newDate As New Date(tempDate.Ticks)
+            Dim testDate As Date = CDate(rowItems(0))
+            Dim newDate As New Date(targetTime.Ticks)
 
             While testDate < newDate
-                locationBeforeVal = CDbl(locationBeforeVal) + 1
-                If CInt(locationBeforeVal) >= dTable.Rows.Count Then
-                    locationBeforeST(0) = "?"
-                    locationBeforeST(1) = "?"
-                    Return locationBeforeST
+                rowBefore = CDbl(rowBefore) + 1
+                If CInt(rowBefore) >= dTable.Rows.Count Then
+                    bracketRows(0) = "?"
+                    bracketRows(1) = "?"
+                    Return bracketRows
                 End If
-                currentVarTest = dTable.Rows(CInt(locationBeforeVal)).ItemArray
-                testDate = CDate(currentVarTest(0))
+                rowItems = dTable.Rows(CInt(rowBefore)).ItemArray
+                testDate = CDate(rowItems(0))
             End While
 
-            If CDbl(locationBeforeVal) > 0 Then
-                locationBeforeVal = CDbl(locationBeforeVal) - 1
+            If CDbl(rowBefore) > 0 Then
+                rowBefore = CDbl(rowBefore) - 1
             End If
-            locationAfterVal = locationBeforeVal + 1
+            rowAfter = rowBefore + 1
 
             Dim valueX0 As Object()
             Dim valueX1 As Object()
 
-            valueX0 = dTable.Rows(CInt(locationBeforeVal)).ItemArray
-            valueX1 = dTable.Rows(CInt(locationAfterVal)).ItemArray
+            valueX0 = dTable.Rows(CInt(rowBefore)).ItemArray
+            valueX1 = dTable.Rows(CInt(rowAfter)).ItemArray
 
-            locationBeforeST(0) = valueX0
-            locationBeforeST(1) = valueX1
+            bracketRows(0) = valueX0
+            bracketRows(1) = valueX1
 
-            Return locationBeforeST
+            Return bracketRows
         End If
 
-        locationBeforeST(0) = "?"
-        locationBeforeST(1) = "?"
+        bracketRows(0) = "?"
+        bracketRows(1) = "?"
 
-        Return locationBeforeST
+        Return bracketRows
     End Function
 
 End Class
