@@ -426,11 +426,11 @@ Partial Public Class frmDatalogger
                 End If
 
                 Try
-                    Dim xfile As String
+                    Dim autoSaveFile As String
                     Dim fileWriter As StreamWriter
-                    Dim baseFile As String
+                    Dim sampleInterval As String
 
-                    Dim tagtext As String
+                    Dim viewSettingsLine As String
                     Dim i As Integer
                     Dim currentDataRow As DataRow
 
@@ -440,7 +440,7 @@ Partial Public Class frmDatalogger
                         Exit Sub
                     End If
 
-                    baseFile = ""
+                    sampleInterval = ""
                     Select Case frmDataloggerViewType
 
                         Case "Connect Enabled"
@@ -451,16 +451,16 @@ Partial Public Class frmDatalogger
                                 ' The autosave name is the program file title minus its last four
                                 ' characters, then " - yyyy-MM-dd.", then the first unused number
                                 ' from 0001 to 0100 with ".tsv". For example, tune.bin becomes
-                                ' "tune - yyyy-MM-dd.0001.tsv". If all 100 names exist, xfile
+                                ' "tune - yyyy-MM-dd.0001.tsv". If all 100 names exist, autoSaveFile
                                 ' keeps the name ending in the dot.
-                                xfile = frmMain.userFolder & "\User Files\1 - Data Analysis\0 - Log Files\" & Mid(frmMain.FileTitle, 1, Len(frmMain.FileTitle) - 4) & " - " & Date.Now.ToString("yyyy-MM-dd") & "."
+                                autoSaveFile = frmMain.userFolder & "\User Files\1 - Data Analysis\0 - Log Files\" & Mid(frmMain.FileTitle, 1, Len(frmMain.FileTitle) - 4) & " - " & Date.Now.ToString("yyyy-MM-dd") & "."
                                 For i = 1 To 100
-                                    If File.Exists(xfile & i.ToString("D4") & ".tsv") = False Then
-                                        xfile = xfile & i.ToString("D4") & ".tsv"
+                                    If File.Exists(autoSaveFile & i.ToString("D4") & ".tsv") = False Then
+                                        autoSaveFile = autoSaveFile & i.ToString("D4") & ".tsv"
                                         Exit For
                                     End If
                                 Next
-                                SaveFileDialog2.FileName = xfile
+                                SaveFileDialog2.FileName = autoSaveFile
                             End If
 
                             fileData(1) = frmMain.FileTitle
@@ -472,16 +472,16 @@ Partial Public Class frmDatalogger
                             ' The first field of the third saved line is the timer interval. The
                             ' Log File case below reuses that field from the loaded file, so a
                             ' re-save keeps the interval it was recorded with.
-                            baseFile = Timer1.Interval
+                            sampleInterval = Timer1.Interval
 
                         Case "Log File"
                             SaveFileDialog2.FileName = LogFileName
                             If SaveFileDialog2.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
 
-                            tagtext = logfile(2)
-                            Dim tagarray() As String = tagtext.Split(";")
-                            baseFile = tagarray(0)
-                            tagarray = Nothing
+                            viewSettingsLine = logfile(2)
+                            Dim viewFields() As String = viewSettingsLine.Split(";")
+                            sampleInterval = viewFields(0)
+                            viewFields = Nothing
                             LogFileName = SaveFileDialog2.FileName
                             frmMain.datalog_File = LogFileName
 
@@ -498,7 +498,7 @@ Partial Public Class frmDatalogger
                     fileWriter.WriteLine(dTable.Columns.Count - 1)
                     Debug.WriteLine(dTable.Columns.Count)
                     Debug.WriteLine(Chart1.ChartAreas(0).AxisX.ScaleView.ViewMinimum & ";" & Chart1.ChartAreas(0).AxisX.ScaleView.ViewMaximum & ";" & Chart1.ChartAreas(0).AxisX.ScaleView.Position & ";" & comparisonData(0) & ";" & comparisonData(1) & ";" & comparisonData(2))
-                    fileWriter.WriteLine(baseFile & ";" & Chart1.ChartAreas(0).AxisX.ScaleView.ViewMinimum & ";" & Chart1.ChartAreas(0).AxisX.ScaleView.ViewMaximum & ";" & Chart1.ChartAreas(0).AxisX.ScaleView.Position & ";" & Chart1.ChartAreas(0).CursorX.SelectionStart & ";" & Chart1.ChartAreas(0).CursorX.SelectionEnd & ";" & comparisonData(0) & ";" & comparisonData(1) & ";" & comparisonData(2))
+                    fileWriter.WriteLine(sampleInterval & ";" & Chart1.ChartAreas(0).AxisX.ScaleView.ViewMinimum & ";" & Chart1.ChartAreas(0).AxisX.ScaleView.ViewMaximum & ";" & Chart1.ChartAreas(0).AxisX.ScaleView.Position & ";" & Chart1.ChartAreas(0).CursorX.SelectionStart & ";" & Chart1.ChartAreas(0).CursorX.SelectionEnd & ";" & comparisonData(0) & ";" & comparisonData(1) & ";" & comparisonData(2))
                     Debug.WriteLine(Timer1.Interval)
 
                     fileWriter.WriteLine(CreateHeaderDataString)
@@ -507,15 +507,15 @@ Partial Public Class frmDatalogger
                     fileWriter.WriteLine("Session Data")
                     For i = 0 To dTable.Rows.Count - 1
                         currentDataRow = dTable.Rows(i)
-                        Dim acturalString As New StringBuilder
+                        Dim rowText As New StringBuilder
                         For j As Integer = 0 To dTable.Columns.Count - 1
-                            acturalString.Append(currentDataRow(j).ToString)
+                            rowText.Append(currentDataRow(j).ToString)
                             If j < dTable.Columns.Count - 1 Then
-                                acturalString.Append(vbTab)
+                                rowText.Append(vbTab)
                             End If
                         Next
 
-                        fileWriter.WriteLine(acturalString.ToString)
+                        fileWriter.WriteLine(rowText.ToString)
                     Next i
                     fileWriter.Close()
                     fileWriter = Nothing
@@ -629,25 +629,25 @@ Partial Public Class frmDatalogger
 
             Case "Export"
                 ''export to delimited file format
-                Dim exportData As String = "None"
+                Dim exportFile As String = "None"
 
-                Dim exportType As String  ''file extension
+                Dim exportExtension As String  ''file extension
                 ' "None" stays in place when the dialog is cancelled and ends the export.
                 If SaveCSVFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                    exportData = SaveCSVFileDialog1.FileName
+                    exportFile = SaveCSVFileDialog1.FileName
                 End If
-                If exportData = "None" Then Exit Sub
+                If exportFile = "None" Then Exit Sub
 
                 ' The extension is the last four characters, compared case-sensitively. "log.csv"
                 ' has length 7, so Mid from 4 gives ".csv". ".DIF", ".CSV" or any other ending
                 ' matches no Case and leaves an empty file.
-                exportType = Mid(exportData, Len(exportData) - 3, 4)
+                exportExtension = Mid(exportFile, Len(exportFile) - 3, 4)
                 Dim fileWriter As StreamWriter
                 ' The writer is opened before the type is checked, so an existing file at this
                 ' path is overwritten even when nothing is written into it.
-                fileWriter = New StreamWriter(exportData)
+                fileWriter = New StreamWriter(exportFile)
                 Try
-                    Select Case exportType
+                    Select Case exportExtension
                         Case ".dif"
                             Dim i, j, k As Integer
                             Dim DT_index As String
@@ -747,14 +747,14 @@ Partial Public Class frmDatalogger
                             Dim currentDataRow As DataRow
                             ' Values are written unquoted, one line per row, with no header line.
                             For Each currentDataRow In dTable.Rows
-                                Dim sTemp As New StringBuilder
+                                Dim rowText As New StringBuilder
                                 For i As Integer = 0 To dTable.Columns.Count - 1
-                                    sTemp.Append(currentDataRow(i).ToString)
+                                    rowText.Append(currentDataRow(i).ToString)
                                     If i < dTable.Columns.Count - 1 Then
-                                        sTemp.Append(",")
+                                        rowText.Append(",")
                                     End If
                                 Next
-                                fileWriter.WriteLine(sTemp.ToString)
+                                fileWriter.WriteLine(rowText.ToString)
                             Next
 
                     End Select
