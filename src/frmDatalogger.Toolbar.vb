@@ -539,12 +539,10 @@ Partial Public Class frmDatalogger
 
             Case "Close"
                 ''close data & clear tables
-                Dim MSV As String
-                ' MSV receives a DialogResult. The comparison holds because DialogResult.Yes and
-                ' MsgBoxResult.Yes share the value 6.
+                Dim answer As String
                 If SaveToolStripButton.Tag = "edited" Then
-                    MSV = MessageBox.Show("Trending Data has been modified, would you like to save the file?", "Save Edits", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-                    If MSV = MsgBoxResult.Yes Then
+                    answer = MessageBox.Show("Trending Data has been modified, would you like to save the file?", "Save Edits", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+                    If answer = Windows.Forms.DialogResult.Yes Then
                         ' Save runs through this same handler and can return early when saving is
                         ' not allowed or there is no data. Close continues either way.
                         PerformToolClick(SaveToolStripButton)
