@@ -48,43 +48,43 @@ Partial Public Class frmDatalogger
                         Next
                     End If
 
-                    Dim averageDifNum As String
+                    Dim targetRatio As String
                     Dim minCount As Integer = My.Settings.DataloggerMinCount
                     ' The setting is a percent, so 10 becomes 0.10.
                     Dim maxChange As Double = My.Settings.DataloggerMaxChange / 100
-                    Dim ADd As Boolean = False
+                    Dim hasSamples As Boolean = False
                     For j = rowStart To rowEnd Step 1
                         For i = colStart To colEnd Step 1
                             ' Any cell with samples triggers the apply step, even when every cell
                             ' is under the minimum count.
                             If countArray(i, j) > 0 Then
-                                ADd = True
+                                hasSamples = True
                             End If
                             ' Cells below the minimum count copy the existing value unchanged.
                             If countArray(i, j) >= minCount Then
                                 ' Ratio of logged average to target, e.g. 14.7 / 14.0 = 1.05. With
                                 ' maxChange 0.03 it is clamped to 1.03, and an existing 20 becomes
                                 ' 20.6.
-                                averageDifNum = avgArray(i, j) / targetArray(i, j)
-                                If averageDifNum > 1 Then
-                                    If averageDifNum - 1 > maxChange Then
-                                        averageDifNum = 1 + maxChange
+                                targetRatio = avgArray(i, j) / targetArray(i, j)
+                                If targetRatio > 1 Then
+                                    If targetRatio - 1 > maxChange Then
+                                        targetRatio = 1 + maxChange
                                     End If
                                     ' An increase never goes above calcArray for that cell.
-                                    If existingArray(i, j) * averageDifNum > calcArray(i, j) Then
+                                    If existingArray(i, j) * targetRatio > calcArray(i, j) Then
                                         overlayArray(i, j) = calcArray(i, j)
                                     Else
-                                        overlayArray(i, j) = existingArray(i, j) * averageDifNum
+                                        overlayArray(i, j) = existingArray(i, j) * targetRatio
                                     End If
                                 Else
-                                    If 1 - averageDifNum > maxChange Then
-                                        averageDifNum = 1 - maxChange
+                                    If 1 - targetRatio > maxChange Then
+                                        targetRatio = 1 - maxChange
                                     End If
                                     ' A decrease never goes below calcArray for that cell.
-                                    If existingArray(i, j) * averageDifNum < calcArray(i, j) Then
+                                    If existingArray(i, j) * targetRatio < calcArray(i, j) Then
                                         overlayArray(i, j) = calcArray(i, j)
                                     Else
-                                        overlayArray(i, j) = existingArray(i, j) * averageDifNum
+                                        overlayArray(i, j) = existingArray(i, j) * targetRatio
                                     End If
                                 End If
                             Else
@@ -93,7 +93,7 @@ Partial Public Class frmDatalogger
                         Next
                     Next
                     ' The table is only changed when at least one cell in the range had samples.
-                    If ADd = True Then
+                    If hasSamples = True Then
                         frmTables.MathFunctions("Overlay from Datalogger", 0)
                     End If
 
@@ -195,25 +195,25 @@ Partial Public Class frmDatalogger
 
     Public Sub CreateStats()
         Try
-            Dim v As Integer
+            Dim sampleRate As Integer
             Dim endRow As Integer, startRow As Integer
             Dim datatime(), row() As Object
 
             Dim dataTimePiece() As Object
             Dim startTime, endTime As DateTime
-            Dim samplesPerSecond As TimeSpan
-            Dim v9 As Integer
+            Dim selectionDuration As TimeSpan
+            Dim sampleCount As Integer
 
             Dim timeArray() As String
             Dim dataArray(), dienseArray() As Double
-            Dim rowUpperNum As Integer
+            Dim timeColumn As Integer
 
-            rowUpperNum = 0
+            timeColumn = 0
             Dim rowColType As String = ""
 
             Dim rowColArray() As Object = Split(rowColType, ";")
 
-            v = DataGridViewTabStats.Rows.Count - 1
+            sampleRate = DataGridViewTabStats.Rows.Count - 1
 
             Select Case OverlaySelectToolStripButton.Tag
                 Case "Selected"
@@ -234,39 +234,39 @@ Partial Public Class frmDatalogger
                     startRow = 0
                     endRow = dTable.Rows.Count - 1
             End Select
-            v9 = 0
+            sampleCount = 0
 
             ' Chart points share indexes with dTable rows, and empty points are not counted as
             ' samples.
             For j = startRow To endRow Step 1
                 If Chart1.Series("S0").Points(j).IsEmpty = True Then
                 Else
-                    v9 += 1
+                    sampleCount += 1
                 End If
             Next
             ' With no samples, the label and the grid keep their previous values.
-            If v9 = 0 Then Exit Sub
+            If sampleCount = 0 Then Exit Sub
 
             row = dTable.Rows(startRow).ItemArray
 
             ' Column 0 holds the timestamp before the first "$".
-            datatime = Split(CStr(row(rowUpperNum)), "$")
+            datatime = Split(CStr(row(timeColumn)), "$")
             startTime = CDate(datatime(0))
 
             row = dTable.Rows(endRow).ItemArray
-            datatime = Split(CStr(row(rowUpperNum)), "$")
+            datatime = Split(CStr(row(timeColumn)), "$")
             endTime = datatime(0)
 
             Try
-                samplesPerSecond = endTime.Subtract(startTime)
+                selectionDuration = endTime.Subtract(startTime)
                 ' For example, 200 samples over 10 s gives 20 Hz. A zero span makes the division
                 ' infinite, CInt throws, and the rate shows 0.
-                v = CInt(v9 / samplesPerSecond.TotalSeconds)
+                sampleRate = CInt(sampleCount / selectionDuration.TotalSeconds)
 
             Catch ex As Exception
-                v = 0
+                sampleRate = 0
             End Try
-            LabelStats.Text = v9 - 1 & " Samples @ " & v & " Hz"
+            LabelStats.Text = sampleCount - 1 & " Samples @ " & sampleRate & " Hz"
 
             ReDim dataArray(endRow - startRow)
             ReDim dienseArray(endRow - startRow)
@@ -281,7 +281,7 @@ Partial Public Class frmDatalogger
                         dataArray(j - startRow) = Double.NaN
                     Else
                         row = DTable.Rows(j).ItemArray
-                        dataTimePiece = Split(CStr(row(rowUpperNum)), "$")
+                        dataTimePiece = Split(CStr(row(timeColumn)), "$")
                         rowColArray = Split(CStr(row(k + 1)), "$")
                         If IsNumeric(rowColArray(0)) Then
                             rowColArray(0) = rowColArray(0)
