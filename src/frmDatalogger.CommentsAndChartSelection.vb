@@ -304,8 +304,8 @@ Partial Public Class frmDatalogger
         Try
             ' Labels switch to seconds and hundredths once the view is narrower than one eighth of
             ' maxvalue.
-            Dim threeMin As Double = Me.maxvalue.ToOADate / 8
-            If Me.Chart1.ChartAreas(0).AxisX.ScaleView.Size < threeMin Then
+            Dim eighthOfRange As Double = Me.maxvalue.ToOADate / 8
+            If Me.Chart1.ChartAreas(0).AxisX.ScaleView.Size < eighthOfRange Then
                 Me.Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "ss:ff"
             Else
                 Me.Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "mm:ss"
@@ -493,13 +493,13 @@ Partial Public Class frmDatalogger
         Dim textdate As Date = time
         ' ToOADate treats a DateTime with less than one day of ticks as a time of day, so this is
         ' 2 seconds as a fraction of a day: 2 / 86400 ≈ 0.0000231.
-        Dim timeSpanOf3Min As Double = textdate.AddSeconds(2).ToOADate
+        Dim twoSeconds As Double = textdate.AddSeconds(2).ToOADate
 
         ' Only FileAnalysis windows change the label format here. A Datalogger window keeps its
         ' format.
         If InStr(Me.Text, "Analysis:") = 0 Then  'This is a Datalogger window
         Else   'This is a FileAnalysis window
-            If Me.Chart1.ChartAreas(0).AxisX.ScaleView.Size < timeSpanOf3Min Then
+            If Me.Chart1.ChartAreas(0).AxisX.ScaleView.Size < twoSeconds Then
                 Me.Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "ss:ff"
             Else
                 Me.Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "mm:ss"
