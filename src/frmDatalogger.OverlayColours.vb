@@ -21,7 +21,7 @@ Partial Public Class frmDatalogger
             Array.Clear(overlayArray, 0, countArray.Length)
 
             Dim ChartArray() As String
-            ' Template fields are split on ";". Field 1 holds the expressions, field 2 the table
+            ' Template fields are split on ";". Field 1 holds the table name, field 2 the table
             ' number, and an optional field 4 the target table.
             ChartArray = Split(chartTemplate(currentChart, 0), ";")
 
@@ -35,8 +35,8 @@ Partial Public Class frmDatalogger
             overlayCol = frmMain.TableColumn(overlayTableNumber) - 1
             overlayRow = frmMain.TableRow(overlayTableNumber) - 1
 
-            Dim overlayExpressions As String
-            overlayExpressions = ChartArray(1)
+            Dim overlayTableName As String
+            overlayTableName = ChartArray(1)
 
             TargetTable = "{none}"
             If ChartArray.Length > 4 Then
@@ -46,18 +46,18 @@ Partial Public Class frmDatalogger
             For i As Integer = 0 To overlayCol
                 ' Passing -1 as the row fetches the column labels, and -1 as the column fetches
                 ' the row labels. Only the text before the first ";" is kept.
-                ChartArray = Split(frmMain.ScriptControl1.Run("DisplayData", overlayExpressions, -1, i), ";")
+                ChartArray = Split(frmMain.ScriptControl1.Run("DisplayData", overlayTableName, -1, i), ";")
                 colValues(i) = ChartArray(0)
             Next
 
             For i As Integer = 0 To overlayRow
-                ChartArray = Split(frmMain.ScriptControl1.Run("DisplayData", overlayExpressions, i, -1), ";")
+                ChartArray = Split(frmMain.ScriptControl1.Run("DisplayData", overlayTableName, i, -1), ";")
                 rowValues(i) = ChartArray(0)
             Next
 
             For Cidx As Integer = 0 To overlayCol
                 For Ridx As Integer = 0 To overlayRow
-                    ChartArray = Split(frmMain.ScriptControl1.Run("DisplayData", overlayExpressions, Ridx, Cidx), ";")
+                    ChartArray = Split(frmMain.ScriptControl1.Run("DisplayData", overlayTableName, Ridx, Cidx), ";")
                     ' These arrays are indexed column first, the same order as the grid's indexer.
                     existingArray(Cidx, Ridx) = ChartArray(0)
                     If TargetTable <> "{none}" Then

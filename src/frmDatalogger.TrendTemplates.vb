@@ -16,11 +16,11 @@ Partial Public Class frmDatalogger
             Dim NowChannelId As Integer
             If tablearray Is Nothing Then Exit Sub
             NowChannelId = tablearray(2)
-            Dim CONT_NAME As String
+            Dim overlayTableName As String
 
-            CONT_NAME = tablearray(1)
+            overlayTableName = tablearray(1)
             Dim CONT_KEY As String = ""
-            If CONT_NAME = frmTables.CurrentTable Then
+            If overlayTableName = frmTables.CurrentTable Then
                 Dim selectcount As Integer
                 selectcount = AvgDataGridView.SelectedCells.Count
                 If selectcount = 0 Then
