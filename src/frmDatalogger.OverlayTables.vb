@@ -305,52 +305,52 @@ Partial Public Class frmDatalogger
     Private Sub liveChartDatatoTable()
         Try
 
-            Dim dtTable As New DataTable()
-            Dim dtTable2 As New DataTable()
-            Dim dtTable3 As New DataTable()
-            Dim dtTable4 As New DataTable()
-            Dim dtTable5 As New DataTable()
-            Dim dtTable6 As New DataTable()
+            Dim newAvgTable As New DataTable()
+            Dim newCountTable As New DataTable()
+            Dim newMinTable As New DataTable()
+            Dim newMaxTable As New DataTable()
+            Dim newStdevTable As New DataTable()
+            Dim newCalcTable As New DataTable()
             ' The tables are sized from the grid's current shape, not from the arrays, so the
             ' arrays must be at least that large. The six tables are swapped in only after all of
             ' them are built, so on an exception the previous tables stay in place.
             For x1 As Integer = 0 To AvgDataGridView.ColumnCount - 1
-                dtTable.Columns.Add(colValues(x1))
-                dtTable2.Columns.Add(colValues(x1))
-                dtTable3.Columns.Add(colValues(x1))
-                dtTable4.Columns.Add(colValues(x1))
-                dtTable5.Columns.Add(colValues(x1))
-                dtTable6.Columns.Add(colValues(x1))
+                newAvgTable.Columns.Add(colValues(x1))
+                newCountTable.Columns.Add(colValues(x1))
+                newMinTable.Columns.Add(colValues(x1))
+                newMaxTable.Columns.Add(colValues(x1))
+                newStdevTable.Columns.Add(colValues(x1))
+                newCalcTable.Columns.Add(colValues(x1))
             Next
 
             For y1 As Integer = 0 To AvgDataGridView.RowCount - 1
-                Dim dRow As DataRow = dtTable.NewRow()
-                Dim dRow2 As DataRow = dtTable2.NewRow()
-                Dim dRow3 As DataRow = dtTable3.NewRow()
-                Dim dRow4 As DataRow = dtTable4.NewRow()
-                Dim dRow5 As DataRow = dtTable5.NewRow()
-                Dim dRow6 As DataRow = dtTable6.NewRow()
+                Dim avgRow As DataRow = newAvgTable.NewRow()
+                Dim countRow As DataRow = newCountTable.NewRow()
+                Dim minRow As DataRow = newMinTable.NewRow()
+                Dim maxRow As DataRow = newMaxTable.NewRow()
+                Dim stdevRow As DataRow = newStdevTable.NewRow()
+                Dim calcRow As DataRow = newCalcTable.NewRow()
                 For z1 As Integer = 0 To AvgDataGridView.ColumnCount - 1
-                    dRow(z1) = avgArray(z1, y1)
-                    dRow2(z1) = countArray(z1, y1)
-                    dRow3(z1) = minArray(z1, y1)
-                    dRow4(z1) = maxArray(z1, y1)
-                    dRow5(z1) = stdevArray(z1, y1)
-                    dRow6(z1) = calcArray(z1, y1)
+                    avgRow(z1) = avgArray(z1, y1)
+                    countRow(z1) = countArray(z1, y1)
+                    minRow(z1) = minArray(z1, y1)
+                    maxRow(z1) = maxArray(z1, y1)
+                    stdevRow(z1) = stdevArray(z1, y1)
+                    calcRow(z1) = calcArray(z1, y1)
                 Next
-                dtTable.Rows.Add(dRow)
-                dtTable2.Rows.Add(dRow2)
-                dtTable3.Rows.Add(dRow3)
-                dtTable4.Rows.Add(dRow4)
-                dtTable5.Rows.Add(dRow5)
-                dtTable6.Rows.Add(dRow6)
+                newAvgTable.Rows.Add(avgRow)
+                newCountTable.Rows.Add(countRow)
+                newMinTable.Rows.Add(minRow)
+                newMaxTable.Rows.Add(maxRow)
+                newStdevTable.Rows.Add(stdevRow)
+                newCalcTable.Rows.Add(calcRow)
             Next
-            avgTable = dtTable
-            countTable = dtTable2
-            minTable = dtTable3
-            maxTable = dtTable4
-            stdevTable = dtTable5
-            calcTable = dtTable6
+            avgTable = newAvgTable
+            countTable = newCountTable
+            minTable = newMinTable
+            maxTable = newMaxTable
+            stdevTable = newStdevTable
+            calcTable = newCalcTable
         Catch ex As Exception
 
         End Try
@@ -377,53 +377,53 @@ Partial Public Class frmDatalogger
 
             ' This size comes from the template's table rather than from the grid.
             Dim xarray() As String = Split(chartTemplate(currentChart, 0), ";")
-            Dim tablecount As Integer = CInt(xarray(2))
-            Dim colcount As Integer = frmMain.TableColumn(tablecount) - 1
-            Dim rowcount As Integer = frmMain.TableRow(tablecount) - 1
+            Dim tableNumber As Integer = CInt(xarray(2))
+            Dim colcount As Integer = frmMain.TableColumn(tableNumber) - 1
+            Dim rowcount As Integer = frmMain.TableRow(tableNumber) - 1
 
-            Dim dtTable As New DataTable()
-            Dim dtTable2 As New DataTable()
-            Dim dtTable3 As New DataTable()
-            Dim dtTable4 As New DataTable()
-            Dim dtTable5 As New DataTable()
-            Dim dtTable6 As New DataTable()
+            Dim newAvgTable As New DataTable()
+            Dim newCountTable As New DataTable()
+            Dim newMinTable As New DataTable()
+            Dim newMaxTable As New DataTable()
+            Dim newStdevTable As New DataTable()
+            Dim newCalcTable As New DataTable()
             For x1 As Integer = 0 To colcount
-                dtTable.Columns.Add(colValues(x1))
-                dtTable2.Columns.Add(colValues(x1))
-                dtTable3.Columns.Add(colValues(x1))
-                dtTable4.Columns.Add(colValues(x1))
-                dtTable5.Columns.Add(colValues(x1))
-                dtTable6.Columns.Add(colValues(x1))
+                newAvgTable.Columns.Add(colValues(x1))
+                newCountTable.Columns.Add(colValues(x1))
+                newMinTable.Columns.Add(colValues(x1))
+                newMaxTable.Columns.Add(colValues(x1))
+                newStdevTable.Columns.Add(colValues(x1))
+                newCalcTable.Columns.Add(colValues(x1))
             Next
             For y1 As Integer = 0 To rowcount
-                Dim dRow As DataRow = dtTable.NewRow()
-                Dim dRow2 As DataRow = dtTable2.NewRow()
-                Dim dRow3 As DataRow = dtTable3.NewRow()
-                Dim dRow4 As DataRow = dtTable4.NewRow()
-                Dim dRow5 As DataRow = dtTable5.NewRow()
-                Dim dRow6 As DataRow = dtTable6.NewRow()
+                Dim avgRow As DataRow = newAvgTable.NewRow()
+                Dim countRow As DataRow = newCountTable.NewRow()
+                Dim minRow As DataRow = newMinTable.NewRow()
+                Dim maxRow As DataRow = newMaxTable.NewRow()
+                Dim stdevRow As DataRow = newStdevTable.NewRow()
+                Dim calcRow As DataRow = newCalcTable.NewRow()
                 For z1 As Integer = 0 To colcount
 
-                    dRow(z1) = avgArray(z1, y1)
-                    dRow2(z1) = countArray(z1, y1)
-                    dRow3(z1) = minArray(z1, y1)
-                    dRow4(z1) = maxArray(z1, y1)
-                    dRow5(z1) = stdevArray(z1, y1)
-                    dRow6(z1) = calcArray(z1, y1)
+                    avgRow(z1) = avgArray(z1, y1)
+                    countRow(z1) = countArray(z1, y1)
+                    minRow(z1) = minArray(z1, y1)
+                    maxRow(z1) = maxArray(z1, y1)
+                    stdevRow(z1) = stdevArray(z1, y1)
+                    calcRow(z1) = calcArray(z1, y1)
                 Next
-                dtTable.Rows.Add(dRow)
-                dtTable2.Rows.Add(dRow2)
-                dtTable3.Rows.Add(dRow3)
-                dtTable4.Rows.Add(dRow4)
-                dtTable5.Rows.Add(dRow5)
-                dtTable6.Rows.Add(dRow6)
+                newAvgTable.Rows.Add(avgRow)
+                newCountTable.Rows.Add(countRow)
+                newMinTable.Rows.Add(minRow)
+                newMaxTable.Rows.Add(maxRow)
+                newStdevTable.Rows.Add(stdevRow)
+                newCalcTable.Rows.Add(calcRow)
             Next
-            avgTable = dtTable
-            countTable = dtTable2
-            minTable = dtTable3
-            maxTable = dtTable4
-            stdevTable = dtTable5
-            calcTable = dtTable6
+            avgTable = newAvgTable
+            countTable = newCountTable
+            minTable = newMinTable
+            maxTable = newMaxTable
+            stdevTable = newStdevTable
+            calcTable = newCalcTable
             Select Case OverlayToolStripComboBox.Text
                 Case "Average"
                     AvgDataGridView.DataSource = avgTable
