@@ -26,11 +26,11 @@ Partial Public Class frmDatalogger
     ''' is built.
     ''' </summary>
     Private Sub CreateChartChannels(ByVal iChart As System.Windows.Forms.DataVisualization.Charting.Chart)
-        Dim Chart As DataGridView
+        Dim channelGrid As DataGridView
         If iChart.Name = "Chart1" Then
-            Chart = DataGridViewLiveData
+            channelGrid = DataGridViewLiveData
         Else
-            Chart = DataGridViewOverlayData
+            channelGrid = DataGridViewOverlayData
         End If
         InitializeChartDisplay(iChart.Name)
 
@@ -38,41 +38,41 @@ Partial Public Class frmDatalogger
         ' Resets the scroll so the new series start at the left edge.
         iChart.ChartAreas(0).AxisX.ScaleView.Position = 0
 
-        For i As Integer = 0 To Chart.RowCount - 2
+        For i As Integer = 0 To channelGrid.RowCount - 2
 
             'Add folled line for each channel
-            Dim iSeries As New System.Windows.Forms.DataVisualization.Charting.Series("S" & i)
-            iSeries.ChartType = DataVisualization.Charting.SeriesChartType.FastLine
-            iSeries.BorderWidth = My.Settings.GChartBorderWidth
-            iSeries.XValueType = DataVisualization.Charting.ChartValueType.DateTime
+            Dim sampleSeries As New System.Windows.Forms.DataVisualization.Charting.Series("S" & i)
+            sampleSeries.ChartType = DataVisualization.Charting.SeriesChartType.FastLine
+            sampleSeries.BorderWidth = My.Settings.GChartBorderWidth
+            sampleSeries.XValueType = DataVisualization.Charting.ChartValueType.DateTime
             Select Case iChart.Name
                 Case "Chart1"
-                    iSeries.Tag = channelGraph(i)
+                    sampleSeries.Tag = channelGraph(i)
                 Case "Chart2"
-                    iSeries.Tag = comparisonFileGraph(i)
+                    sampleSeries.Tag = comparisonFileGraph(i)
 
             End Select
 
             ' A colour of "False" or Nothing leaves the chart's default series colour.
             If channelGraphColor(i) <> "False" And channelGraphColor(i) <> Nothing Then
-                iSeries.Color = GetColorFromHex(channelGraphColor(i))
+                sampleSeries.Color = GetColorFromHex(channelGraphColor(i))
             End If
 
-            iChart.Series.Add(iSeries)
+            iChart.Series.Add(sampleSeries)
 
             'add override line for each channel
-            Dim iSeries2 As New System.Windows.Forms.DataVisualization.Charting.Series("O" & i)
-            iSeries2.ChartType = DataVisualization.Charting.SeriesChartType.FastLine
-            iSeries2.BorderWidth = My.Settings.GChartBorderWidth + 1
-            iSeries2.BorderDashStyle = DataVisualization.Charting.ChartDashStyle.Dash
-            iSeries2.XValueType = DataVisualization.Charting.ChartValueType.DateTime
-            iSeries2.Tag = iSeries.Tag
+            Dim overlaySeries As New System.Windows.Forms.DataVisualization.Charting.Series("O" & i)
+            overlaySeries.ChartType = DataVisualization.Charting.SeriesChartType.FastLine
+            overlaySeries.BorderWidth = My.Settings.GChartBorderWidth + 1
+            overlaySeries.BorderDashStyle = DataVisualization.Charting.ChartDashStyle.Dash
+            overlaySeries.XValueType = DataVisualization.Charting.ChartValueType.DateTime
+            overlaySeries.Tag = sampleSeries.Tag
 
             If channelGraphColor(i) <> "False" And channelGraphColor(i) <> Nothing Then
-                iSeries2.Color = GetColorFromHex(channelGraphColor(i))
+                overlaySeries.Color = GetColorFromHex(channelGraphColor(i))
             End If
 
-            iChart.Series.Add(iSeries2)
+            iChart.Series.Add(overlaySeries)
 
         Next
 
