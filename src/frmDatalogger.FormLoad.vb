@@ -315,7 +315,7 @@ Partial Public Class frmDatalogger
             ' Mono: the 1 px wide grid's scroll bars make its paint throw once it is unbound.
             DataGridView2.ScrollBars = ScrollBars.None
             'Initial call to ensure all thread delegation is setup properly
-            DataGridView2.DataSource = filldataTable(-1, -1)
+            DataGridView2.DataSource = FillOverlayDetailTable(-1, -1)
             ' This raises the Pan button's Click handler as if the user had clicked it, so the
             ' form opens in that mode.
             PerformToolClick(PanToolStripButton)

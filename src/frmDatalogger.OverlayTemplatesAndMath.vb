@@ -81,7 +81,7 @@ Partial Public Class frmDatalogger
 
     End Sub
 
-    Private Function filldataTable(Optional ByVal sc As Integer = -1, Optional ByVal sr As Integer = -1) As DataTable
+    Private Function FillOverlayDetailTable(Optional ByVal col As Integer = -1, Optional ByVal row As Integer = -1) As DataTable
         Dim temptable As DataTable
         Dim tempstring As String
         Dim temprow As DataRow
@@ -102,41 +102,41 @@ Partial Public Class frmDatalogger
                         Case 0
                             tempstring = "Avg"
                         Case 1
-                            If Not IsDBNull(avgArray(sc, sr)) Then
-                                tempstring = avgArray(sc, sr)
+                            If Not IsDBNull(avgArray(col, row)) Then
+                                tempstring = avgArray(col, row)
                             End If
                         Case 2
                             tempstring = "Count"
                         Case 3
-                            If Not IsDBNull(countArray(sc, sr)) Then
-                                tempstring = countArray(sc, sr)
+                            If Not IsDBNull(countArray(col, row)) Then
+                                tempstring = countArray(col, row)
                             End If
                         Case 4
                             tempstring = "Max"
                         Case 5
-                            If Not IsDBNull(maxArray(sc, sr)) Then
-                                tempstring = maxArray(sc, sr)
+                            If Not IsDBNull(maxArray(col, row)) Then
+                                tempstring = maxArray(col, row)
                             End If
                         Case 6
                             tempstring = "Min"
                         Case 7
-                            If Not IsDBNull(minArray(sc, sr)) Then
-                                tempstring = minArray(sc, sr)
+                            If Not IsDBNull(minArray(col, row)) Then
+                                tempstring = minArray(col, row)
                             End If
                         Case 8
                             tempstring = "Std Dev"
                         Case 9
-                            If Not IsDBNull(minArray(sc, sr)) Then
-                                tempstring = minArray(sc, sr)
+                            If Not IsDBNull(minArray(col, row)) Then
+                                tempstring = minArray(col, row)
                             End If
                         Case 10 'Target
                             tempstring = "Target"
                         Case 11
                             ' Targets are checked for Nothing and an empty string, while the other
                             ' values are checked for DBNull.
-                            If Not IsNothing(targetArray(sc, sr)) Then
-                                If targetArray(sc, sr) <> "" Then
-                                    tempstring = targetArray(sc, sr)
+                            If Not IsNothing(targetArray(col, row)) Then
+                                If targetArray(col, row) <> "" Then
+                                    tempstring = targetArray(col, row)
                                 End If
                             End If
                     End Select
@@ -150,14 +150,14 @@ Partial Public Class frmDatalogger
                 temptable.Rows.Add(temprow)
                 i = i + 1
             Loop
-            richTable = temptable
-            Return richTable
+            overlayDetailTable = temptable
+            Return overlayDetailTable
         Catch exc As Exception
-            ' On error callers still get a table, just an empty one, and richTable holds the same
+            ' On error callers still get a table, just an empty one, and overlayDetailTable holds the same
             ' table.
-            richTable = New DataTable
+            overlayDetailTable = New DataTable
             MsgBox("Error creating database: " & exc.ToString)
-            Return richTable
+            Return overlayDetailTable
         End Try
     End Function
 
@@ -609,7 +609,7 @@ Partial Public Class frmDatalogger
         'The data grid, chart data and chart template should be reset whenever a new overlay is selected
         ' - save the aveThread reset for later, as it should impact the appearance of the data grids
         Array.Clear(targetArray, 0, targetArray.Length)
-        Me.DataGridView2.DataSource = filldataTable(0, 0)
+        Me.DataGridView2.DataSource = FillOverlayDetailTable(0, 0)
 
         debugtask = New TaskDelegate(AddressOf CreateChartTable)
         debugtask.BeginInvoke(Nothing, Nothing)
@@ -657,7 +657,7 @@ Partial Public Class frmDatalogger
 
         DataGridViewLiveData.SelectionMode = Windows.Forms.DataGridViewSelectionMode.CellSelect
 
-        Me.DataGridView2.DataSource = filldataTable(0, 0)
+        Me.DataGridView2.DataSource = FillOverlayDetailTable(0, 0)
 
         ' Chart data is built before the chart is updated from it.
         createChartData("")

@@ -68,9 +68,9 @@ Partial Public Class frmDatalogger
                     ' A single cell loads its own detail rows. Any larger selection passes (-1,
                     ' -1) instead.
                     If (minY = maxY And minX = maxX) Then
-                        DataGridView2.DataSource = filldataTable(minX, minY)
+                        DataGridView2.DataSource = FillOverlayDetailTable(minX, minY)
                     Else
-                        DataGridView2.DataSource = filldataTable(-1, -1)
+                        DataGridView2.DataSource = FillOverlayDetailTable(-1, -1)
                     End If
                 End If
 

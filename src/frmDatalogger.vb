@@ -80,7 +80,7 @@ Partial Public Class frmDatalogger
     Private xselectionEnd As Double
 
 
-    Private richTable As DataTable
+    Private overlayDetailTable As DataTable
 
 
     Private overlayPosition As Date
