@@ -73,7 +73,7 @@ Public Class LoggerClass
                     Case "RS-232"
                         If frmRS232.DataGridView1.RowCount < 1 Then
                             rowCell0.Value = "**{" & vals(1) & "}**"
-                            rowCell0.ToolTipText = "No scriptable channels have been loaded!" & Chr(13) & Chr(10) & "Please add support thru File definition."
+                            rowCell0.ToolTipText = "No scriptable channels have been loaded!" & vbCrLf & "Please add support thru File definition."
                             rowCell0.Tag = "?"
                         Else
                             ' The stored position is past the last loaded row, for example
@@ -118,7 +118,7 @@ Public Class LoggerClass
                                         Exit For
                                     Else
                                         rowCell0.Value = "**{" & vals(1) & "}**"
-                                        rowCell0.ToolTipText = "Logger Definition channel name does not match Loaded Channel name!" & Chr(13) & Chr(10) & "Review Logger Definition or channels loaded thru File Definition script."
+                                        rowCell0.ToolTipText = "Logger Definition channel name does not match Loaded Channel name!" & vbCrLf & "Review Logger Definition or channels loaded thru File Definition script."
                                         rowCell0.Tag = "?"
                                     End If
                                 Next
@@ -157,7 +157,7 @@ Public Class LoggerClass
                                             Exit For
                                         Else
                                             rowCell0.Value = "**{" & vals(1) & "}**"
-                                            rowCell0.ToolTipText = "Logger Definition channel name does not match Loaded Channel name!" & Chr(13) & Chr(10) & "Review Logger Definition or channels loaded thru File Definition script."
+                                            rowCell0.ToolTipText = "Logger Definition channel name does not match Loaded Channel name!" & vbCrLf & "Review Logger Definition or channels loaded thru File Definition script."
                                             rowCell0.Tag = "?"
                                         End If
 
@@ -170,7 +170,7 @@ Public Class LoggerClass
                     Case "Innovate"
                         If frmInnovate.DataGridView1.RowCount < 1 Then
                             rowCell0.Value = "**{" & vals(1) & "}**"
-                            rowCell0.ToolTipText = "No MTS Devices detected!" & Chr(13) & Chr(10) & "Please check connection to Innovate Devices."
+                            rowCell0.ToolTipText = "No MTS Devices detected!" & vbCrLf & "Please check connection to Innovate Devices."
                             rowCell0.Tag = "?"
                         Else
                             ' The stored position is used directly with no name search. A position
@@ -180,7 +180,7 @@ Public Class LoggerClass
                                 rowCell0.ToolTipText = ""
                             Else
                                 rowCell0.Value = "**{" & vals(1) & "}**"
-                                rowCell0.ToolTipText = "Logger Definition channel name does not match Innovate Channel name!" & Chr(13) & Chr(10) & "Review Logger Definition or revise for current MTS devices connected."
+                                rowCell0.ToolTipText = "Logger Definition channel name does not match Innovate Channel name!" & vbCrLf & "Review Logger Definition or revise for current MTS devices connected."
                                 rowCell0.Tag = "?"
 
                             End If
@@ -191,7 +191,7 @@ Public Class LoggerClass
                     Case "Math File"
                         If frmDatalogger.mathChannelsLoaded < 1 Then
                             rowCell0.Value = "**{" & vals(1) & "}**"
-                            rowCell0.ToolTipText = "No Math channels have been loaded!" & Chr(13) & Chr(10) & "Please add support thru script file."
+                            rowCell0.ToolTipText = "No Math channels have been loaded!" & vbCrLf & "Please add support thru script file."
                             rowCell0.Tag = "?"
                         Else
                             ' A position outside mathDataArray throws and the cell shows
@@ -202,7 +202,7 @@ Public Class LoggerClass
                             Else
                                 Debug.WriteLine(frmDatalogger.mathDataArray(cnt, 1))
                                 rowCell0.Value = "**{" & vals(1) & "}**"
-                                rowCell0.ToolTipText = "Math Channel name does not match Loaded Channel name!" & Chr(13) & Chr(10) & "Review Logger Definition or channels loaded thru File Definition script."
+                                rowCell0.ToolTipText = "Math Channel name does not match Loaded Channel name!" & vbCrLf & "Review Logger Definition or channels loaded thru File Definition script."
                                 rowCell0.Tag = "?"
 
                             End If

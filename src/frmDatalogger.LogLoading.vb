@@ -113,7 +113,7 @@ Partial Public Class frmDatalogger
 
                         ' The last line is the last sample, so the axis ends at its timestamp. X
                         ' values are OADates, so elapsed time is a fraction of a day.
-                        recordedData = Split(logfile(UBound(logfile)), Chr(9))
+                        recordedData = Split(logfile(UBound(logfile)), vbTab)
 
                         Dim DTime As DateTime = recordedData(0)
                         Chart1.ChartAreas(0).AxisX.Maximum = DTime.ToOADate
@@ -123,7 +123,7 @@ Partial Public Class frmDatalogger
 
                         For lineCount = 4 + fileChannelCount To UBound(logfile)
                             Dim newRow As Data.DataRow = dTable.NewRow()
-                            recordedData = Split(logfile(lineCount), Chr(9))
+                            recordedData = Split(logfile(lineCount), vbTab)
                             Dim recTime As DateTime = CDate(recordedData(0))
                             newRow(0) = recordedData(0)
                             channelIterator = 0

@@ -102,7 +102,7 @@ Partial Public Class frmDatalogger
                     Next
                 Next
             Catch ex As Exception
-                If frmDebug.Visible Then frmDebug.debug("createChartData Error1" & Chr(13) & ex.ToString, "Data", "Overwrite")
+                If frmDebug.Visible Then frmDebug.debug("createChartData Error1" & vbCr & ex.ToString, "Data", "Overwrite")
             End Try
 
             Try
@@ -328,7 +328,7 @@ Partial Public Class frmDatalogger
                     Catch ex As Exception
                         ' A failing point is only logged and the loop moves on. Its cell count has
                         ' already been incremented if the failure came after that step.
-                        If frmDebug.Visible Then frmDebug.debug("createChartData Error2" & Chr(13) & ex.ToString, "Data", "Overwrite")
+                        If frmDebug.Visible Then frmDebug.debug("createChartData Error2" & vbCr & ex.ToString, "Data", "Overwrite")
                     End Try
 
 skipmath1:
@@ -391,7 +391,7 @@ skipmath:
                 Me.stdevTable = newStdevTable
                 Me.calcTable = newCalcTable
             Catch ex As Exception
-                If frmDebug.Visible Then frmDebug.debug("createChartData Error3" & Chr(13) & ex.ToString, "Data", "Overwrite")
+                If frmDebug.Visible Then frmDebug.debug("createChartData Error3" & vbCr & ex.ToString, "Data", "Overwrite")
             End Try
         End If
     End Sub
