@@ -40,10 +40,10 @@ Public Class frmXYManager
             iFileArray = IO.File.ReadAllLines(iXYFile)
             TreeView1.Nodes.Clear()
             For Each element In iFileArray
-                Dim Tempiarray() As String = element.Split(";")
+                Dim templateFields() As String = element.Split(";")
                 ' Only the name field is shown; the other fields are parsed when a node is
                 ' selected.
-                TreeView1.Nodes.Add(Tempiarray(0))
+                TreeView1.Nodes.Add(templateFields(0))
                 NumLoaded = NumLoaded + 1
             Next
         Catch ex As Exception
@@ -56,14 +56,14 @@ Public Class frmXYManager
 
             ' The default name is "XY" plus the current count, e.g. "XY3" when three templates are
             ' loaded.
-            Dim iFileName As String = InputBox("Please Name the new XY-Data Template to add to a Template.", "XY-Data", "XY" & NumLoaded)
+            Dim templateName As String = InputBox("Please Name the new XY-Data Template to add to a Template.", "XY-Data", "XY" & NumLoaded)
 
             ' Cancel and an empty name both return "", so nothing is added.
-            If iFileName = "" Then
+            If templateName = "" Then
                 Exit Sub
             Else
-                TreeView1.Nodes.Add(iFileName)
-                Dim iString As String = iFileName & ";"
+                TreeView1.Nodes.Add(templateName)
+                Dim iString As String = templateName & ";"
                 iString = iString & XComboBox1.Text & ";"
                 Dim iChanText As String = ""
                 For Each chan In YCheckedListBox1.CheckedItems
@@ -89,7 +89,7 @@ Public Class frmXYManager
                 NotificationManager.Show(Me, "Addition Saved Successfully", Color.Blue, 800)
                 Erase NewStrArray
                 iString = Nothing
-                iFileName = Nothing
+                templateName = Nothing
             End If
         Catch ex As Exception
             MessageBox.Show("Error adding XY-Data preferences: " & vbCrLf & ex.Message, "XY-Data Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -139,11 +139,11 @@ Public Class frmXYManager
     Private Sub bRename_Click(sender As Object, e As EventArgs) Handles bRename.Click
         Try
             Dim iArray() As String = Split(iFileArray(currentTreeView), ";")
-            Dim iHolder As String = iArray(0)
+            Dim oldName As String = iArray(0)
             Dim iResult As String
-            Dim iFileName As String = InputBox("Please enter a new Template Name.", "XY-Data", iHolder)
-            If iFileName = iHolder OrElse iFileName = "" Then Exit Sub
-            iResult = MessageBox.Show("Are you sure you would like to permanently rename the current XY-Data Template to " & iFileName & "?", "Hardware", MessageBoxButtons.YesNo, MessageBoxIcon.Error)
+            Dim newName As String = InputBox("Please enter a new Template Name.", "XY-Data", oldName)
+            If newName = oldName OrElse newName = "" Then Exit Sub
+            iResult = MessageBox.Show("Are you sure you would like to permanently rename the current XY-Data Template to " & newName & "?", "Hardware", MessageBoxButtons.YesNo, MessageBoxIcon.Error)
             ' 7 is DialogResult.No.
             If iResult = 7 Then
                 Exit Sub
@@ -153,9 +153,9 @@ Public Class frmXYManager
                 ' Mid is 1-based, so index + 1 starts at the first ';'. For "XY0;A;..." index is 3
                 ' and the kept tail is ";A;...". Only the name changes.
                 Dim outputstring As String = Mid(iFileArray(currentTreeView), index + 1, length)
-                outputstring = iFileName & outputstring
+                outputstring = newName & outputstring
                 iFileArray(currentTreeView) = outputstring
-                TreeView1.SelectedNode.Text = iFileName
+                TreeView1.SelectedNode.Text = newName
                 System.IO.File.WriteAllLines(iXYFile, iFileArray)
                 iFileArray = System.IO.File.ReadAllLines(iXYFile)
                 NotificationManager.Show(Me, "Rename Saved Successfully", Color.Blue, 800)
@@ -163,7 +163,7 @@ Public Class frmXYManager
                 outputstring = Nothing
             End If
             Erase iArray
-            iHolder = Nothing
+            oldName = Nothing
             iResult = Nothing
         Catch ex As Exception
             MessageBox.Show("Error renaming XY-Data preferences: " & vbCrLf & ex.Message, "XY-Data Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -173,14 +173,14 @@ Public Class frmXYManager
     Private Sub bSave_Click(sender As Object, e As EventArgs) Handles bSave.Click
         Try
             Dim iArray() As String = Split(iFileArray(currentTreeView), ";")
-            Dim iHolder As String = iArray(0)
-            Dim iResult As String = MessageBox.Show("Are you sure you would like to change " & iHolder & " settings.", "XY-Data", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            Dim templateName As String = iArray(0)
+            Dim iResult As String = MessageBox.Show("Are you sure you would like to change " & templateName & " settings.", "XY-Data", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
             If iResult = 7 Then
                 Exit Sub
             Else
                 ' The name is kept from the stored line; only the settings are rebuilt from the
                 ' controls.
-                Dim iString As String = iHolder & ";"
+                Dim iString As String = templateName & ";"
                 iString = iString & XComboBox1.Text & ";"
                 Dim iChanText As String = ""
                 For Each chan In YCheckedListBox1.CheckedItems
@@ -192,14 +192,14 @@ Public Class frmXYManager
                 iString = iString & CheckBox2.CheckState & ";"
 
                 iFileArray(currentTreeView) = iString
-                TreeView1.SelectedNode.Text = iHolder
+                TreeView1.SelectedNode.Text = templateName
                 IO.File.WriteAllLines(iXYFile, iFileArray)
                 iFileArray = System.IO.File.ReadAllLines(iXYFile)
                 NotificationManager.Show(Me, "Updates Saved Successfully", Color.Blue, 800)
                 iString = Nothing
             End If
             Erase iArray
-            iHolder = Nothing
+            templateName = Nothing
             iResult = Nothing
         Catch ex As Exception
             MessageBox.Show("Error updating XY-Data preferences: " & vbCrLf & ex.Message, "XY-Data Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
