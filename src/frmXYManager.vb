@@ -144,8 +144,7 @@ Public Class frmXYManager
             Dim newName As String = InputBox("Please enter a new Template Name.", "XY-Data", oldName)
             If newName = oldName OrElse newName = "" Then Exit Sub
             iResult = MessageBox.Show("Are you sure you would like to permanently rename the current XY-Data Template to " & newName & "?", "Hardware", MessageBoxButtons.YesNo, MessageBoxIcon.Error)
-            ' 7 is DialogResult.No.
-            If iResult = 7 Then
+            If iResult = DialogResult.No Then
                 Exit Sub
             Else
                 Dim index As Integer = iFileArray(currentTreeView).IndexOf(";")
@@ -175,7 +174,7 @@ Public Class frmXYManager
             Dim iArray() As String = Split(iFileArray(currentTreeView), ";")
             Dim templateName As String = iArray(0)
             Dim iResult As String = MessageBox.Show("Are you sure you would like to change " & templateName & " settings.", "XY-Data", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
-            If iResult = 7 Then
+            If iResult = DialogResult.No Then
                 Exit Sub
             Else
                 ' The name is kept from the stored line; only the settings are rebuilt from the
