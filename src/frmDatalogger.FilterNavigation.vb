@@ -155,13 +155,12 @@ Partial Public Class frmDatalogger
                             ' the first condition's empty field, sets checkAll to checkOK.
                             Select Case found(ii * 4 + 1)   ' this is either "and" ,"or", or "", "???" for the first "and","or"
                                 Case "and"
-                                    If checkAll And checkOK Then checkAll = checkAll Else checkAll = False
+                                    If Not (checkAll And checkOK) Then checkAll = False
                                     ' and logic
                                 Case "or"
                                     If checkAll Or checkOK Then checkAll = True Else checkAll = False
                                     ' or logic
                                 Case "???"
-                                    checkAll = checkAll
                                     ' do nothing
                                 Case Else
                                     If Not checkOK Then checkAll = False Else checkAll = True
@@ -281,13 +280,12 @@ Partial Public Class frmDatalogger
 
                             Select Case found(ii * 4 + 1)   ' this is either "and" ,"or", or "", "???" for the first "and","or"
                                 Case "and"
-                                    If checkAll And checkOK Then checkAll = checkAll Else checkAll = False
+                                    If Not (checkAll And checkOK) Then checkAll = False
                                     ' and logic
                                 Case "or"
                                     If checkAll Or checkOK Then checkAll = True Else checkAll = False
                                     ' or logic
                                 Case "???"
-                                    checkAll = checkAll
                                     ' do nothing
                                 Case Else
                                     If Not checkOK Then checkAll = False Else checkAll = True

@@ -284,7 +284,6 @@ Partial Public Class frmDatalogger
                         dataTimePiece = Split(CStr(row(timeColumn)), "$")
                         rowColArray = Split(CStr(row(k + 1)), "$")
                         If IsNumeric(rowColArray(0)) Then
-                            rowColArray(0) = rowColArray(0)
                         Else
                             ' Non-numeric text counts as 0 in every statistic.
                             rowColArray(0) = 0

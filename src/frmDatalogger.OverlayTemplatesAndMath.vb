@@ -429,7 +429,6 @@ Partial Public Class frmDatalogger
             Case "Edit Template"
                 'Open up frmOverlayConfig
                 'Loaded Template Should be used to open up form
-                chartTemplate = chartTemplate
                 My.Forms.frmOverlayConfig.ShowDialog()
 
             Case "Load Template"
@@ -562,7 +561,6 @@ Partial Public Class frmDatalogger
                 i = i + 3
             Next
 
-            chartTemplate = chartTemplate
             OverlayLoaded = True
             If (DataLoaded) Then
                 If (My.Forms.frmDebug.Visible) Then

@@ -422,7 +422,6 @@ Partial Public Class frmDatalogger
                     conjunction = logicFilter1((channels * 4) + 1)
                     If conjunction = "and" Then
                         If Filter And Result = True Then
-                            Filter = Filter
                         Else
                             Filter = False
                         End If

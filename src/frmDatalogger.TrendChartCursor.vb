@@ -44,7 +44,6 @@ Partial Public Class frmDatalogger
                 ' offsets.
                 Dim cursorDate As TimeSpan = TimeSpan.FromDays(cursorXposition)
                 Dim originalDate As TimeSpan = TimeSpan.FromDays(comparisonXval)
-                overlayPosition = overlayPosition
                 Dim overlaydate As Date = oTable.Rows(0).Item(0)
                 Dim datediff As Double
                 Dim newTimeSpan As TimeSpan
@@ -143,7 +142,6 @@ Partial Public Class frmDatalogger
                         data = dTable.Rows(flPosition).ItemArray
                         dataDate = data(0)
                     Loop
-                    flPosition = flPosition
                     intPosition = flPosition
 
                     If frmDebug.Visible = True Then frmDebug.debug(DataGridViewLiveData.Item(2, DataGridViewLiveData.RowCount - 1).Value & vbCr & cursorPosition & " - " & intPosition & vbCr & data(0) & vbCr & Chart1.Series("S0").Points(intPosition).IsEmpty.ToString, "Data", "Overwrite")
