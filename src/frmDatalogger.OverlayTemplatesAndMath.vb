@@ -13,7 +13,7 @@ Partial Public Class frmDatalogger
     Sub LoadFilterMenu()
         Dim iCount As Integer ' Counts different channels as programator reads definitions
         Dim iLines() As String ' Array that stores definition lines from file
-        Dim i, iii As Integer
+        Dim i As Integer
         Dim filterItem As ToolStripMenuItem
 
         'Check if the filter file exists and, if it doesn't, create it
@@ -67,11 +67,7 @@ Partial Public Class frmDatalogger
                     SearchToolStripMenuItem.DropDownItems.Add(filterItem)
                 End If
 
-                part = Nothing
             Next
-            iCount = 0
-            iLines = Nothing
-            iii = 0
 
         Catch ex As Exception
             ' Any read failure shows this message, including a file that could not be created
