@@ -155,10 +155,9 @@ Partial Public Class frmDatalogger
             'Determine the type of log file being read, tsv, csv, json, etc.
             AnalysisType = LCase(Mid(LogFileName, LogFileName.LastIndexOf(".") + 2, 3))
 
-            Dim fileChannelCount, iNumbAnalog As Integer
+            Dim fileChannelCount As Integer
             Dim i As Integer
             fileChannelCount = 0
-            iNumbAnalog = 0
             i = 0
             Dim channelList As String = ""
             defFileLocation = "Imported from Log File..."
@@ -166,15 +165,12 @@ Partial Public Class frmDatalogger
                 Case "tsv"
                     Try
                         Dim datStartTime As Date = Now
-                        Dim dat1 As String
 
                         fileChannelCount = logfile(1)
 
                         ToolStripProgressBar.Maximum = UBound(logfile)
                         ToolStripProgressBar.Visible = True
                         ProgressLabel.Visible = True
-
-                        dat1 = ""
 
                         For i = 0 To fileChannelCount - 2
                             'Capture the channel names from the log file
@@ -259,12 +255,6 @@ Partial Public Class frmDatalogger
                         Dim datEndTime As Date = Now
                         Dim datDifference As TimeSpan = (datEndTime - datStartTime)
                         Dim datRate As Integer = If(datDifference.TotalSeconds > 0, CInt(UBound(logfile) / datDifference.TotalSeconds), 0)
-                        datStartTime = Nothing
-                        dat1 = Nothing
-                        datEndTime = Nothing
-                        datDifference = Nothing
-                        datRate = Nothing
-                        startTimeBB = Nothing
 
                     Catch ex As Exception
                         MsgBox("Error loading chart data...")
@@ -304,8 +294,7 @@ Partial Public Class frmDatalogger
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
-        Dim Mdocparent As Control = Me
-        NotificationManager.Show(Mdocparent, "Data Trending File Opened Successfully (@" & 9999 & " bps)", System.Drawing.Color.Blue, 800)
+        NotificationManager.Show(Me, "Data Trending File Opened Successfully (@" & 9999 & " bps)", System.Drawing.Color.Blue, 800)
     End Sub
 
     ''' <summary>
