@@ -90,7 +90,7 @@ Partial Public Class frmDatalogger
                     ' If command is empty, no condition runs and checkAll stays True.
                     channelList = Split(command, ";")     ' array now contains the values we want to look at each line for
 
-                    Dim cursorTableLocation, tick As Integer
+                    Dim cursorTableLocation As Integer
                     Dim checkAll As Boolean
 
                     cursorTableLocation = Chart1.ChartAreas(0).CursorX.Position / Chart1.ChartAreas(0).AxisX.Maximum * dTable.Rows.Count
@@ -99,8 +99,6 @@ Partial Public Class frmDatalogger
                     cursorTableLocation = findTableLocation(Chart1.ChartAreas(0).CursorX.Position)
 
                     checkAll = True
-
-                    tick = xChartLocation
 
                     For i = cursorTableLocation To dTable.Rows.Count - 1
                         Dim r() As Object                          ' breaking a line apart to evaluate
@@ -166,8 +164,6 @@ Partial Public Class frmDatalogger
                                     If Not checkOK Then checkAll = False Else checkAll = True
                             End Select
 
-                            tick = i
-
                             If checkAll Then     ' grab time value and scroll chart to that location
                                 timeValue = CDate(r(0))
                             End If
@@ -224,15 +220,13 @@ Partial Public Class frmDatalogger
 
                     channelList = Split(command, ";")     ' array now contains the values we want to look at each line for
 
-                    Dim cursorTableLocation, tick As Integer
+                    Dim cursorTableLocation As Integer
                     Dim checkAll As Boolean
 
                     cursorTableLocation = Chart1.ChartAreas(0).CursorX.Position / Chart1.ChartAreas(0).AxisX.Maximum * dTable.Rows.Count
                     cursorTableLocation = findTableLocation(Chart1.ChartAreas(0).CursorX.Position)
 
                     checkAll = True
-
-                    tick = xChartLocation
 
                     ' This uses the same field layout and rules as Go to Next, but walks from the
                     ' cursor row down to row 0 inclusive.
@@ -290,8 +284,6 @@ Partial Public Class frmDatalogger
                                 Case Else
                                     If Not checkOK Then checkAll = False Else checkAll = True
                             End Select
-
-                            tick = i
 
                             If checkAll Then     ' grab time value and scroll chart to that location
                                 timeValue = CDate(r(0))

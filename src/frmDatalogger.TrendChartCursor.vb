@@ -125,7 +125,6 @@ Partial Public Class frmDatalogger
                 If cursorPosition < 0 Then cursorPosition = 0
                 Dim charPosition As String = cursorPosition
                 Dim flPosition As String = Math.Floor(CDbl(charPosition))
-                Dim percent As String = charPosition - flPosition
                 Dim clPosition As String = Math.Ceiling(CDbl(charPosition))
                 If charPosition < 0 Then Exit Sub
 
