@@ -11,7 +11,6 @@ Partial Public Class frmDatalogger
         Select Case e.ClickedItem.Text
             Case "Adjust Linked Table..."
                 Try
-                    Dim compareArray(256, 256) As Double
                     Dim colStart As Integer
                     Dim colEnd As Integer
                     Dim rowStart As Integer
@@ -205,15 +204,13 @@ Partial Public Class frmDatalogger
             Dim sampleCount As Integer
 
             Dim timeArray() As String
-            Dim dataArray(), dienseArray() As Double
+            Dim dataArray() As Double
             Dim timeColumn As Integer
 
             timeColumn = 0
             Dim rowColType As String = ""
 
             Dim rowColArray() As Object = Split(rowColType, ";")
-
-            sampleRate = DataGridViewTabStats.Rows.Count - 1
 
             Select Case OverlaySelectToolStripButton.Tag
                 Case "Selected"
@@ -269,9 +266,7 @@ Partial Public Class frmDatalogger
             LabelStats.Text = sampleCount - 1 & " Samples @ " & sampleRate & " Hz"
 
             ReDim dataArray(endRow - startRow)
-            ReDim dienseArray(endRow - startRow)
             ReDim timeArray(endRow - startRow)
-            Dim plusMinusTimer As Integer = 0
 
             ' Stats row k reads data column k + 1, because column 0 is time.
             For k = 0 To DataGridViewTabStats.Rows.Count - 1
