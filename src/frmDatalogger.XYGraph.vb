@@ -11,7 +11,6 @@ Partial Public Class frmDatalogger
     ''' </summary>
     Public Sub CreateXYGraph()
         Try
-            Dim currentYAxis As String = ""
 
             'Delete old series
             Chart3.SuspendLayout()
@@ -211,7 +210,6 @@ Partial Public Class frmDatalogger
             ' is its row minus selectionStartPosition.
             Dim yArray(selectionEndPosition - selectionStartPosition) As Double
             Dim unitArray(selectionEndPosition - selectionStartPosition) As String
-            Dim thisx As Integer = 0 'Stores the current datalogger channel
             For i = 0 To channelCount - 1
 
                 frmUpdatingSplash.RichTextBox1.Text = "Loading Data..."
