@@ -83,7 +83,6 @@ Partial Public Class frmDatalogger
 
             '  Add points to the histogram.
             Dim intervalMinVal As Double = minVal
-            intervalMinVal = minVal
 
             ' Add the points of the histogram, counting the points
             ' in each interval.
@@ -261,11 +260,7 @@ Partial Public Class frmDatalogger
                     SelectXYTemplateToolStripMenuItem.DropDownItems.Add(menuitem)
                 End If
 
-                rowFields = Nothing
             Next
-            icount = Nothing
-            XYFileLines = Nothing
-            itemCount = Nothing
         Catch ex As Exception
             MsgBox("Error loading XY Templates: " & Err.Description)
         End Try
@@ -372,8 +367,6 @@ Partial Public Class frmDatalogger
                 Exit Sub
             End If
             Try
-                Const iHistogramCount As Integer = 5
-
                 ' The last grid row always shows "-".
                 DataGridViewLiveData(2, DataGridViewLiveData.RowCount - 1).Value = "-"
 
@@ -385,8 +378,6 @@ Partial Public Class frmDatalogger
                         If menuitem.Tag = "-1" Then
 
                             Dim split2() As String = Split(Chart3.Series("*" & histogram_name).Points(2).Tag, "$")
-                            Dim channel As String = split2(0)
-                            Dim histoBoxLoc As String = iHistogramCount
                             If lonelyseriesNumber = 0 Then
                                 Dim decimalLen As Integer
                                 If InStr(split2(4), ".") = 0 Then
@@ -517,7 +508,6 @@ Partial Public Class frmDatalogger
 
     Private Sub SelectXYTemplateToolStripMenuItem_DropDownItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles SelectXYTemplateToolStripMenuItem.DropDownItemClicked
         XY_ContextMenuStrip.Hide()
-        Dim templateName As String = e.ClickedItem.Text
         If System.IO.File.Exists(frmXYManager.iXYFile) Then
         Else
             MessageBox.Show("XYData.xym cannot be found!", "XY Data Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
