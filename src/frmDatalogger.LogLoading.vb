@@ -58,7 +58,6 @@ Partial Public Class frmDatalogger
             ' skips the parsing block but still reaches Start_Overlay and sets DataLoaded.
             AnalysisType = LCase(Mid(LogFileName, LogFileName.LastIndexOf(".") + 2, 3))
             Dim fileChannelCount As Integer = 0
-            Dim conversionFrequency As Integer = 0
             Dim channelIterator As Integer = 0
 
             Dim datalogString As String
@@ -279,12 +278,6 @@ Partial Public Class frmDatalogger
 
                         Me.ResumeLayout()
 
-                        DTime1 = Nothing
-                        statusInfoFirst = Nothing
-                        DTime2 = Nothing
-                        timeBetween = Nothing
-                        rxbps = Nothing
-                        DTime = Nothing
                     Catch ex1 As Exception
                         MsgBox("Error loading chart data..." & vbCrLf & ex1.Message)
                         Me.Text = "Data & Analysis"
@@ -339,8 +332,7 @@ Partial Public Class frmDatalogger
                 Debug.WriteLine(Chart1.Series.Item(1).Points.Item(Chart1.Series.Item(1).Points.Count - 1).XValue)
                 targetTime = TimeSpan.FromDays(Chart1.Series.Item(1).Points.Item(Chart1.Series.Item(1).Points.Count - 1).XValue)
             Else
-                Dim xxxLoc As Double = xLoc
-                targetTime = TimeSpan.FromDays(xxxLoc)
+                targetTime = TimeSpan.FromDays(xLoc)
                 posPercent = ((targetTime.Ticks - DTime1.Ticks) / (DTime2.Ticks - DTime1.Ticks))
                 ' The scan below only moves forward, so the 0.8 factor places the start below the
                 ' proportional estimate. With 1000 points (chartRange 998) and a target halfway,
