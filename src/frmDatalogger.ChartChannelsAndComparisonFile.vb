@@ -108,8 +108,6 @@ Partial Public Class frmDatalogger
             frmUpdatingSplash.Show()
             Application.DoEvents()
 
-            Dim tmpData As String = ""
-
             For i As Integer = 0 To fileChannelCount - 2
                 channelNames &= logfile(i + 3)
                 If i <> fileChannelCount - 1 Then
@@ -148,8 +146,6 @@ Partial Public Class frmDatalogger
             Dim maxTime As Date = comparisonFileData(0)
 
             Chart2.ChartAreas(0).AxisX.Maximum = maxTime.ToOADate()
-
-            Dim lastUpdateTime As Date = Now
 
             'add data from highest position to lowest position (the trailing line break does not add an empty line to the array)
             For j = 4 + fileChannelCount To UBound(logfile)

@@ -38,7 +38,6 @@ Partial Public Class frmDatalogger
         ' conversion back to numbers.
         Dim estimatedRowText As String = estimatedRow
         Dim rowBefore As String = Math.Floor(CDbl(estimatedRowText))
-        Dim rangeHighLow2 As String = estimatedRowText - rowBefore
         Dim rowAfter As String = Math.Ceiling(CDbl(estimatedRowText))
 
         Dim rows As Object()
@@ -489,11 +488,9 @@ Partial Public Class frmDatalogger
     Private Sub Chart1_AxisViewChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataVisualization.Charting.ViewEventArgs) Handles Chart1.AxisViewChanged
         'Generally speaking, this could be a zoom out, scroll into history, or new data
 
-        Dim time As DateTime = New DateTime
-        Dim textdate As Date = time
         ' ToOADate treats a DateTime with less than one day of ticks as a time of day, so this is
         ' 2 seconds as a fraction of a day: 2 / 86400 ≈ 0.0000231.
-        Dim twoSeconds As Double = textdate.AddSeconds(2).ToOADate
+        Dim twoSeconds As Double = New DateTime().AddSeconds(2).ToOADate
 
         ' Only FileAnalysis windows change the label format here. A Datalogger window keeps its
         ' format.

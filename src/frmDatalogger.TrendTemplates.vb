@@ -19,7 +19,6 @@ Partial Public Class frmDatalogger
             Dim overlayTableName As String
 
             overlayTableName = tablearray(1)
-            Dim CONT_KEY As String = ""
             If overlayTableName = frmTables.CurrentTable Then
                 Dim selectcount As Integer
                 selectcount = AvgDataGridView.SelectedCells.Count
