@@ -87,9 +87,6 @@ Public Class frmXYManager
                 ' Re-reading after each write keeps iFileArray equal to what is on disk.
                 iFileArray = IO.File.ReadAllLines(iXYFile)
                 NotificationManager.Show(Me, "Addition Saved Successfully", Color.Blue, 800)
-                Erase NewStrArray
-                iString = Nothing
-                templateName = Nothing
             End If
         Catch ex As Exception
             MessageBox.Show("Error adding XY-Data preferences: " & vbCrLf & ex.Message, "XY-Data Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -126,9 +123,6 @@ Public Class frmXYManager
                     bSave.Enabled = False
                 End If
                 NotificationManager.Show(Me, "Removed Successfully", Color.Blue, 800)
-                Erase NewStrArray
-                iCount = 0
-                iResult = Nothing
             End If
         Catch ex As Exception
             MessageBox.Show("Error removing XY-Data preferences: " & vbCrLf & ex.Message, "XY-Data Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -158,12 +152,7 @@ Public Class frmXYManager
                 System.IO.File.WriteAllLines(iXYFile, iFileArray)
                 iFileArray = System.IO.File.ReadAllLines(iXYFile)
                 NotificationManager.Show(Me, "Rename Saved Successfully", Color.Blue, 800)
-                length = Nothing
-                outputstring = Nothing
             End If
-            Erase iArray
-            oldName = Nothing
-            iResult = Nothing
         Catch ex As Exception
             MessageBox.Show("Error renaming XY-Data preferences: " & vbCrLf & ex.Message, "XY-Data Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -195,11 +184,7 @@ Public Class frmXYManager
                 IO.File.WriteAllLines(iXYFile, iFileArray)
                 iFileArray = System.IO.File.ReadAllLines(iXYFile)
                 NotificationManager.Show(Me, "Updates Saved Successfully", Color.Blue, 800)
-                iString = Nothing
             End If
-            Erase iArray
-            templateName = Nothing
-            iResult = Nothing
         Catch ex As Exception
             MessageBox.Show("Error updating XY-Data preferences: " & vbCrLf & ex.Message, "XY-Data Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -213,7 +198,6 @@ Public Class frmXYManager
             bSave.Enabled = True
             currentTreeView = e.Node.Index
             Dim iArray() As String = Split(iFileArray(currentTreeView), ";")
-            Dim iNum As Integer = UBound(iArray)
             XComboBox1.Text = iArray(1)
             Dim iYAXISArray() As String = iArray(2).Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries)
             ' Every item is cleared first, then only items whose text equals a stored Y name are
