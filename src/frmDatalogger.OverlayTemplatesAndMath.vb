@@ -508,7 +508,7 @@ Partial Public Class frmDatalogger
         Dim temp As String()
         Dim i As Integer
         Dim j As Integer
-        Dim debugtask As TaskDelegate
+        Dim createChartTableTask As TaskDelegate
 
         Try
             chartTemplateLoaded = 0
@@ -584,10 +584,10 @@ Partial Public Class frmDatalogger
 
                     'This needs to be here because the treeview focus needs to be in the datagridview
                     'If user clicks on tree the overlays may get messed up
-                    debugtask = New TaskDelegate(AddressOf CreateChartTable)
+                    createChartTableTask = New TaskDelegate(AddressOf CreateChartTable)
                     ' CreateChartTable runs on a thread-pool thread. EndInvoke is never called, so
                     ' its exceptions are not seen here.
-                    debugtask.BeginInvoke(Nothing, Nothing)
+                    createChartTableTask.BeginInvoke(Nothing, Nothing)
                 End If
             End If
 
@@ -598,15 +598,15 @@ Partial Public Class frmDatalogger
     End Sub
 
     Public Sub Start_Overlay()
-        Dim debugtask As TaskDelegate
+        Dim createChartTableTask As TaskDelegate
 
         'The data grid, chart data and chart template should be reset whenever a new overlay is selected
         ' - save the aveThread reset for later, as it should impact the appearance of the data grids
         Array.Clear(targetArray, 0, targetArray.Length)
         Me.DataGridView2.DataSource = FillOverlayDetailTable(0, 0)
 
-        debugtask = New TaskDelegate(AddressOf CreateChartTable)
-        debugtask.BeginInvoke(Nothing, Nothing)
+        createChartTableTask = New TaskDelegate(AddressOf CreateChartTable)
+        createChartTableTask.BeginInvoke(Nothing, Nothing)
 
 
     End Sub
