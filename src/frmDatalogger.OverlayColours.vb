@@ -152,24 +152,24 @@ Partial Public Class frmDatalogger
             frmMain.WriteErrorLog("frmDatalogger-Error createBlankOverlayChart", ex.Message, ex.StackTrace)
         End Try
     End Sub
-    Public Sub colorAvgDataGridView(Optional ByVal sR As Integer = -10, Optional ByVal fR As Integer = -10, Optional ByVal sC As Integer = -10, Optional ByVal fC As Integer = -10)
+    Public Sub colorAvgDataGridView(Optional ByVal firstRow As Integer = -10, Optional ByVal lastRow As Integer = -10, Optional ByVal firstCol As Integer = -10, Optional ByVal lastCol As Integer = -10)
         'color the datagrid by low/high color profile
         Try
-            Dim lowR As Double
-            Dim lowG As Double
-            Dim lowB As Double
+            Dim redStep As Double
+            Dim greenStep As Double
+            Dim blueStep As Double
 
             Dim colorsR(0 To 255) As Integer
             Dim colorsG(0 To 255) As Integer
             Dim colorsB(0 To 255) As Integer
-            Dim InX As Integer
+            Dim rampIndex As Integer
 
             Dim fullCheck As Boolean = True
             Dim minValue As Double = 999999
             Dim maxValue As Double = -999999
-            ' Only sR is tested against the -10 default, so a caller giving a range must pass all
+            ' Only firstRow is tested against the -10 default, so a caller giving a range must pass all
             ' four bounds.
-            If Not sR = -10 Then fullCheck = False
+            If Not firstRow = -10 Then fullCheck = False
 
             ' Min and max always come from the whole grid, even when only a sub-range is
             ' recoloured, so partial repaints shade the same way as a full one.
@@ -186,10 +186,10 @@ Partial Public Class frmDatalogger
                 Next
             Next
             If fullCheck Then
-                sR = 0
-                fR = AvgDataGridView.RowCount - 1
-                sC = 0
-                fC = AvgDataGridView.ColumnCount - 1
+                firstRow = 0
+                lastRow = AvgDataGridView.RowCount - 1
+                firstCol = 0
+                lastCol = AvgDataGridView.ColumnCount - 1
             End If
 
             colorsR(0) = CInt(My.Settings.TableGridLowColor.R.ToString)
@@ -202,40 +202,40 @@ Partial Public Class frmDatalogger
 
             ' This is the step per index between the low and high colours. For example, a red of 0
             ' at low and 255 at high gives 1 per step, and the reverse gives -1.
-            lowR = (colorsR(255) - colorsR(0)) / 255
-            lowG = (colorsG(255) - colorsG(0)) / 255
-            lowB = (colorsB(255) - colorsB(0)) / 255
+            redStep = (colorsR(255) - colorsR(0)) / 255
+            greenStep = (colorsG(255) - colorsG(0)) / 255
+            blueStep = (colorsB(255) - colorsB(0)) / 255
 
-            For InX = 1 To 254
-                colorsR(InX) = CInt(colorsR(0) + lowR * InX)
-                colorsG(InX) = CInt(colorsG(0) + lowG * InX)
-                colorsB(InX) = CInt(colorsB(0) + lowB * InX)
+            For rampIndex = 1 To 254
+                colorsR(rampIndex) = CInt(colorsR(0) + redStep * rampIndex)
+                colorsG(rampIndex) = CInt(colorsG(0) + greenStep * rampIndex)
+                colorsB(rampIndex) = CInt(colorsB(0) + blueStep * rampIndex)
 
                 ' The clamps keep each channel within 0 to 255, which Color.FromArgb requires.
-                If colorsR(InX) < 0 Then colorsR(InX) = 0
-                If colorsG(InX) < 0 Then colorsG(InX) = 0
-                If colorsB(InX) < 0 Then colorsB(InX) = 0
-                If colorsR(InX) > 255 Then colorsR(InX) = 255
-                If colorsG(InX) > 255 Then colorsG(InX) = 255
-                If colorsB(InX) > 255 Then colorsB(InX) = 255
+                If colorsR(rampIndex) < 0 Then colorsR(rampIndex) = 0
+                If colorsG(rampIndex) < 0 Then colorsG(rampIndex) = 0
+                If colorsB(rampIndex) < 0 Then colorsB(rampIndex) = 0
+                If colorsR(rampIndex) > 255 Then colorsR(rampIndex) = 255
+                If colorsG(rampIndex) > 255 Then colorsG(rampIndex) = 255
+                If colorsB(rampIndex) > 255 Then colorsB(rampIndex) = 255
             Next
-            For Ridx As Integer = sR To fR
-                For Cidx As Integer = sC To fC
+            For Ridx As Integer = firstRow To lastRow
+                For Cidx As Integer = firstCol To lastCol
                     ' Maps the value onto an index from 0 to 255 across the grid's range. For
                     ' example, with min 10 and max 20, a value of 15 gives 127.5, which CInt
                     ' rounds to 128. If every cell is equal, the range is zero and the low colour
                     ' is used.
                     If maxValue = minValue Then
-                        InX = 0
+                        rampIndex = 0
                     Else
-                        InX = CInt(((CDbl(AvgDataGridView(Cidx, Ridx).Value) - minValue) / (maxValue - minValue)) * 255)
+                        rampIndex = CInt(((CDbl(AvgDataGridView(Cidx, Ridx).Value) - minValue) / (maxValue - minValue)) * 255)
                     End If
                     ' Cells that already have the right colour are skipped, so they are not
                     ' restyled.
-                    If AvgDataGridView(Cidx, Ridx).Style.BackColor = System.Drawing.Color.FromArgb(colorsR(InX), colorsG(InX), colorsB(InX)) Then Continue For
-                    AvgDataGridView(Cidx, Ridx).Style.BackColor = System.Drawing.Color.FromArgb(colorsR(InX), colorsG(InX), colorsB(InX))
+                    If AvgDataGridView(Cidx, Ridx).Style.BackColor = System.Drawing.Color.FromArgb(colorsR(rampIndex), colorsG(rampIndex), colorsB(rampIndex)) Then Continue For
+                    AvgDataGridView(Cidx, Ridx).Style.BackColor = System.Drawing.Color.FromArgb(colorsR(rampIndex), colorsG(rampIndex), colorsB(rampIndex))
                     ' The Tag keeps the shade as "R;G;B".
-                    AvgDataGridView(Cidx, Ridx).Tag = colorsR(InX) & ";" & colorsG(InX) & ";" & colorsB(InX)
+                    AvgDataGridView(Cidx, Ridx).Tag = colorsR(rampIndex) & ";" & colorsG(rampIndex) & ";" & colorsB(rampIndex)
                 Next
             Next
         Catch ex As Exception
