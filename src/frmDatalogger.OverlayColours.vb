@@ -192,13 +192,13 @@ Partial Public Class frmDatalogger
                 lastCol = AvgDataGridView.ColumnCount - 1
             End If
 
-            colorsR(0) = CInt(My.Settings.TableGridLowColor.R.ToString)
-            colorsG(0) = CInt(My.Settings.TableGridLowColor.G.ToString)
-            colorsB(0) = CInt(My.Settings.TableGridLowColor.B.ToString)
+            colorsR(0) = My.Settings.TableGridLowColor.R
+            colorsG(0) = My.Settings.TableGridLowColor.G
+            colorsB(0) = My.Settings.TableGridLowColor.B
 
-            colorsR(255) = CInt(My.Settings.TableGridHighColor.R.ToString)
-            colorsG(255) = CInt(My.Settings.TableGridHighColor.G.ToString)
-            colorsB(255) = CInt(My.Settings.TableGridHighColor.B.ToString)
+            colorsR(255) = My.Settings.TableGridHighColor.R
+            colorsG(255) = My.Settings.TableGridHighColor.G
+            colorsB(255) = My.Settings.TableGridHighColor.B
 
             ' This is the step per index between the low and high colours. For example, a red of 0
             ' at low and 255 at high gives 1 per step, and the reverse gives -1.
