@@ -61,34 +61,34 @@ Partial Public Class frmDatalogger
                     End If
 
                     'find equation in Search.dsm (use global var to find what line to search
-                    Dim found(), tuneFile(), command, channelList() As String
+                    Dim filterFields(), filterLines(), channelIndexText, channelList() As String
                     Dim i, ii As Integer
 
-                    tuneFile = File.ReadAllLines(frmDataloggerSearch.filterFile)
+                    filterLines = File.ReadAllLines(frmDataloggerSearch.filterFile)
                     ' The filter line is read fresh from the file on every search, at index
                     ' filterSelection. Its ";" fields come in groups of four starting at index 1:
                     ' combiner, channel name, operator, value. Condition 0 uses fields 1-4 and
                     ' condition 1 uses fields 5-8.
-                    found = Split(tuneFile(filterSelection), ";")  ' make sure this is breaking up benchmark and filter equations correctly.
+                    filterFields = Split(filterLines(filterSelection), ";")  ' make sure this is breaking up benchmark and filter equations correctly.
 
-                    command = ""
+                    channelIndexText = ""
                     ' Each condition's channel name is looked up in grid column 1. The grid's last
                     ' row is never searched.
-                    For i = 1 To UBound(found) - 1 Step 4
+                    For i = 1 To UBound(filterFields) - 1 Step 4
                         For ii = 0 To DataGridViewLiveData.RowCount - 2    ' find channel name in gridview
-                            If DataGridViewLiveData(1, ii).Value = found(i + 1) Then
-                                ' The position in command matters: channelList(ii) is read
-                                ' together with fields ii*4+1 to ii*4+4 of found.
-                                command = command & ii & ";"
+                            If DataGridViewLiveData(1, ii).Value = filterFields(i + 1) Then
+                                ' The position in channelIndexText matters: channelList(ii) is read
+                                ' together with fields ii*4+1 to ii*4+4 of filterFields.
+                                channelIndexText = channelIndexText & ii & ";"
                                 Exit For
                             End If
                         Next ii
                     Next i
 
-                    ' command always ends in ";", so Split leaves an empty last element. For
+                    ' channelIndexText always ends in ";", so Split leaves an empty last element. For
                     ' example, "3;7;" gives {"3","7",""}, and the loop below stops at UBound - 1.
-                    ' If command is empty, no condition runs and checkAll stays True.
-                    channelList = Split(command, ";")     ' array now contains the values we want to look at each line for
+                    ' If channelIndexText is empty, no condition runs and checkAll stays True.
+                    channelList = Split(channelIndexText, ";")     ' array now contains the values we want to look at each line for
 
                     Dim cursorTableLocation As Integer
                     Dim checkAll As Boolean
@@ -102,7 +102,7 @@ Partial Public Class frmDatalogger
 
                     For i = cursorTableLocation To dTable.Rows.Count - 1
                         Dim r() As Object                          ' breaking a line apart to evaluate
-                        Dim R1() As Object
+                        Dim sampleFields() As Object
                         Dim timeValue As Date
                         Dim checkOK As Boolean
 
@@ -112,36 +112,36 @@ Partial Public Class frmDatalogger
                         For ii = 0 To UBound(channelList) - 1
                             ' Column 0 holds the row time, so channel ii is read from column
                             ' channelList(ii)+1. Only the text before the first "$" is compared.
-                            R1 = Split(r(channelList(ii) + 1), "$")  ' search portion of r
+                            sampleFields = Split(r(channelList(ii) + 1), "$")  ' search portion of r
                             checkOK = True      'reset
                             '======if search equation matches break out of for and exit....
 
-                            Select Case found(ii * 4 + 3)   ' conditional inside each added condition
+                            Select Case filterFields(ii * 4 + 3)   ' conditional inside each added condition
                                 ' checkOK is cleared when "row value OP saved value" does not hold.
                                 ' With ">" and 50, a row value of 50 clears it and 60 leaves it True.
                                 Case "equals =", "="
                                     ' "8" (equal to eight)
-                                    If CDbl(found(ii * 4 + 4)) <> CDbl(R1(0)) Then
+                                    If CDbl(filterFields(ii * 4 + 4)) <> CDbl(sampleFields(0)) Then
                                         checkOK = False
                                     End If
                                 Case "does not equal <>", "<>"
-                                    If CDbl(found(ii * 4 + 4)) = CDbl(R1(0)) Then
+                                    If CDbl(filterFields(ii * 4 + 4)) = CDbl(sampleFields(0)) Then
                                         checkOK = False
                                     End If
                                 Case "is greater than >", ">"
-                                    If CDbl(found(ii * 4 + 4)) >= CDbl(R1(0)) Then
+                                    If CDbl(filterFields(ii * 4 + 4)) >= CDbl(sampleFields(0)) Then
                                         checkOK = False
                                     End If
                                 Case "is greater than or equal to >=", ">="
-                                    If CDbl(found(ii * 4 + 4)) > CDbl(R1(0)) Then
+                                    If CDbl(filterFields(ii * 4 + 4)) > CDbl(sampleFields(0)) Then
                                         checkOK = False
                                     End If
                                 Case "is less than <", "<"
-                                    If CDbl(found(ii * 4 + 4)) <= CDbl(R1(0)) Then
+                                    If CDbl(filterFields(ii * 4 + 4)) <= CDbl(sampleFields(0)) Then
                                         checkOK = False
                                     End If
                                 Case "is less than or equal to <=", "<="
-                                    If CDbl(found(ii * 4 + 4)) < CDbl(R1(0)) Then
+                                    If CDbl(filterFields(ii * 4 + 4)) < CDbl(sampleFields(0)) Then
                                         checkOK = False
                                     End If
                                 ' An operator text not listed here always clears checkOK.
@@ -151,7 +151,7 @@ Partial Public Class frmDatalogger
                             ' The combiner folds checkOK into checkAll. "and" keeps checkAll only
                             ' if both are True. "???" leaves it unchanged. Any other text, such as
                             ' the first condition's empty field, sets checkAll to checkOK.
-                            Select Case found(ii * 4 + 1)   ' this is either "and" ,"or", or "", "???" for the first "and","or"
+                            Select Case filterFields(ii * 4 + 1)   ' this is either "and" ,"or", or "", "???" for the first "and","or"
                                 Case "and"
                                     If Not (checkAll And checkOK) Then checkAll = False
                                     ' and logic
@@ -202,23 +202,23 @@ Partial Public Class frmDatalogger
                     End If
 
                     'find equation in Search.dsm (use global var to find what line to search
-                    Dim found(), tuneFile(), command, channelList() As String
+                    Dim filterFields(), filterLines(), channelIndexText, channelList() As String
                     Dim i, ii As Integer
 
-                    tuneFile = File.ReadAllLines(frmDataloggerSearch.filterFile)
-                    found = Split(tuneFile(filterSelection), ";")  ' make sure this is breaking up benchmark and filter equations correctly.
+                    filterLines = File.ReadAllLines(frmDataloggerSearch.filterFile)
+                    filterFields = Split(filterLines(filterSelection), ";")  ' make sure this is breaking up benchmark and filter equations correctly.
 
-                    command = ""
-                    For i = 1 To UBound(found) - 1 Step 4
+                    channelIndexText = ""
+                    For i = 1 To UBound(filterFields) - 1 Step 4
                         For ii = 0 To DataGridViewLiveData.RowCount - 2    ' find channel name in gridview
-                            If DataGridViewLiveData(1, ii).Value = found(i + 1) Then
-                                command = command & ii & ";"
+                            If DataGridViewLiveData(1, ii).Value = filterFields(i + 1) Then
+                                channelIndexText = channelIndexText & ii & ";"
                                 Exit For
                             End If
                         Next ii
                     Next i
 
-                    channelList = Split(command, ";")     ' array now contains the values we want to look at each line for
+                    channelList = Split(channelIndexText, ";")     ' array now contains the values we want to look at each line for
 
                     Dim cursorTableLocation As Integer
                     Dim checkAll As Boolean
@@ -232,47 +232,47 @@ Partial Public Class frmDatalogger
                     ' cursor row down to row 0 inclusive.
                     For i = cursorTableLocation To 0 Step -1
                         Dim r() As Object                          ' breaking a line apart to evaluate
-                        Dim R1() As Object
+                        Dim sampleFields() As Object
                         Dim timeValue As Date
                         Dim checkOK As Boolean
 
                         r = dTable.Rows(i).ItemArray   ' use the row at the cursor as template
 
                         For ii = 0 To UBound(channelList) - 1
-                            R1 = Split(r(channelList(ii) + 1), "$")  ' search portion of r
+                            sampleFields = Split(r(channelList(ii) + 1), "$")  ' search portion of r
                             checkOK = True      'reset
                             '======if search equation matches break out of for and exit....
 
-                            Select Case found(ii * 4 + 3)   ' conditional inside each added condition
+                            Select Case filterFields(ii * 4 + 3)   ' conditional inside each added condition
                                 Case "equals =", "="
                                     ' "8" (equal to eight)
-                                    If CDbl(found(ii * 4 + 4)) <> CDbl(R1(0)) Then
+                                    If CDbl(filterFields(ii * 4 + 4)) <> CDbl(sampleFields(0)) Then
                                         checkOK = False
                                     End If
                                 Case "does not equal <>", "<>"
-                                    If CDbl(found(ii * 4 + 4)) = CDbl(R1(0)) Then
+                                    If CDbl(filterFields(ii * 4 + 4)) = CDbl(sampleFields(0)) Then
                                         checkOK = False
                                     End If
                                 Case "is greater than >", ">"
-                                    If CDbl(found(ii * 4 + 4)) >= CDbl(R1(0)) Then
+                                    If CDbl(filterFields(ii * 4 + 4)) >= CDbl(sampleFields(0)) Then
                                         checkOK = False
                                     End If
                                 Case "is greater than or equal to >=", ">="
-                                    If CDbl(found(ii * 4 + 4)) > CDbl(R1(0)) Then
+                                    If CDbl(filterFields(ii * 4 + 4)) > CDbl(sampleFields(0)) Then
                                         checkOK = False
                                     End If
                                 Case "is less than <", "<"
-                                    If CDbl(found(ii * 4 + 4)) <= CDbl(R1(0)) Then
+                                    If CDbl(filterFields(ii * 4 + 4)) <= CDbl(sampleFields(0)) Then
                                         checkOK = False
                                     End If
                                 Case "is less than or equal to <=", "<="
-                                    If CDbl(found(ii * 4 + 4)) < CDbl(R1(0)) Then
+                                    If CDbl(filterFields(ii * 4 + 4)) < CDbl(sampleFields(0)) Then
                                         checkOK = False
                                     End If
                                 Case Else : checkOK = False ' unknown operator
                             End Select
 
-                            Select Case found(ii * 4 + 1)   ' this is either "and" ,"or", or "", "???" for the first "and","or"
+                            Select Case filterFields(ii * 4 + 1)   ' this is either "and" ,"or", or "", "???" for the first "and","or"
                                 Case "and"
                                     If Not (checkAll And checkOK) Then checkAll = False
                                     ' and logic
