@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.IO.Ports
 Imports System.Text
-Imports Tuner_Express.cls
 
 Partial Public Class frmBelrivo
     Inherits WeifenLuo.WinFormsUI.Docking.DockContent
