@@ -1,6 +1,5 @@
 #Region " Imports "
 
-Imports Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
 Imports System.Windows.Forms.DataVisualization.Charting
 Imports System.ComponentModel
 Imports WeifenLuo.WinFormsUI.Docking

@@ -208,7 +208,3 @@ Namespace Microsoft.VisualBasic.PowerPacks
     End Class
 
 End Namespace
-
-' frmTables imports this namespace; nothing in it is used.
-Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
-End Namespace
