@@ -143,10 +143,10 @@ Partial Public Class frmMain
                         'Identify if a File is Linked to the RS-232, if it is ask if disconect is appropriate
                         If frmRS232.ConnectToolStripButton.Checked Then
                             iResponse = MessageBox.Show("Currently logging RS-232 data through Linked Channels, closing File will Disconnect logging." + vbNewLine + vbNewLine + "Continue???", "Quit Logging?", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-                            ' 6 is Yes and 7 is No. Yes falls through and the close carries on.
+                            ' Yes falls through and the close carries on.
                             Select Case iResponse
-                                Case 6
-                                Case 7
+                                Case DialogResult.Yes
+                                Case DialogResult.No
                                     Exit Sub
                             End Select
                         End If
@@ -156,14 +156,14 @@ Partial Public Class frmMain
                             iResponse = MessageBox.Show("Data File has been modified, would you like to Save before closing?", "Save before closing?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
 
                             ' Yes saves and then closes (a failed or refused save aborts), Cancel
-                            ' (2) aborts, and No (7) closes without saving.
+                            ' aborts, and No closes without saving.
                             Select Case iResponse
-                                Case 6
+                                Case DialogResult.Yes
                                     SaveToolStripMenuItem.PerformClick()
                                     If ROM_Modified = True Then Exit Sub
-                                Case 2
+                                Case DialogResult.Cancel
                                     Exit Sub
-                                Case 7
+                                Case DialogResult.No
                                 Case Else
                             End Select
                         End If
@@ -222,8 +222,8 @@ Partial Public Class frmMain
                     If frmRS232.ConnectToolStripButton.Checked Then
                         iResponse = MsgBox("Currently logging RS-232 data through Linked Channels, reloading File will Disconnect logging." + vbNewLine + vbNewLine + "Continue???", vbYesNo, "Quit Logging?")
                         Select Case iResponse
-                            Case 6
-                            Case 7
+                            Case MsgBoxResult.Yes
+                            Case MsgBoxResult.No
                                 Exit Sub
                         End Select
                     End If
