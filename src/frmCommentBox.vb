@@ -4,9 +4,9 @@ Public Class frmCommentBox
     Public commentText As String = ""
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        ' Line feeds become Chr(12) before any receiver gets the text; the box itself also shows
+        ' Line feeds become form feeds before any receiver gets the text; the box itself also shows
         ' the replaced text.
-        RichTextBox1.Text = Replace(RichTextBox1.Text, vbLf, Chr(12))
+        RichTextBox1.Text = Replace(RichTextBox1.Text, vbLf, vbFormFeed)
 
         ' An unmatched sender saves nothing but still closes with OK.
         Select Case commentSender

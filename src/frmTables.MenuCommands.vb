@@ -133,7 +133,7 @@ Partial Public Class frmTables
                         ' Both counts use the untrimmed text, so a single value copied with a
                         ' trailing line break still counts as more than one line.
                         numLines = Clipboard.GetText.Split(Environment.NewLine).Length
-                        numRows = Clipboard.GetText.Split(Chr(9)).Length
+                        numRows = Clipboard.GetText.Split(ControlChars.Tab).Length
                         pasteType = "Multiple Cells"
                         ' Single cell only when there is one line and no tab; a non-numeric single
                         ' value is ignored.
@@ -169,7 +169,7 @@ Partial Public Class frmTables
                                 'Loops through every row.
                                 For counter = 0 To lastRow - 1
                                     'Split the columns of the rows into the LINES Array
-                                    lines = rowsInClipboard(counter).Split(Chr(9)) 'line represents pasted columns to test
+                                    lines = rowsInClipboard(counter).Split(ControlChars.Tab) 'line represents pasted columns to test
                                     tmpBeginColumn = beginColumn
 
                                     'Loops through every column in each row
