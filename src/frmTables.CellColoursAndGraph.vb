@@ -8,36 +8,36 @@ Partial Public Class frmTables
     ''' Does color coding on the TableList gridviews
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub ColorDataGridViewCells(Optional ByVal sR As Integer = -10, Optional ByVal fR As Integer = -10, Optional ByVal sC As Integer = -10, Optional ByVal fC As Integer = -10)
+    Public Sub ColorDataGridViewCells(Optional ByVal firstRow As Integer = -10, Optional ByVal lastRow As Integer = -10, Optional ByVal firstCol As Integer = -10, Optional ByVal lastCol As Integer = -10)
         ' Index 0 holds the low colour and 255 the high colour, so a cell value maps onto 256
         ' colour steps.
-        Dim tr(255) As Integer
-        Dim tg(255) As Integer
-        Dim tb(255) As Integer
+        Dim rampRed(255) As Integer
+        Dim rampGreen(255) As Integer
+        Dim rampBlue(255) As Integer
 
-        Dim fMultR As Double
-        Dim fMultG As Double
-        Dim fMultB As Double
+        Dim redStep As Double
+        Dim greenStep As Double
+        Dim blueStep As Double
         Dim i As Integer
-        Dim totallyrecolor As Boolean
+        Dim recolorAll As Boolean
         Try
-            Dim fDiv As Double
+            Dim lowValue As Double
             ' The starting min and max are extremes that the first numeric cell replaces, as long
             ' as the values lie within ±999999.
-            fDiv = 999999
-            Dim fMlt As Double = -999999
-            totallyrecolor = True
+            lowValue = 999999
+            Dim highValue As Double = -999999
+            recolorAll = True
             If My.Settings.TableGridColorStyle = "None" Then Exit Sub
-            If sR <> -10 Then totallyrecolor = False
+            If firstRow <> -10 Then recolorAll = False
             'Find the range of values in this table
             For iRow As Integer = 0 To DataGridView1.RowCount - 1
                 For iCol As Integer = 0 To DataGridView1.ColumnCount - 1
                     If IsNumeric(DataGridView1.Item(iCol, iRow).Value) Then
-                        If CDbl(DataGridView1.Item(iCol, iRow).Value) < fDiv Then
-                            fDiv = DataGridView1.Item(iCol, iRow).Value
+                        If CDbl(DataGridView1.Item(iCol, iRow).Value) < lowValue Then
+                            lowValue = DataGridView1.Item(iCol, iRow).Value
                         End If
-                        If CDbl(DataGridView1.Item(iCol, iRow).Value) > fMlt Then
-                            fMlt = DataGridView1.Item(iCol, iRow).Value
+                        If CDbl(DataGridView1.Item(iCol, iRow).Value) > highValue Then
+                            highValue = DataGridView1.Item(iCol, iRow).Value
                         End If
                     Else
                         ' One non-numeric cell stops the whole recolour. No cell changes colour,
@@ -48,65 +48,65 @@ Partial Public Class frmTables
             Next
             ' A flat table would divide by zero below. For example, all cells at 5 give a range of
             ' 5 to 6, so every cell takes the low colour.
-            If fDiv = fMlt Then fMlt = fDiv + 1
+            If lowValue = highValue Then highValue = lowValue + 1
             ' tableMin and tableMax only ever widen here. Colours stay relative to the widest
             ' range seen so far.
-            If fDiv < tableMin Then
-                tableMin = fDiv
+            If lowValue < tableMin Then
+                tableMin = lowValue
                 ' Once the range widens, every colour set earlier was scaled to the old range, so
                 ' the whole grid is recoloured.
-                totallyrecolor = True
+                recolorAll = True
             Else
-                fDiv = tableMin
+                lowValue = tableMin
             End If
             ' The same widen-only rule applies to the top of the range, using tableMax.
-            If fMlt > tableMax Then
-                tableMax = fMlt
-                totallyrecolor = True
+            If highValue > tableMax Then
+                tableMax = highValue
+                recolorAll = True
             Else
-                fMlt = tableMax
+                highValue = tableMax
             End If
             ' A full recolour ignores the passed bounds and covers every row and column.
-            If totallyrecolor = True Then
-                sR = 0
-                fR = DataGridView1.RowCount - 1
-                sC = 0
-                fC = DataGridView1.ColumnCount - 1
+            If recolorAll = True Then
+                firstRow = 0
+                lastRow = DataGridView1.RowCount - 1
+                firstCol = 0
+                lastCol = DataGridView1.ColumnCount - 1
             End If
             'Establish the top and bottom colors;  Cell with lowest value will get low color, highest value will get high color
             'and values in between will be calculated with  linear plot
-            tr(0) = My.Settings.TableGridLowColor.R.ToString
-            tg(0) = My.Settings.TableGridLowColor.G.ToString
-            tb(0) = My.Settings.TableGridLowColor.B.ToString
-            tr(255) = My.Settings.TableGridHighColor.R.ToString
-            tg(255) = My.Settings.TableGridHighColor.G.ToString
-            tb(255) = My.Settings.TableGridHighColor.B.ToString
+            rampRed(0) = My.Settings.TableGridLowColor.R.ToString
+            rampGreen(0) = My.Settings.TableGridLowColor.G.ToString
+            rampBlue(0) = My.Settings.TableGridLowColor.B.ToString
+            rampRed(255) = My.Settings.TableGridHighColor.R.ToString
+            rampGreen(255) = My.Settings.TableGridHighColor.G.ToString
+            rampBlue(255) = My.Settings.TableGridHighColor.B.ToString
             'Find multipliers to calculate the color band
-            fMultR = (tr(255) - tr(0)) / 255
-            fMultG = (tg(255) - tg(0)) / 255
-            fMultB = (tb(255) - tb(0)) / 255
+            redStep = (rampRed(255) - rampRed(0)) / 255
+            greenStep = (rampGreen(255) - rampGreen(0)) / 255
+            blueStep = (rampBlue(255) - rampBlue(0)) / 255
 
             'Start filling the array with values, start calculating at 1 because 0 has already been set
             For I = 1 To 254
                 'Calculate
-                tr(I) = tr(0) + (I * fMultR)
-                tg(I) = tg(0) + (I * fMultG)
-                tb(I) = tb(0) + (I * fMultB)
+                rampRed(I) = rampRed(0) + (I * redStep)
+                rampGreen(I) = rampGreen(0) + (I * greenStep)
+                rampBlue(I) = rampBlue(0) + (I * blueStep)
                 'Make sure values aren't out of byte range
-                If tr(I) < 0 Then tr(I) = 0
-                If tg(I) < 0 Then tg(I) = 0
-                If tb(I) < 0 Then tb(I) = 0
-                If tr(I) > 255 Then tr(I) = 255
-                If tg(I) > 255 Then tg(I) = 255
-                If tb(I) > 255 Then tb(I) = 255
+                If rampRed(I) < 0 Then rampRed(I) = 0
+                If rampGreen(I) < 0 Then rampGreen(I) = 0
+                If rampBlue(I) < 0 Then rampBlue(I) = 0
+                If rampRed(I) > 255 Then rampRed(I) = 255
+                If rampGreen(I) > 255 Then rampGreen(I) = 255
+                If rampBlue(I) > 255 Then rampBlue(I) = 255
             Next
             'Set an intermediate cell value
-            Dim Iv As Integer
+            Dim rampIndex As Integer
             'Start setting texxt colors
-            For iRow As Integer = sR To fR
-                For iCol As Integer = sC To fC
+            For iRow As Integer = firstRow To lastRow
+                For iCol As Integer = firstCol To lastCol
                     'Now calculate where the value falls in the table (0-255) This is the index we'll use to get the color from the arrays
-                    Iv = ((CDbl(DataGridView1.Item(iCol, iRow).Value) - fDiv) / (fMlt - fDiv)) * 255
+                    rampIndex = ((CDbl(DataGridView1.Item(iCol, iRow).Value) - lowValue) / (highValue - lowValue)) * 255
                     If My.Settings.TableGridColorStyle = "Cell Font" Then
                         ' In "Cell Font" mode the background is reset to the alternating row
                         ' banding, and only the text carries the value colour.
@@ -117,19 +117,19 @@ Partial Public Class frmTables
                         End If
                         ' Unchanged colours are left alone. Tag records the applied colour as
                         ' "r;g;b".
-                        If DataGridView1.Item(iCol, iRow).Style.ForeColor = Color.FromArgb(tr(Iv), tg(Iv), tb(Iv)) Then
+                        If DataGridView1.Item(iCol, iRow).Style.ForeColor = Color.FromArgb(rampRed(rampIndex), rampGreen(rampIndex), rampBlue(rampIndex)) Then
 
                         Else
-                            DataGridView1.Item(iCol, iRow).Style.ForeColor = Color.FromArgb(tr(Iv), tg(Iv), tb(Iv))
-                            DataGridView1.Item(iCol, iRow).Tag = tr(Iv).ToString + ";" + tg(Iv).ToString + ";" + tb(Iv).ToString
+                            DataGridView1.Item(iCol, iRow).Style.ForeColor = Color.FromArgb(rampRed(rampIndex), rampGreen(rampIndex), rampBlue(rampIndex))
+                            DataGridView1.Item(iCol, iRow).Tag = rampRed(rampIndex).ToString + ";" + rampGreen(rampIndex).ToString + ";" + rampBlue(rampIndex).ToString
                         End If
                     End If
                     If My.Settings.TableGridColorStyle = "Cell Background" Then
-                        If DataGridView1.Item(iCol, iRow).Style.BackColor = Color.FromArgb(tr(Iv), tg(Iv), tb(Iv)) Then
+                        If DataGridView1.Item(iCol, iRow).Style.BackColor = Color.FromArgb(rampRed(rampIndex), rampGreen(rampIndex), rampBlue(rampIndex)) Then
 
                         Else
-                            DataGridView1.Item(iCol, iRow).Style.BackColor = Color.FromArgb(tr(Iv), tg(Iv), tb(Iv))
-                            DataGridView1.Item(iCol, iRow).Tag = tr(Iv).ToString + ";" + tg(Iv).ToString + ";" + tb(Iv).ToString
+                            DataGridView1.Item(iCol, iRow).Style.BackColor = Color.FromArgb(rampRed(rampIndex), rampGreen(rampIndex), rampBlue(rampIndex))
+                            DataGridView1.Item(iCol, iRow).Tag = rampRed(rampIndex).ToString + ";" + rampGreen(rampIndex).ToString + ";" + rampBlue(rampIndex).ToString
                         End If
                     End If
                 Next
