@@ -75,12 +75,12 @@ Partial Public Class frmTables
             End If
             'Establish the top and bottom colors;  Cell with lowest value will get low color, highest value will get high color
             'and values in between will be calculated with  linear plot
-            rampRed(0) = My.Settings.TableGridLowColor.R.ToString
-            rampGreen(0) = My.Settings.TableGridLowColor.G.ToString
-            rampBlue(0) = My.Settings.TableGridLowColor.B.ToString
-            rampRed(255) = My.Settings.TableGridHighColor.R.ToString
-            rampGreen(255) = My.Settings.TableGridHighColor.G.ToString
-            rampBlue(255) = My.Settings.TableGridHighColor.B.ToString
+            rampRed(0) = My.Settings.TableGridLowColor.R
+            rampGreen(0) = My.Settings.TableGridLowColor.G
+            rampBlue(0) = My.Settings.TableGridLowColor.B
+            rampRed(255) = My.Settings.TableGridHighColor.R
+            rampGreen(255) = My.Settings.TableGridHighColor.G
+            rampBlue(255) = My.Settings.TableGridHighColor.B
             'Find multipliers to calculate the color band
             redStep = (rampRed(255) - rampRed(0)) / 255
             greenStep = (rampGreen(255) - rampGreen(0)) / 255
@@ -267,8 +267,8 @@ Partial Public Class frmTables
                     Next
                     ' This enlarges only the first point of Series0 as a circle, whichever series
                     ' is being built.
-                    Chart1.Series("Series" + 0.ToString).Points(0).MarkerStyle = MarkerStyle.Circle
-                    Chart1.Series("Series" + 0.ToString).Points(0).MarkerSize = My.Settings.TableChartMarkerSize * 2
+                    Chart1.Series("Series0").Points(0).MarkerStyle = MarkerStyle.Circle
+                    Chart1.Series("Series0").Points(0).MarkerSize = My.Settings.TableChartMarkerSize * 2
                 Next
             Else
                 ReDim vXbyvals(y)
