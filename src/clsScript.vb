@@ -689,7 +689,7 @@ L0:
                             ' Recolour and graph redraw run only when ColorGraph is True, so bulk
                             ' writes can skip them.
                             frmTables.ColorDataGridViewCells(-10, -10, -10, -10)
-                            frmTables.CreateGraph2()
+                            frmTables.CreateGraph()
                         End If
                     End If
             End Select

@@ -209,7 +209,7 @@ Partial Public Class frmTables
         End Try
 
     End Sub
-    Public Sub CreateGraph2()
+    Public Sub CreateGraph()
         Dim j As Integer
         Dim increment As Integer
         Dim z As Integer

@@ -207,7 +207,7 @@ Partial Public Class frmTables
 
                     ColorDataGridViewCells(CurrentRow, CurrentRow, CurrentCol, CurrentCol)
 
-                    CreateGraph2()
+                    CreateGraph()
 
                     e.ParsingApplied = True  'set to true to stop windows from performing default parsing of user updated value
                 End If

@@ -182,7 +182,7 @@ Partial Public Class frmTables
                 Next
             Next
             ColorDataGridViewCells(-10, -10, -10, -10)
-            CreateGraph2() 'update graph
+            CreateGraph() 'update graph
             Dim undoDisplay As String = iType & " @ " & SelCells & " cell(s)"
             ' The undo item stores the table name, the selected count and the cell list. The text
             ' shown is, for example, "Multiply @ 4 cell(s)".

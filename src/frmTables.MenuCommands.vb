@@ -197,7 +197,7 @@ Partial Public Class frmTables
                                 title = "Paste @ " & pasteCount & " cells"
                                 addUndo(TablesComboBox.SelectedItem, pasteCount, newString, title)
                                 ColorDataGridViewCells(-10, -10, -10, -10)
-                                CreateGraph2()
+                                CreateGraph()
 
                         End Select
 
@@ -206,7 +206,7 @@ Partial Public Class frmTables
                             title = "Paste @ " & pasteCount & " cells"
                             addUndo(TablesComboBox.SelectedItem, pasteCount, newString, title)
                             ColorDataGridViewCells(-10, -10, -10, -10)
-                            CreateGraph2()
+                            CreateGraph()
                         End If
                         MsgBox("The paste could not be completed.")
                     End Try
@@ -325,7 +325,7 @@ Partial Public Class frmTables
                     ' both stacks share one layout.
                     addRedo(TablesComboBox.SelectedItem, CInt(undoSplit(1)), coordsString, title)
                     ColorDataGridViewCells(-10, -10, -10, -10)
-                    CreateGraph2()
+                    CreateGraph()
 
                     ' The entry is removed only after it has been applied and its redo recorded;
                     ' the tooltip then shows the next title or the default hint.
@@ -379,7 +379,7 @@ Partial Public Class frmTables
                     addUndo(TablesComboBox.SelectedItem, CInt(redoSplit(1)), coordsString, title)
                     ColorDataGridViewCells(-10, -10, -10, -10)
 
-                    CreateGraph2()
+                    CreateGraph()
 
                     RedoToolStripMenuItem.DropDownItems.RemoveAt(0)
 
@@ -456,7 +456,7 @@ Partial Public Class frmTables
                     Else
                         frmMain.GraphBy(TableID) = "Column"
                     End If
-                    CreateGraph2()
+                    CreateGraph()
 
                 Case "Rotate"
                     ' Rotation steps by 2 within -180 to 180 and wraps, for example 178 goes to

@@ -314,7 +314,7 @@ Partial Public Class frmTables
                 ZAxisLabel2.Text = "x  " & tblZAxis
 
                 ColorDataGridViewCells(-10, -10, -10, -10)
-                CreateGraph2()
+                CreateGraph()
                 DataGridView1.AutoResizeColumns()
                 changingTables = False
             Catch ex As Exception
@@ -368,7 +368,7 @@ Partial Public Class frmTables
                 ZAxisLabel2.Text = "x  " & tblZAxis
 
                 ColorDataGridViewCells(-10, -10, -10, -10)
-                CreateGraph2()
+                CreateGraph()
                 DataGridView1.AutoResizeColumns()
                 DataGridView1.AutoResizeRows()
 
