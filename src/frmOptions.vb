@@ -84,7 +84,7 @@ Partial Public Class frmOptions
 
             CurrentTable = CStr(OptionsComboBox.SelectedItem)
             frmMain.CurrentParameter = CurrentTable
-            frmMain.OptionID = GetTableID(OptionsComboBox.Tag, OptionsComboBox.SelectedIndex)
+            frmMain.OptionID = SplitField(OptionsComboBox.Tag, OptionsComboBox.SelectedIndex)
             frmMain.lastParameter = OptionsComboBox.SelectedIndex
             CreateOptionTable()
         Catch ex As Exception
@@ -125,8 +125,8 @@ Partial Public Class frmOptions
             DataGridView1.Rows.Clear()
             For row As Integer = 0 To frmMain.TableRow(frmMain.OptionID) - 1
                 cVal = frmMain.ScriptControl1.Run("DisplayData", CurrentTable, row, 0)
-                DataGridView1.Rows.Add(GetTableID(cVal, 0))
-                DataGridView1.Item(0, row).ToolTipText = GetTableID(cVal, 1)
+                DataGridView1.Rows.Add(SplitField(cVal, 0))
+                DataGridView1.Item(0, row).ToolTipText = SplitField(cVal, 1)
 
                 If frmMain.OptionTextData(row) <> "" Then
                     DataGridView1.Item(1, row) = New DataGridViewButtonCell
@@ -159,21 +159,21 @@ Partial Public Class frmOptions
     Private Sub ShowValue(ByVal iRow As Integer, ByVal iCol As Integer, ByVal cVal As String)
         If frmMain.OptionTextData(iRow) <> "" Then Exit Sub
         If frmMain.CheckBoxData(iRow) Then
-            DataGridView1.Item(iCol, iRow).Value = CBool(GetTableID(cVal, 0))
+            DataGridView1.Item(iCol, iRow).Value = CBool(SplitField(cVal, 0))
         Else
-            DataGridView1.Item(iCol, iRow).Value = GetTableID(cVal, 0)
+            DataGridView1.Item(iCol, iRow).Value = SplitField(cVal, 0)
         End If
-        DataGridView1.Item(iCol, iRow).ToolTipText = GetTableID(cVal, 1)
+        DataGridView1.Item(iCol, iRow).ToolTipText = SplitField(cVal, 1)
     End Sub
 
     ''' <summary>
-    ''' Splits a "value;text" string and returns the part at iPosition, "" for a missing text part
+    ''' Splits a "value;text" string and returns the part at index, "" for a missing text part
     ''' and "?" past the last part.
     ''' </summary>
-    Private Function GetTableID(ByVal iValue As String, ByVal iPosition As Integer) As String
+    Private Function SplitField(ByVal fields As String, ByVal index As Integer) As String
         Try
-            If InStr(iValue, ";") = 0 And iPosition > 0 Then Return ""
-            Return Split(iValue, ";")(iPosition)
+            If InStr(fields, ";") = 0 And index > 0 Then Return ""
+            Return Split(fields, ";")(index)
         Catch ex As Exception
             Return "?"
         End Try
@@ -184,7 +184,7 @@ Partial Public Class frmOptions
     ''' </summary>
     Private Function OptionValue(ByVal iRow As Integer, ByVal iCol As Integer) As String
         OptionValue = frmMain.ScriptControl1.Run("DisplayData", CurrentTable, iRow, iCol)
-        If frmMain.OptionTextData(iRow) = "" Then OptionValue = GetTableID(OptionValue, 0)
+        If frmMain.OptionTextData(iRow) = "" Then OptionValue = SplitField(OptionValue, 0)
     End Function
 
     ''' <summary>
@@ -195,7 +195,7 @@ Partial Public Class frmOptions
         Dim fileLine As String
         Try
             fileLine = frmMain.ScriptControl1.Run("ChangeData", CurrentTable, CurrentRow, CurrentCol, iVal, False)
-            If GetTableID(fileLine, 0) = "?" Then
+            If SplitField(fileLine, 0) = "?" Then
                 fileLine = frmMain.ScriptControl1.Run("DisplayData", CurrentTable, CurrentRow, CurrentCol)
             ElseIf My.Settings.OptionSoundMute = False Then
                 My.Computer.Audio.Play(My.Resources.click1, AudioPlayMode.Background)

@@ -243,7 +243,7 @@ Partial Public Class frmTables
             ' The script returns a line. Field 0 is read as the new value and field 1 as the
             ' tooltip text.
             fileLine = frmMain.ScriptControl1.Run("ChangeData", CurrentTable, CurrentRow, CurrentCol, iVal, False)
-            iVal = GetTableID(fileLine, 0)
+            iVal = SplitField(fileLine, 0)
 
             If frmDebug.Visible Then frmDebug.debug(CurrentTable & ";" & CurrentRow & ";" & CurrentCol & ";" & iVal, "Table", "Append")
 
@@ -254,7 +254,7 @@ Partial Public Class frmTables
                     Cell_Data = iVal
                     ' The tooltip index is row * TableColumn + col, as filldataTable stores it. For
                     ' example, row 2, col 3 with TableColumn 10 gives 2 * 10 + 3 = 23.
-                    If Not GetTableID(fileLine, 1) = "" Then dTableToolText((CurrentRow * frmMain.TableColumn(TableID) + CurrentCol)) = GetTableID(fileLine, 1)
+                    If Not SplitField(fileLine, 1) = "" Then dTableToolText((CurrentRow * frmMain.TableColumn(TableID) + CurrentCol)) = SplitField(fileLine, 1)
 
                     ' Cell_Changed is True only while the grid is written from code.
                     Cell_Changed = True

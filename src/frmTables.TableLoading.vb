@@ -88,7 +88,7 @@ Partial Public Class frmTables
 
             CurrentTable = sender.text
             frmMain.CurrentTable = CurrentTable                                 'update table name on main
-            TableID = GetTableID(TablesComboBox.Tag, TablesComboBox.SelectedIndex)  'get table id
+            TableID = SplitField(TablesComboBox.Tag, TablesComboBox.SelectedIndex)  'get table id
             ' Stores the list index of the table.
             frmMain.lastTable = TablesComboBox.SelectedIndex                    'get the last opened table name
 
@@ -134,20 +134,20 @@ Partial Public Class frmTables
     End Sub
 
     ''' <summary>
-    ''' Splits a "value;text" string and returns the part at iPosition. For example, "12.5;Idle"
+    ''' Splits a "value;text" string and returns the part at index. For example, "12.5;Idle"
     ''' gives "12.5" at 0 and "Idle" at 1, and "12.5" gives "" at 1. A position past the last part
     ''' yields "?".
     ''' </summary>
-    Private Function GetTableID(ByVal iValue As String, ByVal iPosition As Integer) As String
+    Private Function SplitField(ByVal fields As String, ByVal index As Integer) As String
         Try
-            If InStr(iValue, ";") = 0 And iPosition > 0 Then
-                GetTableID = ""
+            If InStr(fields, ";") = 0 And index > 0 Then
+                SplitField = ""
                 Exit Function
             End If
-            Dim tmp() As String = Split(iValue, ";")
-            GetTableID = tmp(iPosition)
+            Dim tmp() As String = Split(fields, ";")
+            SplitField = tmp(index)
         Catch ex As Exception
-            GetTableID = "?"
+            SplitField = "?"
         End Try
     End Function
 
@@ -467,15 +467,15 @@ Partial Public Class frmTables
                     cVal = frmMain.ScriptControl1.Run("DisplayData", CurrentTable, row, col)
                     ' Tooltips are stored row-major at row * (cols + 1) + col, the same index the
                     ' tooltip handler builds from TableColumn. The two formulas must stay in step.
-                    Me.dTableToolText((row * (cols + 1)) + col) = GetTableID(cVal, 1)
-                    dr(col) = GetTableID(cVal, 0)
+                    Me.dTableToolText((row * (cols + 1)) + col) = SplitField(cVal, 1)
+                    dr(col) = SplitField(cVal, 0)
                     ' Keeps the form responsive between cells, except while the datalogger is
                     ' connected.
                     If Not frmDatalogger.ConnectToolStripButton.Checked Then Application.DoEvents()
                 Next
                 DT.Rows.Add(dr)
                 cVal = frmMain.ScriptControl1.Run("DisplayData", CurrentTable, row, -1)
-                rowValues(row) = GetTableID(cVal, 0)
+                rowValues(row) = SplitField(cVal, 0)
             Next
             dtable = DT
             DT.Dispose()
