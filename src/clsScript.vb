@@ -632,7 +632,7 @@ L0:
 
     ''' <summary>
     ''' With UpdateFile False, Valu is "value;tooltip". With UpdateFile True, Valu is passed to
-    ''' SetExtraTables for the given cell.
+    ''' WriteCurrentCell for the given cell.
     ''' </summary>
     Public Function WriteOption(ByVal Valu As String, ByVal iRow As Integer, ByVal iCol As Integer, Optional ByVal UpdateFile As Boolean = False, Optional ByVal SetCurrent As Boolean = False) As Integer
         ' Note Use UpdateFile Calls data from last page after loading in memory
@@ -649,11 +649,11 @@ L0:
                     frmOptions.DataGridView1(iCol, iRow).Value = tmp(0)
                     If (UBound(tmp) > 0) Then frmOptions.DataGridView1(iCol, iRow).ToolTipText = tmp(1)
                     Debug.WriteLine(frmOptions.DataGridView1(iCol, iRow).Value)
-                ' CurrentCol and CurrentRow must be set before SetExtraTables, which reads them.
+                ' CurrentCol and CurrentRow must be set before WriteCurrentCell, which reads them.
                 Case lr
                     frmOptions.CurrentCol = iCol
                     frmOptions.CurrentRow = iRow
-                    frmOptions.SetExtraTables(Valu)
+                    frmOptions.WriteCurrentCell(Valu)
             End Select
             If SetCurrent = True Then
                 frmOptions.CurrentCol = iCol
@@ -684,7 +684,7 @@ L0:
                         frmTables.CurrentCol = iCol
                         frmTables.CurrentRow = iRow
                         'Parse Commands will use Currentrow/col and Passed parameter(s) (Val)
-                        frmTables.SetExtraTables(Valu, "")
+                        frmTables.WriteCurrentCell(Valu, "")
                         If ColorGraph = True Then
                             ' Recolour and graph redraw run only when ColorGraph is True, so bulk
                             ' writes can skip them.

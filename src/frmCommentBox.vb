@@ -11,7 +11,7 @@ Public Class frmCommentBox
         ' An unmatched sender saves nothing but still closes with OK.
         Select Case commentSender
             Case "frmOptions"
-                frmOptions.SetExtraTables(RichTextBox1.Text)
+                frmOptions.WriteCurrentCell(RichTextBox1.Text)
 
             Case "frmDatalogger-Add"
                 frmDatalogger.changeComment(RichTextBox1.Text, "Add")

@@ -191,7 +191,7 @@ Partial Public Class frmOptions
     ''' Sends the value to the handler's ChangeData for the current parameter, row and column. The
     ''' returned "value;tooltip" goes into the cell; a "?" (refused) shows the data's old value again.
     ''' </summary>
-    Public Sub SetExtraTables(ByVal iVal As Object)
+    Public Sub WriteCurrentCell(ByVal iVal As Object)
         Dim fileLine As String
         Try
             fileLine = frmMain.ScriptControl1.Run("ChangeData", CurrentTable, CurrentRow, CurrentCol, iVal, False)
@@ -214,7 +214,7 @@ Partial Public Class frmOptions
     ''' </summary>
     Private Sub ChangeOption(ByVal iVal As Object, ByVal oldVal As String)
         addUndo(OptionsComboBox.SelectedItem, 1, CurrentRow & ";" & CurrentCol & ";" & oldVal, "Parameter Edit @ " & DataGridView1.Item(0, CurrentRow).Value)
-        SetExtraTables(iVal)
+        WriteCurrentCell(iVal)
     End Sub
 
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
@@ -239,7 +239,7 @@ Partial Public Class frmOptions
             If TypeOf DataGridView1.Item(CurrentCol, CurrentRow) Is DataGridViewCheckBoxCell Then
                 ChangeOption(Not DataGridView1.Item(CurrentCol, CurrentRow).Value, OptionValue(CurrentRow, CurrentCol))
             ElseIf TypeOf DataGridView1.Item(CurrentCol, CurrentRow) Is DataGridViewButtonCell Then
-                ' The View/Edit... button opens the text in frmCommentBox, whose OK calls SetExtraTables.
+                ' The View/Edit... button opens the text in frmCommentBox, whose OK calls WriteCurrentCell.
                 Dim oldVal As String = OptionValue(CurrentRow, CurrentCol)
                 frmCommentBox.commentSender = "frmOptions"
                 If frmCommentBox.ShowDialog() = DialogResult.OK Then
@@ -300,7 +300,7 @@ Partial Public Class frmOptions
             CurrentRow = CInt(undoSplit(index * 3 - 1))
             CurrentCol = CInt(undoSplit(index * 3))
             coordsString = coordsString & CurrentRow & ";" & CurrentCol & ";" & OptionValue(CurrentRow, CurrentCol) & ";"
-            SetExtraTables(undoSplit(index * 3 + 1))
+            WriteCurrentCell(undoSplit(index * 3 + 1))
         Next
         If toUndo Then
             addUndo(undoSplit(0), CInt(undoSplit(1)), coordsString, fromList.DropDownItems(0).Text)

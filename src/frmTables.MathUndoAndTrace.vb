@@ -112,7 +112,7 @@ Partial Public Class frmTables
                                     ' unknown types.
                                     If CDbl(iVal) = 0 Then Return
                                     CurrentVal = CDbl(DataGridView1.Item(col, row).Value) + CDbl(iVal)
-                                    SetExtraTables(CurrentVal, "")
+                                    WriteCurrentCell(CurrentVal, "")
                                 Case "Percentage (+/-)"
                                     If CDbl(iVal) = 0 Then Return
                                     Dim saveval As String = DataGridView1.Item(col, row).Value
@@ -141,39 +141,39 @@ Partial Public Class frmTables
                                             CurrentVal = CDbl(DataGridView1.Item(col, row).Value) * (1 + pVal / 100)
                                         End If
 
-                                        SetExtraTables(CurrentVal, "")
+                                        WriteCurrentCell(CurrentVal, "")
                                         'exit when cell value changed
                                         If saveval <> DataGridView1.Item(col, row).Value Then Exit For
                                     Next
                                 Case "Replace"
                                     CurrentVal = iVal
-                                    SetExtraTables(CurrentVal, "")
+                                    WriteCurrentCell(CurrentVal, "")
                                 Case "Paste"
                                     CurrentVal = iVal
-                                    SetExtraTables(CurrentVal, "")
+                                    WriteCurrentCell(CurrentVal, "")
                                 Case "Multiply"
                                     CurrentVal = CDbl(DataGridView1.Item(col, row).Value) * CDbl(iVal)
-                                    SetExtraTables(CurrentVal, "")
+                                    WriteCurrentCell(CurrentVal, "")
                                 Case "Divide"
                                     If CDbl(iVal) = 0 Then Return
                                     CurrentVal = CDbl(DataGridView1.Item(col, row).Value) / CDbl(iVal)
-                                    SetExtraTables(CurrentVal, "")
+                                    WriteCurrentCell(CurrentVal, "")
                                 Case "Smooth by Row"
                                     ' The indices follow the order used when the array was filled,
                                     ' so row mode reads (row, col) and column mode reads (col,
                                     ' row).
                                     CurrentVal = tempArray(row - upRow, col - leftCol)
-                                    SetExtraTables(CurrentVal, "")
+                                    WriteCurrentCell(CurrentVal, "")
                                 Case "Smooth by Column"
                                     CurrentVal = tempArray(col - leftCol, row - upRow)
-                                    SetExtraTables(CurrentVal, "")
+                                    WriteCurrentCell(CurrentVal, "")
                                 Case "Taper"
                                     Return
                                 Case "Overlay from Datalogger"
                                     ' The datalogger overlay is indexed (column, row), the same
                                     ' order as the grid's Item.
                                     CurrentVal = frmDatalogger.overlayArray(col, row)
-                                    SetExtraTables(CurrentVal, "")
+                                    WriteCurrentCell(CurrentVal, "")
                                 Case Else
                                     Return
                             End Select

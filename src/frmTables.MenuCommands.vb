@@ -181,7 +181,7 @@ Partial Public Class frmTables
                                         pasteCount = pasteCount + 1
                                         ' TrimStart with an empty array removes leading
                                         ' whitespace, such as a line feed left by the row split.
-                                        SetExtraTables(lines(counter2).TrimStart({}), "")
+                                        WriteCurrentCell(lines(counter2).TrimStart({}), "")
                                         'Highlight these cells.
                                         DataGridView1.Item(tmpBeginColumn, beginRow).Selected = True
 
@@ -315,9 +315,9 @@ Partial Public Class frmTables
 
                         'Highlight these cells.
                         DataGridView1.Item(CurrentCol, CurrentRow).Selected = True
-                        ' SetExtraTables gets only the value, with CurrentRow and CurrentCol
+                        ' WriteCurrentCell gets only the value, with CurrentRow and CurrentCol
                         ' assigned just above; keep them set before the call.
-                        SetExtraTables(undoSplit(nameRow + 2), "")
+                        WriteCurrentCell(undoSplit(nameRow + 2), "")
                     Next index
                     title = UndoToolStripMenuItem.DropDownItems(0).Text
 
@@ -372,7 +372,7 @@ Partial Public Class frmTables
 
                         'Highlight these cells.
                         DataGridView1.Item(CurrentCol, CurrentRow).Selected = True
-                        SetExtraTables(redoSplit(nameRow + 2), "")
+                        WriteCurrentCell(redoSplit(nameRow + 2), "")
                     Next index
                     title = RedoToolStripMenuItem.DropDownItems(0).Text
 
