@@ -183,7 +183,7 @@ Partial Public Class frmTables
     Private Sub DataGridView1_CellParsing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellParsingEventArgs) Handles DataGridView1.CellParsing
         'Sets a value in a table
 
-        Dim Exception As FormatException
+        Dim parseError As FormatException
 
         If Not (e Is Nothing) Then
             Try
@@ -212,7 +212,7 @@ Partial Public Class frmTables
                     e.ParsingApplied = True  'set to true to stop windows from performing default parsing of user updated value
                 End If
 
-            Catch Exception
+            Catch parseError
                 ' On a format error the grid falls back to its default parsing.
                 e.ParsingApplied = False
             End Try
