@@ -1,6 +1,6 @@
 Public NotInheritable Class frmAboutBox
 
-    Private Sub AboutBox1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAboutBox_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' Set the title of the form.
             Dim applicationTitle As String

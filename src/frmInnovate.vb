@@ -67,7 +67,7 @@ Public Class frmInnovate
         PortList.SelectedIndex = 0
 
     End Sub
-    Private Sub Form_Load() Handles Me.Load
+    Private Sub frmInnovate_Load() Handles Me.Load
 
         Dim myNewRow As DataGridViewRow
         Dim cell As DataGridViewTextBoxCell
@@ -82,7 +82,7 @@ Public Class frmInnovate
 
         setup_Port_List()
     End Sub
-    Private Sub frmInnovate_VisibleChanged1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+    Private Sub frmInnovate_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         If Me.Visible Then
             ' A disabled Connect button marks an earlier scan that found no ports. Showing the
             ' panel again retries the scan.
@@ -230,7 +230,7 @@ Public Class frmInnovate
                 ' 0 after each update and on every successful connect.
                 If SampleCount >= 3 Then
 
-                    ' The grid has exactly eight rows, added in Form_Load, so an input index above
+                    ' The grid has exactly eight rows, added in frmInnovate_Load, so an input index above
                     ' 7 would fall outside DataGridView1.
                     If icount > 8 Then icount = 8 'Ensure count limited to 8 inputs
 

@@ -201,7 +201,7 @@ Partial Public Class frmMain
                         frmTables.frmTables_ClearForm()
                         frmOptions.frmOptions_ClearForm()
                         frmRS232.frmRS232_ClearForm()
-                        frmNavigation.frmNavigator_ClearForm()
+                        frmNavigation.frmNavigation_ClearForm()
 
                         ' Cleared only after the forms, so a failure above leaves the file marked
                         ' open.
@@ -234,7 +234,7 @@ Partial Public Class frmMain
                     frmTables.frmTables_ClearForm()
                     frmOptions.frmOptions_ClearForm()
                     frmRS232.frmRS232_ClearForm()
-                    frmNavigation.frmNavigator_ClearForm()
+                    frmNavigation.frmNavigation_ClearForm()
 
                     ' Reload does not read the file again. The handler reruns Identify_File over
                     ' the bytes already in ROMData, and there is no prompt about unsaved edits.
@@ -465,7 +465,7 @@ Save_Recent_Files:
                         frmTables.frmTables_ClearForm()
                         frmOptions.frmOptions_ClearForm()
                         frmRS232.frmRS232_ClearForm()
-                        frmNavigation.frmNavigator_ClearForm()
+                        frmNavigation.frmNavigation_ClearForm()
 
                         If GetInputState() <> False Then Application.DoEvents()
 

@@ -77,7 +77,7 @@ Public Class frmNavigation
         End Try
     End Sub
 
-    Public Sub frmNavigator_ClearForm()
+    Public Sub frmNavigation_ClearForm()
         'Clear Tables and Parameters Nodes
         Try
             Me.SuspendLayout()

@@ -47,7 +47,7 @@ Public Class frmRS232
         RichTextBox1.Text = "Device Messages:"
     End Sub
 
-    Private Sub frmECUData_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmRS232_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             randomTest = False
             ' The data grid gets 60% of the split height, for example 185 * 0.6 = 111 px.
@@ -294,7 +294,7 @@ Public Class frmRS232
     ''' <summary>
     ''' SerialPort raises DataReceived on a secondary thread, not the UI thread.
     ''' </summary>
-    Private Sub ECUPort_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles RS232Port1.DataReceived
+    Private Sub RS232Port1_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles RS232Port1.DataReceived
         Dim i As Integer
         Try
             returnStr = ""
