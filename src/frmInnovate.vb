@@ -126,7 +126,7 @@ Public Class frmInnovate
         End If
 
     End Sub
-    Private Sub ConnectButton_Click()
+    Private Sub ConnectMts()
         Dim SearchingName As String = ""
         Dim blFound As Boolean = False
         Try
@@ -182,7 +182,7 @@ Public Class frmInnovate
         End Try
 
     End Sub
-    Private Sub DisconButton_Click()
+    Private Sub DisconnectMts()
 
         MTS1.Disconnect()
         PortLabel.Text = "Not Connected"
@@ -190,7 +190,7 @@ Public Class frmInnovate
     End Sub
     Private Sub MTS1_ConnectionError() Handles MTS1.ConnectionError
         MsgBox("Connection Timeout")
-        DisconButton_Click()
+        DisconnectMts()
     End Sub
     ''' <summary>
     ''' 0 means connected: rows are rebuilt, the sample count resets and streaming starts. -1 means
@@ -206,10 +206,10 @@ Public Class frmInnovate
             ElseIf Result = -1 Then
 
                 MsgBox("No MTS Data detected")
-                DisconButton_Click()
+                DisconnectMts()
             Else
                 MsgBox("Connect Error: " & Format(Result))
-                DisconButton_Click()
+                DisconnectMts()
             End If
 
         Catch ex As Exception
@@ -316,10 +316,10 @@ Public Class frmInnovate
         ' CheckOnClick flips Checked before Click fires, so Checked already holds the requested
         ' state.
         If ConnectToolStripButton.Checked = False Then
-            DisconButton_Click()
+            DisconnectMts()
             frmMain.InnovateMotorsportsToolStripMenuItem.ForeColor = Color.Red
         ElseIf ConnectToolStripButton.Checked = True Then
-            ConnectButton_Click()
+            ConnectMts()
             frmMain.InnovateMotorsportsToolStripMenuItem.ForeColor = Color.Lime
         End If
 
