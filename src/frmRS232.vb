@@ -69,7 +69,7 @@ Public Class frmRS232
     Private Sub ToolStrip1_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ToolStrip1.ItemClicked
         Select Case e.ClickedItem.Text
             Case "C" 'Connect/Disconnect
-                ' Grid rows define the channels, and DoStuff indexes the frmMain arrays by row, so
+                ' Grid rows define the channels, and RefreshChannelGrid indexes the frmMain arrays by row, so
                 ' at least one row must exist before connecting.
                 If DataGridView1.RowCount = 0 Then 'no channels are defined
                     MessageBox.Show("No Channels have been defined!", "RS-232 Error", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
@@ -215,11 +215,11 @@ Public Class frmRS232
         frmAppOptions.ShowDialog()
     End Sub
 
-    Private Delegate Sub DoStuffDelegate()
-    Private Sub DoStuff()
+    Private Delegate Sub RefreshChannelGridDelegate()
+    Private Sub RefreshChannelGrid()
         ' This sub is executed in the main thread
         If Me.InvokeRequired Then
-            Dim d As New DoStuffDelegate(AddressOf DoStuff)
+            Dim d As New RefreshChannelGridDelegate(AddressOf RefreshChannelGrid)
             Me.Invoke(d)
         Else
             ' Row n shows element n of ECU_Data, ECU_Unit and ECU_Data_Raw, so each array needs at
@@ -234,10 +234,10 @@ Public Class frmRS232
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         If Me.Visible Then
-            ' The tick runs on the UI thread. DoStuff is started on a pool thread and marshals
+            ' The tick runs on the UI thread. RefreshChannelGrid is started on a pool thread and marshals
             ' itself back through Invoke. An interval of 83 ms gives about 12 refreshes per
             ' second.
-            Dim t As New TaskDelegate(AddressOf DoStuff)
+            Dim t As New TaskDelegate(AddressOf RefreshChannelGrid)
             t.BeginInvoke(Nothing, Nothing)
         End If
     End Sub
