@@ -3,7 +3,7 @@ Public Class frmLoopTest
     Public Data_Recieved As String
     Public Send_Byte() As Byte
     Public Recieve_Byte() As Byte
-    Private do_stuff_variable As String
+    Private portActivity As String
     Public Delegate Sub PortDelegate()
 
     ''' <summary>
@@ -83,13 +83,13 @@ Public Class frmLoopTest
         TextBox2.Text = Data_Recieved
     End Sub
 
-    Private Delegate Sub DoStuffDelegate()
-    Private Sub DoStuff()
+    Private Delegate Sub PortActivityDelegate()
+    Private Sub ShowPortActivity()
         ' Calls from other threads are re-run on the UI thread before any control is touched.
         If Me.InvokeRequired Then
-            Me.Invoke(New DoStuffDelegate(AddressOf DoStuff))
+            Me.Invoke(New PortActivityDelegate(AddressOf ShowPortActivity))
         Else
-            Select Case do_stuff_variable
+            Select Case portActivity
                 Case "Text"
                     TextBox2.Text = Data_Recieved
 
