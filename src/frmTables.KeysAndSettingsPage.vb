@@ -116,7 +116,7 @@ Partial Public Class frmTables
         End Try
     End Sub
 
-    Private Delegate Sub DoStuffDelegate()
+    Private Delegate Sub UiCallback()
     Public Delegate Function MyDelegate(ByVal [type] As String) As String
     Public Delegate Sub TaskDelegate()
 

@@ -269,7 +269,7 @@ Partial Public Class frmTables
         ' Started from a pool thread by BeginInvoke, so this re-enters itself on the UI thread
         ' before touching controls.
         If Me.InvokeRequired Then
-            Me.Invoke(New DoStuffDelegate(AddressOf CreateCSVTable))
+            Me.Invoke(New UiCallback(AddressOf CreateCSVTable))
         Else
             Try
                 DataGridView1.DataSource = Nothing
@@ -329,7 +329,7 @@ Partial Public Class frmTables
     Private Sub CreateDataTable()
         ' Same as CreateCSVTable: all grid, chart and script work runs on the UI thread.
         If Me.InvokeRequired Then
-            Me.Invoke(New DoStuffDelegate(AddressOf CreateDataTable))
+            Me.Invoke(New UiCallback(AddressOf CreateDataTable))
         Else
             Try
                 Me.SuspendLayout()
@@ -493,11 +493,5 @@ Partial Public Class frmTables
             Return dtable
         End Try
     End Function
-
-    Private Sub DoStuff()
-        If Me.InvokeRequired Then
-            Me.Invoke(New DoStuffDelegate(AddressOf DoStuff))
-        End If
-    End Sub
 
 End Class
