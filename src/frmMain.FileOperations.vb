@@ -19,79 +19,79 @@ Partial Public Class frmMain
             Dim iHandlerFileLocation As String = ""
 
             'this loop is to read the lines from the ini file.
-            Dim sLineContents As String() = System.IO.File.ReadAllLines(frmAutoLoadRules.iAutoLoadFile)
+            Dim ruleLines As String() = System.IO.File.ReadAllLines(frmAutoLoadRules.iAutoLoadFile)
 
             ' Split always gives at least one element, so blank lines and unknown operators fall
             ' through the Select without matching.
-            For iCount = 0 To sLineContents.Length - 1
-                Dim iRow() As String = Split(sLineContents(iCount), ";")
+            For iCount = 0 To ruleLines.Length - 1
+                Dim ruleFields() As String = Split(ruleLines(iCount), ";")
 
-                Select Case iRow(0)
+                Select Case ruleFields(0)
                     ' The location rules compare the full path; the rules below compare only the
                     ' file name.
                     Case "location equals"
-                        If iDataFileLocation = iRow(1) Then
-                            iHandlerFileLocation = iRow(2)
+                        If iDataFileLocation = ruleFields(1) Then
+                            iHandlerFileLocation = ruleFields(2)
                         End If
                     Case "location does not equal"
-                        If Not (iDataFileLocation = iRow(1)) Then
-                            iHandlerFileLocation = iRow(2)
+                        If Not (iDataFileLocation = ruleFields(1)) Then
+                            iHandlerFileLocation = ruleFields(2)
                         End If
                     Case "equals"
-                        If sDataFileName = iRow(1) Then
-                            iHandlerFileLocation = iRow(2)
+                        If sDataFileName = ruleFields(1) Then
+                            iHandlerFileLocation = ruleFields(2)
                         End If
                     Case "does not equal"
-                        If Not (sDataFileName = iRow(1)) Then
-                            iHandlerFileLocation = iRow(2)
+                        If Not (sDataFileName = ruleFields(1)) Then
+                            iHandlerFileLocation = ruleFields(2)
                         End If
                     ' InStr returns 1 for an empty pattern, so an empty "contains" pattern matches
                     ' every name.
                     Case "contains"
-                        If InStr(sDataFileName, iRow(1)) > 0 Then
-                            iHandlerFileLocation = iRow(2)
+                        If InStr(sDataFileName, ruleFields(1)) > 0 Then
+                            iHandlerFileLocation = ruleFields(2)
                         End If
                     Case "does not contain"
                         ' False converts to 0 here, so this matches when InStr finds no
                         ' occurrence.
-                        If InStr(sDataFileName, iRow(1)) = False Then
-                            iHandlerFileLocation = iRow(2)
+                        If InStr(sDataFileName, ruleFields(1)) = False Then
+                            iHandlerFileLocation = ruleFields(2)
                         End If
                     Case "begins with"
-                        Dim iLength As Integer = Len(iRow(1))
+                        Dim iLength As Integer = Len(ruleFields(1))
                         ' Mid returns the whole name when the pattern is longer, so that case
                         ' simply does not match.
-                        If Mid(sDataFileName, 1, iLength) = iRow(1) Then
-                            iHandlerFileLocation = iRow(2)
+                        If Mid(sDataFileName, 1, iLength) = ruleFields(1) Then
+                            iHandlerFileLocation = ruleFields(2)
                         End If
                     Case "does not begin with"
-                        Dim iLength As Integer = Len(iRow(1))
-                        If Not (Mid(sDataFileName, 1, iLength) = iRow(1)) Then
-                            iHandlerFileLocation = iRow(2)
+                        Dim iLength As Integer = Len(ruleFields(1))
+                        If Not (Mid(sDataFileName, 1, iLength) = ruleFields(1)) Then
+                            iHandlerFileLocation = ruleFields(2)
                         End If
                     Case "ends with"
                         Try
                             Dim iStart As Integer
-                            Dim iLength As Integer = Len(iRow(1))
+                            Dim iLength As Integer = Len(ruleFields(1))
                             ' Example: the name "engine.bin" (10 chars) with ".bin" (4) gives
                             ' start 7, and Mid reads ".bin". A pattern longer than the name makes
                             ' start zero or negative. Mid then throws and the catch skips the
                             ' rule.
                             iStart = Len(sDataFileName) - iLength + 1
-                            If Mid(sDataFileName, iStart, iLength) = iRow(1) Then
-                                iHandlerFileLocation = iRow(2)
+                            If Mid(sDataFileName, iStart, iLength) = ruleFields(1) Then
+                                iHandlerFileLocation = ruleFields(2)
                             End If
                         Catch ex As Exception
                         End Try
                     Case "does not end with"
                         Try
                             Dim iStart As Integer
-                            Dim iLength As Integer = Len(iRow(1))
+                            Dim iLength As Integer = Len(ruleFields(1))
                             ' As above, a pattern longer than the name throws, and the rule is
                             ' skipped rather than counted as a match.
                             iStart = Len(sDataFileName) - iLength + 1
-                            If Not (Mid(sDataFileName, iStart, iLength) = iRow(1)) Then
-                                iHandlerFileLocation = iRow(2)
+                            If Not (Mid(sDataFileName, iStart, iLength) = ruleFields(1)) Then
+                                iHandlerFileLocation = ruleFields(2)
                             End If
                         Catch ex As Exception
                         End Try
