@@ -52,7 +52,7 @@ Partial Public Class frmMain
     Public Sub LoadHandler(ByVal HandlerFileName As String, Optional ByVal playSound As Boolean = True)
         'Reset control to prepare for new handler code
         Dim i As Integer
-        Dim myFile, strHandlerName As String
+        Dim recentHandlers, recentHandler As String
 
         Try
             If HandlerFileName = "" Then
@@ -81,21 +81,21 @@ Partial Public Class frmMain
             currentScript = HandlerFileName
 
             'Now adjust the list of recent handlers in the settings file
-            myFile = "" : i = 0
+            recentHandlers = "" : i = 0
             Dim strArr() As String = Split(My.Settings.RecentHandlers, vbNewLine)
-            For Each strHandlerName In strArr
+            For Each recentHandler In strArr
                 ' The menu items are assumed to be in the same order as the saved lines, so index
                 ' i finds this handler's menu item. It moves to the top and the saved text is
                 ' rebuilt from the menu.
-                If strHandlerName = HandlerFileName Then
+                If recentHandler = HandlerFileName Then
                     Recent2ToolStripMenuItem.DropDownItems.RemoveAt(i)
                     Recent2ToolStripMenuItem.DropDownItems.Insert(0, New ToolStripMenuItem(HandlerFileName))
-                    myFile = ""
+                    recentHandlers = ""
                     For Each item As ToolStripDropDownItem In Recent2ToolStripMenuItem.DropDownItems
-                        If myFile = "" Then
-                            myFile = item.Text
+                        If recentHandlers = "" Then
+                            recentHandlers = item.Text
                         Else
-                            myFile = myFile & vbNewLine & item.Text
+                            recentHandlers = recentHandlers & vbNewLine & item.Text
                         End If
                     Next
                     GoTo SaveRecent
@@ -103,20 +103,20 @@ Partial Public Class frmMain
                     i = i + 1
                     ' Only the first six earlier entries are kept below the new one. Menu items
                     ' past the sixth are removed to match.
-                    If i <= 6 And strHandlerName <> vbNewLine Then
-                        myFile = myFile & strHandlerName & vbNewLine
+                    If i <= 6 And recentHandler <> vbNewLine Then
+                        recentHandlers = recentHandlers & recentHandler & vbNewLine
                     End If
-                    If i > 6 And strHandlerName <> vbNewLine And strHandlerName <> "" Then
+                    If i > 6 And recentHandler <> vbNewLine And recentHandler <> "" Then
                         Recent2ToolStripMenuItem.DropDownItems.RemoveAt(Recent2ToolStripMenuItem.DropDownItems.Count - 1)
                     End If
                 End If
             Next
-            ' The new handler goes first. myFile already ends with vbNewLine, so the saved text
+            ' The new handler goes first. recentHandlers already ends with vbNewLine, so the saved text
             ' ends with a line break.
-            myFile = (HandlerFileName & vbNewLine & myFile)
+            recentHandlers = (HandlerFileName & vbNewLine & recentHandlers)
             Recent2ToolStripMenuItem.DropDownItems.Insert(0, New ToolStripMenuItem(HandlerFileName))
 SaveRecent:
-            My.Settings.RecentHandlers = myFile
+            My.Settings.RecentHandlers = recentHandlers
 
             ' Handlers always run as VBScript. Reset drops the previous handler's code and added
             ' objects, so the same names can be added again below.
