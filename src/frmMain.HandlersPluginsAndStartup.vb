@@ -203,8 +203,8 @@ SaveRecent:
         ' again check the file and if they are a bin, VDH, VPF, TSV, TDT, or ODT, the file will load as appropriate
         Dim i, bin, vdh As Integer
         Dim theFiles As String()
-        Dim t, myFile As String
-        Dim optionstr As String
+        Dim extension, swap As String
+        Dim handlerPath As String
 
         Try
             If (e.Data.GetDataPresent(DataFormats.FileDrop)) Then
@@ -217,10 +217,10 @@ SaveRecent:
                 bin = -1
 
                 For i = 0 To UBound(theFiles)
-                        t = System.IO.Path.GetExtension(theFiles(i)).ToLower
-                        If t = ".bin" Then
+                        extension = System.IO.Path.GetExtension(theFiles(i)).ToLower
+                        If extension = ".bin" Then
                             bin = i
-                        ElseIf t = ".vdh" Then
+                        ElseIf extension = ".vdh" Then
                             vdh = i
                         End If
                     Next
@@ -228,17 +228,17 @@ SaveRecent:
                     ' read with the new handler. Only the last .bin and last .vdh in the drop are
                     ' compared. Example: {"a.bin","h.vdh"} becomes {"h.vdh","a.bin"}.
                     If vdh > bin And bin <> -1 Then
-                        myFile = theFiles(bin)
+                        swap = theFiles(bin)
                         theFiles(bin) = theFiles(vdh)
-                        theFiles(vdh) = myFile
+                        theFiles(vdh) = swap
                     End If
 
 
                     ' This time, open all the files dropped on the form
                     For i = 0 To UBound(theFiles)
                         Try
-                        t = System.IO.Path.GetExtension(theFiles(i)).ToLower
-                        Select Case t
+                        extension = System.IO.Path.GetExtension(theFiles(i)).ToLower
+                        Select Case extension
                             Case ".bin"
                                 ' Opening a .bin first closes the current data file through the Close
                                 ' menu item.
@@ -246,8 +246,8 @@ SaveRecent:
                                     CloseFileToolStripMenuItem.PerformClick()
                                     If ROM_Open = True Then Continue For
                                 End If
-                                optionstr = checkAutoLoad(theFiles(i))
-                                File_Operations("Open File", theFiles(i), optionstr)
+                                handlerPath = checkAutoLoad(theFiles(i))
+                                File_Operations("Open File", theFiles(i), handlerPath)
                             Case ".vdh"
                                 'add new master map file
                                 ScriptControl1.Language = "VBScript"
