@@ -334,14 +334,14 @@ Partial Public Class frmMain
 
         Try
 
-            Dim LineArray3 As String() = IO.File.ReadAllLines(frmHardwareManager.iHardwareFile)
+            Dim profileLines As String() = IO.File.ReadAllLines(frmHardwareManager.iHardwareFile)
             ' A tag from a menu built before the file was edited can point at the wrong line, or
             ' past the end. Past the end throws and lands in the catch below.
-            Dim LineArray4 As String() = Split(LineArray3(e.ClickedItem.Tag), ";")
+            Dim profileFields As String() = Split(profileLines(e.ClickedItem.Tag), ";")
 
             ' The name check catches a tag that now points at a different profile.
-            If Not LineArray4(0) = e.ClickedItem.Text Then
-                MessageBox.Show("Hardware.hcm file does not match!" & vbCrLf & vbCrLf & LineArray4(0) & " <> " & e.ClickedItem.Text, "Hardware Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            If Not profileFields(0) = e.ClickedItem.Text Then
+                MessageBox.Show("Hardware.hcm file does not match!" & vbCrLf & vbCrLf & profileFields(0) & " <> " & e.ClickedItem.Text, "Hardware Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             End If
 
@@ -353,9 +353,9 @@ Partial Public Class frmMain
             Dim sItem As String
 
             'Go through each hardware entry of the selected line
-            For i = 1 To UBound(LineArray4) - 1 Step 4
+            For i = 1 To UBound(profileFields) - 1 Step 4
 
-                sItem = LineArray4(i)
+                sItem = profileFields(i)
 
                 Select Case sItem
 
@@ -363,18 +363,18 @@ Partial Public Class frmMain
 
                         ' The menu item is clicked only while unchecked, so an item that is
                         ' already on is left alone.
-                        If LineArray4(i + 1) = "True" And BelrivoProductsToolStripMenuItem.Checked = False Then
+                        If profileFields(i + 1) = "True" And BelrivoProductsToolStripMenuItem.Checked = False Then
                             BelrivoProductsToolStripMenuItem.PerformClick()
                         End If
 
                         'first setup the correct COM port, then click connect button
 
-                        If LineArray4(i + 2) = "True" And frmBelrivo.ConnectToolStripButton.Checked = False Then
+                        If profileFields(i + 2) = "True" And frmBelrivo.ConnectToolStripButton.Checked = False Then
 
                             For c = 0 To 4
 
-                                If Not LineArray4(i + c + 3) = "" Then
-                                    frmBelrivo.Belrivo_COM_Array(c) = LineArray4(i + c + 3)
+                                If Not profileFields(i + c + 3) = "" Then
+                                    frmBelrivo.Belrivo_COM_Array(c) = profileFields(i + c + 3)
                                     ' The override flag is set once any port is given. It is never
                                     ' cleared here.
                                     frmBelrivo.Belrivo_COM_Override = True
@@ -388,37 +388,37 @@ Partial Public Class frmMain
                         End If
                     Case "Innovate Motorsports"
 
-                        If LineArray4(i + 1) = "True" And InnovateMotorsportsToolStripMenuItem.Checked = False Then
+                        If profileFields(i + 1) = "True" And InnovateMotorsportsToolStripMenuItem.Checked = False Then
                             InnovateMotorsportsToolStripMenuItem.PerformClick()
                         End If
 
                         'first setup the correct COM port, then click connect button
 
-                        If LineArray4(i + 2) = "True" And frmInnovate.ConnectToolStripButton.Checked = False Then
+                        If profileFields(i + 2) = "True" And frmInnovate.ConnectToolStripButton.Checked = False Then
                             ' The port is assigned before the click, so the connect handler sees
                             ' it.
                             frmInnovate.Innovate_COM_Override = True
-                            frmInnovate.Innovate_COM = LineArray4(i + 3)
+                            frmInnovate.Innovate_COM = profileFields(i + 3)
                             frmInnovate.ConnectToolStripButton.PerformClick()
 
                         End If
 
                     Case "RS-232 Data"
 
-                        If LineArray4(i + 1) = "True" And ECUDataToolStripMenuItem.Checked = False Then
+                        If profileFields(i + 1) = "True" And ECUDataToolStripMenuItem.Checked = False Then
                             ECUDataToolStripMenuItem.PerformClick()
                         End If
 
                         'first setup the correct COM port, then click connect button
 
-                        If LineArray4(i + 2) = "True" And frmRS232.ConnectToolStripButton.Checked = False Then
+                        If profileFields(i + 2) = "True" And frmRS232.ConnectToolStripButton.Checked = False Then
 
-                            LineArray4 = LineArray4
+                            profileFields = profileFields
 
                             For c = 0 To 4
 
-                                If Not LineArray4(i + c + 3) = "" Then
-                                    frmRS232.RS232_COM_Array(c) = LineArray4(i + c + 3)
+                                If Not profileFields(i + c + 3) = "" Then
+                                    frmRS232.RS232_COM_Array(c) = profileFields(i + c + 3)
                                     frmRS232.RS232_COM_Override = True
                                 Else
                                     frmRS232.RS232_COM_Array(c) = ""
