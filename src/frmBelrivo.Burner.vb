@@ -163,7 +163,6 @@ Partial Public Class frmBelrivo
                                 Application.DoEvents()
                             End If
                         Next
-                        Send_Buffer = Send_Buffer
                         Belrivo_SendData(Nothing, False)
 
                     Catch ex As Exception

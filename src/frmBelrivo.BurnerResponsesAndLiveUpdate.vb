@@ -281,8 +281,6 @@ Partial Public Class frmBelrivo
                             Application.DoEvents()
                         End If
 
-                        Read_Data = Read_Data
-
                         Read_Location = Read_Location + UBound(rx_buff)
 
                         ' Completion is only checked when a reply arrives, so when the buffer is

@@ -254,8 +254,6 @@ Partial Public Class frmBelrivo
                         End If
                     Next
 
-                    Send_Buffer = Send_Buffer
-
                     Belrivo_SendData(Nothing, False)
 
                 Case "Save Memory to File Legacy"
@@ -352,7 +350,6 @@ Partial Public Class frmBelrivo
                         End If
                     Next
 
-                    Send_Buffer = Send_Buffer
                     ToolStripStatusLabel2.Text = "Sending..."
 
                     Belrivo_SendData(Nothing, False)

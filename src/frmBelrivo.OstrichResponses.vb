@@ -257,7 +257,6 @@ Partial Public Class frmBelrivo
                             Send_Buffer(1) = Command_n
                             Send_Buffer(2) = Command_MSB
                             Send_Buffer(3) = Command_LSB
-                            Send_Buffer = Send_Buffer
                             Dim TSLstring2 As String
                             For i As Long = Send_Location To Send_Location + cmdLength - 1
                                 Send_Buffer(i - Send_Location + 4) = frmMain.ROMData(i)
@@ -304,7 +303,6 @@ Partial Public Class frmBelrivo
                                     ToolStripProgressBar.Value = Read_Location
                                     Application.DoEvents()
                                 End If
-                                Read_Data = Read_Data
                                 ' Advances by the number of bytes stored, not by vrx.
                                 Read_Location = Read_Location + UBound(rx_data_byte)
 

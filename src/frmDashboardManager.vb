@@ -83,7 +83,6 @@ Public Class frmDashboardManager
             Dim input As String = InputBox("Please provide a new name for the DashBoard.", "DashBoard", fileName)
             If input = "" OrElse input = fileName Then 'Stop here
             Else
-                currentTreeView = currentTreeView
                 ' The node text changes only after the file rename succeeds.
                 Rename(iDashBoardFolder & fileName & ".config", iDashBoardFolder & input & ".config")
                 TreeView1.SelectedNode.Text = input

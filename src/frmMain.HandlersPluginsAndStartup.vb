@@ -209,7 +209,6 @@ SaveRecent:
         Try
             If (e.Data.GetDataPresent(DataFormats.FileDrop)) Then
                 theFiles = CType(e.Data.GetData(DataFormats.FileDrop), String())
-                theFiles = theFiles
 
                 ' Any files that are .bin are Opened, any .vdh are loaded as the Data Handler 
                 '      & datalog files are opened in the Datalogger.

@@ -413,8 +413,6 @@ Partial Public Class frmMain
 
                         If profileFields(i + 2) = "True" And frmRS232.ConnectToolStripButton.Checked = False Then
 
-                            profileFields = profileFields
-
                             For c = 0 To 4
 
                                 If Not profileFields(i + c + 3) = "" Then

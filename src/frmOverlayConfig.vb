@@ -218,7 +218,6 @@ Public Class frmOverlayConfig
             If result = DialogResult.No Then
                 Exit Sub
             End If
-            currentTreeView = currentTreeView
 
             ' Rows after the removed one shift down by one. The last row keeps a stale copy that
             ' lies outside the count.
