@@ -112,23 +112,23 @@ Partial Public Class frmMain
 
             Case "Battery Status..."
                 Dim BatteryPowerStatus As Windows.Forms.PowerStatus = Windows.Forms.SystemInformation.PowerStatus
-                Dim BLP As Single = BatteryPowerStatus.BatteryLifePercent
+                Dim batteryLife As Single = BatteryPowerStatus.BatteryLifePercent
                 Dim BRT As Single = BatteryPowerStatus.BatteryFullLifetime
 
-                Dim str As String = ""
+                Dim batteryReport As String = ""
 
                 ' BatteryLifePercent is a fraction from 0 to 1, so 0.75 shows as 75%.
-                str += vbCrLf & "Total battery power remaining: " & BLP * 100 & "%"
-                str += vbCrLf
+                batteryReport += vbCrLf & "Total battery power remaining: " & batteryLife * 100 & "%"
+                batteryReport += vbCrLf
 
                 ' An unknown power line status adds no charge line.
                 If BatteryPowerStatus.PowerLineStatus = Windows.Forms.PowerLineStatus.Online Then
-                    str += vbCrLf & "Battery charge status: Charging"
+                    batteryReport += vbCrLf & "Battery charge status: Charging"
                 ElseIf BatteryPowerStatus.PowerLineStatus = Windows.Forms.PowerLineStatus.Offline Then
-                    str += vbCrLf & "Battery charge status: Not charging"
+                    batteryReport += vbCrLf & "Battery charge status: Not charging"
                 End If
 
-                MessageBox.Show(str, "Battery Status", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show(batteryReport, "Battery Status", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
             Case "Test Button!!!"
                 MsgBox("Test Button!!!")
