@@ -262,7 +262,7 @@ Partial Public Class frmMain
                                         RecentFilesToBeSaved &= vbCrLf & item1.Text
                                     End If
                                 Next
-                                GoTo skipme
+                                GoTo SaveRecentFiles
                             End If
 
                             RecentFilesIndexNumber += 1
@@ -278,7 +278,7 @@ Partial Public Class frmMain
                         ' The saved path always goes first, matching the menu insert below.
                         RecentFilesToBeSaved = FileLocation & vbCrLf & RecentFilesToBeSaved
                         RecentToolStripMenuItem.DropDownItems.Insert(0, New System.Windows.Forms.ToolStripMenuItem(FileLocation))
-skipme:
+SaveRecentFiles:
                         My.Settings.RecentFiles = (RecentFilesToBeSaved)
                     Else
                         MessageBox.Show("Please Register software to enable saving of data.", "Registration", MessageBoxButtons.OK, MessageBoxIcon.Error)
