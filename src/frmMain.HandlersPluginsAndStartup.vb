@@ -113,7 +113,7 @@ Partial Public Class frmMain
             Next
             ' The new handler goes first. recentHandlers already ends with vbNewLine, so the saved text
             ' ends with a line break.
-            recentHandlers = (HandlerFileName & vbNewLine & recentHandlers)
+            recentHandlers = HandlerFileName & vbNewLine & recentHandlers
             Recent2ToolStripMenuItem.DropDownItems.Insert(0, New ToolStripMenuItem(HandlerFileName))
 SaveRecent:
             My.Settings.RecentHandlers = recentHandlers

@@ -279,7 +279,7 @@ Partial Public Class frmMain
                         RecentFilesToBeSaved = FileLocation & vbCrLf & RecentFilesToBeSaved
                         RecentToolStripMenuItem.DropDownItems.Insert(0, New System.Windows.Forms.ToolStripMenuItem(FileLocation))
 SaveRecentFiles:
-                        My.Settings.RecentFiles = (RecentFilesToBeSaved)
+                        My.Settings.RecentFiles = RecentFilesToBeSaved
                     Else
                         MessageBox.Show("Please Register software to enable saving of data.", "Registration", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End If
