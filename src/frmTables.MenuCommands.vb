@@ -300,16 +300,16 @@ Partial Public Class frmTables
 
                     coordsString = ""
                     Dim endIndex As Integer
-                    Dim nameRow As Integer
+                    Dim fieldIndex As Integer
                     endIndex = CInt(undoSplit(1))
                     For index = 1 To endIndex
                         ' Each undo entry is laid out as
                         ' table;count;row;col;value;row;col;value;... so triplet n starts at 3n -
                         ' 1: n = 1 reads 2, 3, 4 and n = 2 reads 5, 6, 7.
-                        nameRow = index * 2 + index - 1
+                        fieldIndex = index * 2 + index - 1
 
-                        CurrentRow = CInt(undoSplit(nameRow))
-                        CurrentCol = CInt(undoSplit(nameRow + 1))
+                        CurrentRow = CInt(undoSplit(fieldIndex))
+                        CurrentCol = CInt(undoSplit(fieldIndex + 1))
                         'Store the current value of this cell
                         coordsString = coordsString & CurrentRow & ";" & CurrentCol & ";" & DataGridView1.Item(CurrentCol, CurrentRow).Value & ";"
 
@@ -317,7 +317,7 @@ Partial Public Class frmTables
                         DataGridView1.Item(CurrentCol, CurrentRow).Selected = True
                         ' WriteCurrentCell gets only the value, with CurrentRow and CurrentCol
                         ' assigned just above; keep them set before the call.
-                        WriteCurrentCell(undoSplit(nameRow + 2), "")
+                        WriteCurrentCell(undoSplit(fieldIndex + 2), "")
                     Next index
                     title = UndoToolStripMenuItem.DropDownItems(0).Text
 
@@ -357,22 +357,22 @@ Partial Public Class frmTables
 
                     coordsString = ""
                     Dim endIndex As Integer
-                    Dim nameRow As Integer
+                    Dim fieldIndex As Integer
 
                     endIndex = CInt(redoSplit(1))
                     For index = 1 To endIndex
                         ' Same triplet layout as undo: n = 1 reads fields 2, 3, 4 and n = 2 reads
                         ' 5, 6, 7.
-                        nameRow = index * 2 + index - 1
+                        fieldIndex = index * 2 + index - 1
 
-                        CurrentRow = CInt(redoSplit(nameRow))
-                        CurrentCol = CInt(redoSplit(nameRow + 1))
+                        CurrentRow = CInt(redoSplit(fieldIndex))
+                        CurrentCol = CInt(redoSplit(fieldIndex + 1))
                         'Store the current value of this cell
                         coordsString = coordsString & CurrentRow & ";" & CurrentCol & ";" & DataGridView1.Item(CurrentCol, CurrentRow).Value & ";"
 
                         'Highlight these cells.
                         DataGridView1.Item(CurrentCol, CurrentRow).Selected = True
-                        WriteCurrentCell(redoSplit(nameRow + 2), "")
+                        WriteCurrentCell(redoSplit(fieldIndex + 2), "")
                     Next index
                     title = RedoToolStripMenuItem.DropDownItems(0).Text
 
