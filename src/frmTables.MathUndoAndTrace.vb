@@ -271,8 +271,8 @@ Partial Public Class frmTables
                 Case "Clear"
                     ' The cell Tag holds "R;G;B" of its normal fore colour. A missing or malformed
                     ' Tag throws, and the catch resets the trace to 0, 0.
-                    Dim RGB() As String = Split(DataGridView1.Item(TraceCol, TraceRow).Tag, ";")
-                    DataGridView1.Item(TraceCol, TraceRow).Style.ForeColor = Color.FromArgb(RGB(0), RGB(1), RGB(2))
+                    Dim rgbParts() As String = Split(DataGridView1.Item(TraceCol, TraceRow).Tag, ";")
+                    DataGridView1.Item(TraceCol, TraceRow).Style.ForeColor = Color.FromArgb(rgbParts(0), rgbParts(1), rgbParts(2))
                     ' The table puts the alternating colour on even rows, while the logger grid
                     ' uses the opposite parity.
                     If TraceRow Mod 2 = 0 Then
@@ -293,8 +293,8 @@ Partial Public Class frmTables
                     ' TraceRow or TraceCol at -1 means there was no previous cell.
                     If iRow <> TraceRow Or iCol <> TraceCol Then
                         If TraceRow <> -1 And TraceCol <> -1 Then
-                            Dim RGB() As String = Split(DataGridView1.Item(TraceCol, TraceRow).Tag, ";")
-                            DataGridView1.Item(TraceCol, TraceRow).Style.ForeColor = Color.FromArgb(RGB(0), RGB(1), RGB(2))
+                            Dim rgbParts() As String = Split(DataGridView1.Item(TraceCol, TraceRow).Tag, ";")
+                            DataGridView1.Item(TraceCol, TraceRow).Style.ForeColor = Color.FromArgb(rgbParts(0), rgbParts(1), rgbParts(2))
                             If TraceRow Mod 2 = 0 Then
                                 DataGridView1.Item(TraceCol, TraceRow).Style.BackColor = My.Settings.GDataGridBackColorAlternating
                             Else
@@ -380,9 +380,9 @@ Partial Public Class frmTables
             Dim info As DataGridView.HitTestInfo = DataGridView1.HitTest(p.X, p.Y)
             If info.RowIndex <> -1 And info.ColumnIndex <> -1 Then
                 If info.RowIndex <> TraceRow Or info.ColumnIndex <> TraceCol Then
-                    Dim RGB() As String = Split(DataGridView1.Item(TraceCol, TraceRow).Tag, ";")
+                    Dim rgbParts() As String = Split(DataGridView1.Item(TraceCol, TraceRow).Tag, ";")
                     ' The back colour is restored from the same Tag RGB as the fore colour.
-                    DataGridView1.Item(TraceCol, TraceRow).Style.BackColor = Color.FromArgb(RGB(0), RGB(1), RGB(2))
+                    DataGridView1.Item(TraceCol, TraceRow).Style.BackColor = Color.FromArgb(rgbParts(0), rgbParts(1), rgbParts(2))
                     TraceRow = info.RowIndex
                     TraceCol = info.ColumnIndex
                     DataGridView1.Item(TraceCol, TraceRow).Style.BackColor = My.Settings.TableTraceBackColor
