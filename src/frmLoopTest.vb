@@ -47,9 +47,9 @@ Public Class frmLoopTest
     ''' </summary>
     Private Sub SerialPort1_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort1.DataReceived
         Try
-            Dim Hex As String = ""
-            Dim Ascii As String = ""
-            Dim Decimalread As String = ""
+            Dim hexText As String = ""
+            Dim asciiText As String = ""
+            Dim decimalText As String = ""
             Dim cnt As Integer
             cnt = SerialPort1.BytesToRead
 
@@ -59,16 +59,16 @@ Public Class frmLoopTest
 
             Dim _readBytes As Integer = SerialPort1.Read(receivedBytes, 0, cnt)
             For Each _byte As Byte In receivedBytes
-                Ascii = Ascii & ChrW(_byte)
+                asciiText = asciiText & ChrW(_byte)
                 ' PadLeft keeps every byte at two hex digits, so 10 gives "0A".
-                Hex = Hex & (Conversion.Hex(_byte).PadLeft(2, "0"c))
-                Decimalread = Decimalread & _byte.ToString
+                hexText = hexText & (Conversion.Hex(_byte).PadLeft(2, "0"c))
+                decimalText = decimalText & _byte.ToString
             Next
             ' Only the bytes of the first event are shown. Anything still buffered is dropped, the
             ' port closes, and the next click reopens it.
             SerialPort1.DiscardInBuffer()
             Dim elapsed = DateTime.Now - basetime
-            Data_Recieved = "Ascii: " & Ascii & vbCrLf & "Hex: " & Hex & vbCrLf & "Decimal: " & Decimalread _
+            Data_Recieved = "Ascii: " & asciiText & vbCrLf & "Hex: " & hexText & vbCrLf & "Decimal: " & decimalText _
             & vbCrLf & elapsed.Ticks & " ticks" & " (" & CLng(elapsed.TotalMilliseconds) & " ms)"
             Dim P1 As PortDelegate = AddressOf Write_Data
             Me.BeginInvoke(P1)
