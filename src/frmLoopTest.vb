@@ -57,7 +57,7 @@ Public Class frmLoopTest
             If cnt = 0 Then Exit Sub
             Dim receivedBytes(cnt - 1) As Byte
 
-            Dim _readBytes As Integer = SerialPort1.Read(receivedBytes, 0, cnt)
+            SerialPort1.Read(receivedBytes, 0, cnt)
             For Each _byte As Byte In receivedBytes
                 asciiText = asciiText & ChrW(_byte)
                 ' PadLeft keeps every byte at two hex digits, so 10 gives "0A".
