@@ -13,7 +13,6 @@ Partial Public Class frmBelrivo
         ' posted.
         Try
             Dim lLen As Long
-            Dim rx(255) As Byte
             Dim rsp As String = ""
             Dim rsp2 As String = ""
 
@@ -30,9 +29,6 @@ Partial Public Class frmBelrivo
 
             ' Read the data from the port and store it in the byte array
             lActual = SerialPort1.Read(rx_buff, 0, lLen)
-            Dim temp_count As Integer = 0
-
-            Dim temp_status As String = ToolStripStatusLabel2.Text
 
             ' Replies are compared as whole strings, so "O" or "?" only match when the reply is
             ' exactly that one byte.

@@ -13,9 +13,7 @@ Partial Public Class frmBelrivo
     ''' </summary>
     Sub OstrichDataRecieved()
         Try
-            Dim arr(255) As Byte
             Dim rxstring As String = ""
-            Dim rxstring_hex As String = ""
             Dim vrx As Long = SerialPort1.BytesToRead
             If frmDebug.Visible Then
                 frmDebug.debug("BelrivoPort_OstrichDataRecieved - Command: " & Command_Type & " - " & vrx & " bytes to read of" & Belrivo_Response_Length & " required", "Belrivo", "Append")
@@ -58,11 +56,10 @@ Partial Public Class frmBelrivo
                     ToolStripProgressBar.Maximum = vrx + 1
             End Select
 
-            Dim vRx_Count As Long = SerialPort1.Read(rx_data_byte, 0, vrx)
+            SerialPort1.Read(rx_data_byte, 0, vrx)
             ' Any bytes that arrive after BytesToRead was sampled are dropped here. The next reply
             ' must start after this point.
             SerialPort1.DiscardInBuffer()
-            Dim ind As Integer = 0
             Dim TSLstring1 As String
             TSLstring1 = ToolStripStatusLabel2.Text
 
