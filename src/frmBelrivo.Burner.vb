@@ -64,7 +64,7 @@ Partial Public Class frmBelrivo
             Dim index As Integer
             Dim strlen As Integer
             Dim length As Long
-            Dim old_ststus As String = ToolStripStatusLabel2.Text
+            Dim statusText As String = ToolStripStatusLabel2.Text
             ' Reset first so that write and erase, which never set it, leave the reply length at
             ' 0. Only the read cases set it to 256 or n.
             Belrivo_Response_Length = 0
@@ -156,9 +156,9 @@ Partial Public Class frmBelrivo
                             ' / 1000). So the progress bar and DoEvents run about once per 1000
                             ' bytes rather than once per byte, which keeps the copy loop from
                             ' being slowed by redraws.
-                            old_ststus = "Sending Packets...(" & Fix(index / 1000) & "KB of " & Fix(UBound(frmMain.ROMData) / 1000) & "KB)"
-                            If old_ststus <> ToolStripStatusLabel2.Text Then
-                                ToolStripStatusLabel2.Text = old_ststus
+                            statusText = "Sending Packets...(" & Fix(index / 1000) & "KB of " & Fix(UBound(frmMain.ROMData) / 1000) & "KB)"
+                            If statusText <> ToolStripStatusLabel2.Text Then
+                                ToolStripStatusLabel2.Text = statusText
                                 ToolStripProgressBar.Value = index
                                 Application.DoEvents()
                             End If
