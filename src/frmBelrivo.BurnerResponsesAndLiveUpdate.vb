@@ -14,7 +14,7 @@ Partial Public Class frmBelrivo
         Try
             Dim lLen As Long
             Dim rsp As String = ""
-            Dim rsp2 As String = ""
+            Dim statusText As String = ""
 
             ' Read the data from the input buffer (I guess...)
             lLen = SerialPort1.BytesToRead
@@ -125,9 +125,9 @@ Partial Public Class frmBelrivo
                             Send_Buffer(i - Send_Location + 5) = CByte(frmMain.ROMData(i))
                             ' The status text only changes once per 1000 bytes, so the progress
                             ' bar and DoEvents run at that rate rather than per byte.
-                            rsp2 = "Sending Packets...(" & Fix(i / 1000) & "KB of " & Fix(UBound(frmMain.ROMData) / 1000) & "KB)"
-                            If rsp2 <> ToolStripStatusLabel2.Text Then
-                                ToolStripStatusLabel2.Text = rsp2
+                            statusText = "Sending Packets...(" & Fix(i / 1000) & "KB of " & Fix(UBound(frmMain.ROMData) / 1000) & "KB)"
+                            If statusText <> ToolStripStatusLabel2.Text Then
+                                ToolStripStatusLabel2.Text = statusText
                                 ToolStripProgressBar.Value = i
                                 Application.DoEvents()
                             End If
@@ -270,9 +270,9 @@ Partial Public Class frmBelrivo
                         Next
 
 
-                        rsp2 = "Recieving Packets...(" & Fix(Read_Location / 1000) & "KB of " & Fix(UBound(Read_Data) / 1000) & "KB)"
-                        If rsp2 <> ToolStripStatusLabel2.Text Then
-                            ToolStripStatusLabel2.Text = rsp2
+                        statusText = "Recieving Packets...(" & Fix(Read_Location / 1000) & "KB of " & Fix(UBound(Read_Data) / 1000) & "KB)"
+                        If statusText <> ToolStripStatusLabel2.Text Then
+                            ToolStripStatusLabel2.Text = statusText
                             ToolStripProgressBar.Value = Read_Location
                             Application.DoEvents()
                         End If
