@@ -381,8 +381,6 @@ Public Class frmOverlayConfig
             chartTemplate(selectedNode, 1) = dgvRow.SelectedCells(1).Value & ";" & dgvRow.SelectedCells(0).Value & ";" & dgvRow.SelectedCells(2).Value & ";" & ComboBox1.Text
             chartTemplate(selectedNode, 2) = dgvColumn.SelectedCells(1).Value & ";" & dgvColumn.SelectedCells(0).Value & ";" & dgvColumn.SelectedCells(2).Value & ";" & ComboBox2.Text
 
-            Dim dataTemp As String() = Split(chartTemplate(selectedNode, 3), ";")
-            Dim tempData As String = ""
             ' Min and max are stored as typed, with no check that they are numbers or that min is
             ' below max.
             chartTemplate(selectedNode, 3) = dgvData.SelectedCells(1).Value & ";" & dgvData.SelectedCells(0).Value & ";" & dgvData.SelectedCells(2).Value & ";" & dataMin.Text & ";" & dataMax.Text
