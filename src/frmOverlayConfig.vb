@@ -66,14 +66,14 @@ Public Class frmOverlayConfig
             cbTarget.Items.Add("{none}")
             cbTarget.Text = "{none}"
             For i = 0 To frmTables.TablesComboBox.Items.Count - 1 'Fill dgvTable
-                Dim dgvRow As New DataGridViewRow
+                Dim newRow As New DataGridViewRow
                 Dim c1 As New DataGridViewTextBoxCell
                 Dim c2 As New DataGridViewTextBoxCell
                 c1.Value = dataTemp(i)
-                dgvRow.Cells.Add(c1)
+                newRow.Cells.Add(c1)
                 c2.Value = frmTables.TablesComboBox.Items(i).ToString
-                dgvRow.Cells.Add(c2)
-                dgvTable.Rows.Add(dgvRow)
+                newRow.Cells.Add(c2)
+                dgvTable.Rows.Add(newRow)
                 cbTarget.Items.Add(c2.Value)
             Next
             TreeView1.Nodes.Clear()
@@ -119,7 +119,7 @@ Public Class frmOverlayConfig
                 Case "Trending Template"
                     If frmDatalogger.DataGridViewLiveData.RowCount < 2 Then Exit Sub 'if no data in live data chart nothing to show
                     For i = 0 To frmDatalogger.channelCount - 1
-                        Dim dgvRow As New DataGridViewRow 'Create a new row for Datagridview
+                        Dim newRow As New DataGridViewRow 'Create a new row for Datagridview
                         Dim c0 As New DataGridViewTextBoxCell
                         Dim c1 As New DataGridViewTextBoxCell
                         Dim c2 As New DataGridViewTextBoxCell
@@ -128,24 +128,24 @@ Public Class frmOverlayConfig
                         c2.Value = frmDatalogger.channelNumb(i)
                         ' Cell order is channel name, hardware name, channel number.
                         ' treeview_select matches column 0 against the stored channel.
-                        dgvRow.Cells.Add(c1)
-                        dgvRow.Cells.Add(c0)
-                        dgvRow.Cells.Add(c2)
-                        dgv.Rows.Add(dgvRow)
+                        newRow.Cells.Add(c1)
+                        newRow.Cells.Add(c0)
+                        newRow.Cells.Add(c2)
+                        dgv.Rows.Add(newRow)
                     Next
 
                 Case "RS-232"
                     If frmRS232.DataGridView1.RowCount = 0 Then Exit Sub
                     For i = 0 To frmRS232.DataGridView1.RowCount - 1
-                        Dim dgvRow As New DataGridViewRow 'Create a new row for Datagridview  
+                        Dim newRow As New DataGridViewRow 'Create a new row for Datagridview  
                         Dim c1 As New DataGridViewTextBoxCell
                         Dim c2 As New DataGridViewTextBoxCell
                         c1.Value = i
-                        dgvRow.Cells.Add(c1)
+                        newRow.Cells.Add(c1)
                         c2.Value = frmRS232.DataGridView1.Item(0, i).Value
-                        dgvRow.Cells.Add(c2)
-                        dgv.Rows.Add(dgvRow)
-                        dgvRow.Dispose()
+                        newRow.Cells.Add(c2)
+                        dgv.Rows.Add(newRow)
+                        newRow.Dispose()
                         c1.Dispose()
                         c2.Dispose()
                     Next
@@ -154,17 +154,17 @@ Public Class frmOverlayConfig
                 Case "Innovate"
                     If frmInnovate.DataGridView1.RowCount = 0 Then Exit Sub
                     For i = 0 To frmInnovate.DataGridView1.RowCount - 1
-                        Dim dgvRow As New DataGridViewRow 'Create a new row for Datagridview  
+                        Dim newRow As New DataGridViewRow 'Create a new row for Datagridview  
                         Dim c1 As New DataGridViewTextBoxCell
                         Dim c2 As New DataGridViewTextBoxCell
                         c1.Value = i
-                        dgvRow.Cells.Add(c1)
+                        newRow.Cells.Add(c1)
                         c2.Value = frmInnovate.DataGridView1.Item(0, i).Value
 
-                        dgvRow.Cells.Add(c2)
-                        dgvRow.HeaderCell.Value = i
-                        dgv.Rows.Add(dgvRow)
-                        dgvRow.Dispose()
+                        newRow.Cells.Add(c2)
+                        newRow.HeaderCell.Value = i
+                        dgv.Rows.Add(newRow)
+                        newRow.Dispose()
                         c1.Dispose()
                         c2.Dispose()
                     Next
