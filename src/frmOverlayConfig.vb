@@ -95,14 +95,14 @@ Public Class frmOverlayConfig
             If frmDatalogger.DataGridViewLiveData.RowCount < 2 Then
                 NotificationManager.Show(Me, "Please load channels into the Trending Template prior to seting up an Overlay.", Color.Red, 800)
             Else
-                Me.sensor_display(dgvData, "Trending Template") 'populate Data datagridview
-                Me.sensor_display(dgvColumn, "Trending Template") 'populate column datagridview 
-                Me.sensor_display(dgvRow, "Trending Template") 'populate row datagridview 
+                Me.ShowSensors(dgvData, "Trending Template") 'populate Data datagridview
+                Me.ShowSensors(dgvColumn, "Trending Template") 'populate column datagridview 
+                Me.ShowSensors(dgvRow, "Trending Template") 'populate row datagridview 
             End If
 
             If chartTemplateLoaded > 0 Then
                 TreeView1.SelectedNode = TreeView1.Nodes(0)
-                treeview_select()
+                ShowSelectedOverlay()
             End If
             If frmDatalogger.defFileLocation = "" Then
                 NotificationManager.Show(Me, "Please load a Trending Definition Template first!", Color.Red, 4000)
@@ -112,10 +112,10 @@ Public Class frmOverlayConfig
         End Try
     End Sub
 
-    Private Sub sensor_display(ByVal dgv As DataGridView, ByVal ihost As String)
+    Private Sub ShowSensors(ByVal grid As DataGridView, ByVal hostName As String)
         Try
-            dgv.Rows.Clear()
-            Select Case ihost
+            grid.Rows.Clear()
+            Select Case hostName
                 Case "Trending Template"
                     If frmDatalogger.DataGridViewLiveData.RowCount < 2 Then Exit Sub 'if no data in live data chart nothing to show
                     For i = 0 To frmDatalogger.channelCount - 1
@@ -127,11 +127,11 @@ Public Class frmOverlayConfig
                         c1.Value = frmDatalogger.channelName(i)
                         c2.Value = frmDatalogger.channelNumb(i)
                         ' Cell order is channel name, hardware name, channel number.
-                        ' treeview_select matches column 0 against the stored channel.
+                        ' ShowSelectedOverlay matches column 0 against the stored channel.
                         newRow.Cells.Add(c1)
                         newRow.Cells.Add(c0)
                         newRow.Cells.Add(c2)
-                        dgv.Rows.Add(newRow)
+                        grid.Rows.Add(newRow)
                     Next
 
                 Case "RS-232"
@@ -144,7 +144,7 @@ Public Class frmOverlayConfig
                         newRow.Cells.Add(c1)
                         c2.Value = frmRS232.DataGridView1.Item(0, i).Value
                         newRow.Cells.Add(c2)
-                        dgv.Rows.Add(newRow)
+                        grid.Rows.Add(newRow)
                         newRow.Dispose()
                         c1.Dispose()
                         c2.Dispose()
@@ -163,7 +163,7 @@ Public Class frmOverlayConfig
 
                         newRow.Cells.Add(c2)
                         newRow.HeaderCell.Value = i
-                        dgv.Rows.Add(newRow)
+                        grid.Rows.Add(newRow)
                         newRow.Dispose()
                         c1.Dispose()
                         c2.Dispose()
@@ -242,7 +242,7 @@ Public Class frmOverlayConfig
         End Try
     End Sub
 
-    Private Sub treeview_select()
+    Private Sub ShowSelectedOverlay()
         Try
 
             bRemove.Enabled = True
@@ -363,7 +363,7 @@ Public Class frmOverlayConfig
     End Sub
 
     Private Sub TreeView1_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect
-        treeview_select()
+        ShowSelectedOverlay()
 
     End Sub
 
