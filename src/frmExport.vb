@@ -117,9 +117,9 @@ Public Class frmExport
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         Dim data As String = ""
-        Dim tStr As String = ""
+        Dim problems As String = ""
         Dim proceed As Boolean = True
-        Dim prog As String
+        Dim itemName As String
         Dim row, col As Integer
         Dim tblId, tblRow, tblColumn As Integer
         Dim dataStr As String
@@ -137,15 +137,15 @@ Public Class frmExport
                         If CheckedListBox2.GetItemCheckState(x) = CheckState.Checked Then
                             ToolStripProgressBar1.Visible = True
                             proceed = True
-                            prog = parameterNameArray(x)
+                            itemName = parameterNameArray(x)
 
                             ' An item is reported as missing only after the last combo entry has
                             ' failed to match. Any match leaves proceed set.
                             For y As Integer = 0 To frmOptions.OptionsComboBox.Items.Count - 1
-                                If frmOptions.OptionsComboBox.Items(y) = prog Then
+                                If frmOptions.OptionsComboBox.Items(y) = itemName Then
                                     Exit For
                                 ElseIf y = frmOptions.OptionsComboBox.Items.Count - 1 Then
-                                    tStr = tStr & prog & " not found in current Data Handler!" & vbCrLf
+                                    problems = problems & itemName & " not found in current Data Handler!" & vbCrLf
                                     proceed = False
                                 End If
                             Next
@@ -155,7 +155,7 @@ Public Class frmExport
                                 ' Size here means the row count only. A mismatch skips the item
                                 ' and adds a line to the report.
                                 If frmMain.TableRow(parameterIDArray(x)) <> parameterRowArray(x) Then
-                                    tStr = tStr & prog & " size does not match that found in current Data Handler!" & vbCrLf
+                                    problems = problems & itemName & " size does not match that found in current Data Handler!" & vbCrLf
                                     proceed = False
                                 End If
                             Else
@@ -165,7 +165,7 @@ Public Class frmExport
                                 For y As Integer = 0 To CInt(cls.GetVariable("ParameterCount", "")) + CInt(cls.GetVariable("TableCount", "")) - 1
                                     If frmMain.TableName(y) = parameterNameArray(x) Then
                                         If frmMain.TableRow(y) <> parameterRowArray(x) Then
-                                            tStr = tStr & prog & " size does not match that found in current Data Handler!" & vbCrLf
+                                            problems = problems & itemName & " size does not match that found in current Data Handler!" & vbCrLf
                                             proceed = False
                                         End If
                                         Exit For
@@ -177,7 +177,7 @@ Public Class frmExport
                                 Dim counter As Integer
                                 tblRow = parameterRowArray(x)
                                 ToolStripProgressBar1.Maximum = (tblRow * 1)
-                                ToolStripStatusLabel1.Text = "Importing " & prog & "..."
+                                ToolStripStatusLabel1.Text = "Importing " & itemName & "..."
                                 Dim valuesArray() As String
                                 counter = 0
                                 valuesArray = Split(parameterValuesArray(x), ";")
@@ -186,7 +186,7 @@ Public Class frmExport
                                     ' reads them. This loop must use the same column.
                                     For col = 1 To 1
                                         'change the specified value in the DataTable
-                                        data = frmMain.ScriptControl1.Run("ChangeData", prog, row, col, valuesArray(row), True)
+                                        data = frmMain.ScriptControl1.Run("ChangeData", itemName, row, col, valuesArray(row), True)
                                     Next col
                                     ToolStripProgressBar1.Value = (row * 1) + 1
                                     ' This repaints the status label and bar during long imports.
@@ -205,25 +205,25 @@ Public Class frmExport
                         If CheckedListBox1.GetItemCheckState(x) = CheckState.Checked Then
                             ToolStripProgressBar1.Visible = True
                             proceed = True
-                            prog = tableNameArray(x)
+                            itemName = tableNameArray(x)
                             For y As Integer = 0 To frmTables.TablesComboBox.Items.Count - 1
-                                If frmTables.TablesComboBox.Items(y) = prog Then
+                                If frmTables.TablesComboBox.Items(y) = itemName Then
                                     Exit For
                                 ElseIf y = frmTables.TablesComboBox.Items.Count - 1 Then
-                                    tStr = tStr & prog & " not found in current Data Handler!" & vbCrLf
+                                    problems = problems & itemName & " not found in current Data Handler!" & vbCrLf
                                     proceed = False
                                 End If
                             Next
                             If frmMain.TableName(tableIDArray(x)) = tableNameArray(x) Then
                                 If frmMain.TableRow(tableIDArray(x)) <> tableRowArray(x) Then
-                                    tStr = tStr & prog & " size does not match that found in current Data Handler!" & vbCrLf
+                                    problems = problems & itemName & " size does not match that found in current Data Handler!" & vbCrLf
                                     proceed = False
                                 End If
                             Else
                                 For y As Integer = 0 To CInt(cls.GetVariable("ParameterCount", "")) + CInt(cls.GetVariable("TableCount", "")) - 1
                                     If frmMain.TableName(y) = tableNameArray(x) Then
                                         If frmMain.TableRow(y) <> tableRowArray(x) Then
-                                            tStr = tStr & prog & " size does not match that found in current Data Handler!" & vbCrLf
+                                            problems = problems & itemName & " size does not match that found in current Data Handler!" & vbCrLf
                                             proceed = False
                                         End If
                                         Exit For
@@ -236,7 +236,7 @@ Public Class frmExport
                                 tblRow = tableRowArray(x)
                                 tblColumn = tableColArray(x)
                                 ToolStripProgressBar1.Maximum = (tblRow * tblColumn)
-                                ToolStripStatusLabel1.Text = "Importing " & prog & "..."
+                                ToolStripStatusLabel1.Text = "Importing " & itemName & "..."
 
                                 counter = 0
                                 Dim valuesArray() As String
@@ -245,7 +245,7 @@ Public Class frmExport
                                     For col = 0 To tblColumn - 1
                                         'change the specified value in the DataTable
                                         counter = (row * tblColumn) + col
-                                        data = frmMain.ScriptControl1.Run("ChangeData", prog, row, col, valuesArray(counter), True)
+                                        data = frmMain.ScriptControl1.Run("ChangeData", itemName, row, col, valuesArray(counter), True)
                                     Next col
                                     ' After the inner loop, col equals tblColumn. The value
                                     ' therefore stays within Maximum: 4 rows by 3 columns gives at
@@ -264,10 +264,10 @@ Public Class frmExport
                     'Reload tables and options to avoid data conflicts
                     cls.Reload_Table("") : cls.Reload_Option("")
 
-                    If tStr = "" Then
+                    If problems = "" Then
                         NotificationManager.Show(Me, "Data Imported Successfully", Color.Blue, 800)
                     Else
-                        MessageBox.Show("The following Data was not Imported:" & vbCrLf & tStr, "Import Data", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                        MessageBox.Show("The following Data was not Imported:" & vbCrLf & problems, "Import Data", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
 
 
@@ -290,16 +290,16 @@ Public Class frmExport
                         If CheckedListBox1.GetItemCheckState(x) = CheckState.Checked Then
                             ToolStripProgressBar1.Visible = True
                             tblId = tableIDArray(x)
-                            prog = frmMain.TableName(tblId)
+                            itemName = frmMain.TableName(tblId)
                             tblRow = frmMain.TableRow(tblId)
                             tblColumn = frmMain.TableColumn(tblId)
-                            data = data & prog & ";" & tblId & ";" & tblRow & ";" & tblColumn & vbCrLf
+                            data = data & itemName & ";" & tblId & ";" & tblRow & ";" & tblColumn & vbCrLf
                             ToolStripProgressBar1.Maximum = (tblRow * tblColumn)
-                            ToolStripStatusLabel1.Text = "Exporting " & prog & "..."
+                            ToolStripStatusLabel1.Text = "Exporting " & itemName & "..."
 
                             For row = 0 To tblRow - 1 'loop through table rows
                                 For col = 0 To tblColumn - 1
-                                    dataStr = frmMain.ScriptControl1.Run("DisplayData", prog, row, col)
+                                    dataStr = frmMain.ScriptControl1.Run("DisplayData", itemName, row, col)
                                     ' DisplayData returns the value and an error part separated by
                                     ' ";". Only the value is written, and every value is followed
                                     ' by ";", so the values line ends in an empty field that
@@ -320,19 +320,19 @@ Public Class frmExport
                         If CheckedListBox2.GetItemCheckState(x) = CheckState.Checked Then
                             ToolStripProgressBar1.Visible = True
                             tblId = parameterIDArray(x)
-                            prog = frmMain.TableName(tblId)
+                            itemName = frmMain.TableName(tblId)
                             tblRow = frmMain.TableRow(tblId)
                             tblColumn = frmMain.TableColumn(tblId)
-                            data = data & prog & ";" & tblId & ";" & tblRow & ";" & tblColumn & vbCrLf
+                            data = data & itemName & ";" & tblId & ";" & tblRow & ";" & tblColumn & vbCrLf
                             ToolStripProgressBar1.Maximum = (tblRow * 1)
-                            ToolStripStatusLabel1.Text = "Exporting " & prog & "..."
+                            ToolStripStatusLabel1.Text = "Exporting " & itemName & "..."
 
                             For row = 0 To tblRow - 1 'loop through table rows
                                 ' Parameters are read only from column 1, one value per row. The
                                 ' header still records the column count, but import reads only the
                                 ' name, ID and row fields.
                                 For col = 1 To 1
-                                    dataStr = frmMain.ScriptControl1.Run("DisplayData", prog, row, col)
+                                    dataStr = frmMain.ScriptControl1.Run("DisplayData", itemName, row, col)
                                     tempArray = dataStr.Split(";") 'these arrays separate the 0 value from the error value
                                     data = data & tempArray(0) & ";"
                                 Next col
@@ -361,9 +361,9 @@ Public Class frmExport
                 End Try
         End Select
 
-        data = Nothing : prog = Nothing : dataStr = Nothing
+        data = Nothing : itemName = Nothing : dataStr = Nothing
         tblRow = Nothing : tblColumn = Nothing : tblId = Nothing : row = Nothing : col = Nothing
-        tStr = Nothing : proceed = False
+        problems = Nothing : proceed = False
 
     End Sub
 
