@@ -6,7 +6,7 @@ Partial Public Class frmTables
     Public Sub MathFunctions(iType As String, iVal As String)
         Try
             Dim tempArray(256, 256) As Double
-            Dim SelCells As Integer = DataGridView1.SelectedCells.Count
+            Dim selectedCount As Integer = DataGridView1.SelectedCells.Count
             Dim undoTxt As String = ""
             Dim leftCol As Integer
             Dim rightCol As Integer
@@ -25,7 +25,7 @@ Partial Public Class frmTables
                 leftCol = 999
                 downRow = -1
                 upRow = 999
-                For i = 0 To SelCells - 1
+                For i = 0 To selectedCount - 1
                     If DataGridView1.SelectedCells(i).ColumnIndex > rightCol Then rightCol = DataGridView1.SelectedCells(i).ColumnIndex
                     If DataGridView1.SelectedCells(i).ColumnIndex < leftCol Then leftCol = DataGridView1.SelectedCells(i).ColumnIndex
                     If DataGridView1.SelectedCells(i).RowIndex > downRow Then downRow = DataGridView1.SelectedCells(i).RowIndex
@@ -183,10 +183,10 @@ Partial Public Class frmTables
             Next
             ColorDataGridViewCells(-10, -10, -10, -10)
             CreateGraph() 'update graph
-            Dim undoDisplay As String = iType & " @ " & SelCells & " cell(s)"
+            Dim undoDisplay As String = iType & " @ " & selectedCount & " cell(s)"
             ' The undo item stores the table name, the selected count and the cell list. The text
             ' shown is, for example, "Multiply @ 4 cell(s)".
-            addUndo(TablesComboBox.SelectedItem, SelCells, undoTxt, undoDisplay)
+            addUndo(TablesComboBox.SelectedItem, selectedCount, undoTxt, undoDisplay)
         Catch ex As Exception
             frmMain.WriteErrorLog("frmTables-Error Math Functions", ex.Message, ex.StackTrace)
         End Try
