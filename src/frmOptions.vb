@@ -318,24 +318,24 @@ Partial Public Class frmOptions
         fromList.HideDropDown()
     End Sub
 
-    Private Sub addUndo(ByVal itable As String, ByVal inum As Integer, ByVal ival As String, ByVal idisplay As String)
+    Private Sub addUndo(ByVal tableName As String, ByVal cellCount As Integer, ByVal cellData As String, ByVal displayText As String)
         UndoToolStripMenuItem.Enabled = True
-        Dim TBtemp As New ToolStripMenuItem
-        TBtemp.Name = itable & ";" & inum & ";" & ival
-        TBtemp.Text = idisplay
-        TBtemp.Enabled = False
-        UndoToolStripMenuItem.DropDownItems.Insert(0, TBtemp)
-        UndoToolStripMenuItem.ToolTipText = idisplay
+        Dim undoItem As New ToolStripMenuItem
+        undoItem.Name = tableName & ";" & cellCount & ";" & cellData
+        undoItem.Text = displayText
+        undoItem.Enabled = False
+        UndoToolStripMenuItem.DropDownItems.Insert(0, undoItem)
+        UndoToolStripMenuItem.ToolTipText = displayText
     End Sub
 
-    Private Sub addRedo(ByVal itable As String, ByVal inum As Integer, ByVal ival As String, ByVal idisplay As String)
+    Private Sub addRedo(ByVal tableName As String, ByVal cellCount As Integer, ByVal cellData As String, ByVal displayText As String)
         RedoToolStripMenuItem.Enabled = True
-        Dim TBtemp As New ToolStripMenuItem
-        TBtemp.Name = itable & ";" & inum & ";" & ival
-        TBtemp.Text = idisplay
-        TBtemp.Enabled = False
-        RedoToolStripMenuItem.DropDownItems.Insert(0, TBtemp)
-        RedoToolStripMenuItem.ToolTipText = idisplay
+        Dim redoItem As New ToolStripMenuItem
+        redoItem.Name = tableName & ";" & cellCount & ";" & cellData
+        redoItem.Text = displayText
+        redoItem.Enabled = False
+        RedoToolStripMenuItem.DropDownItems.Insert(0, redoItem)
+        RedoToolStripMenuItem.ToolTipText = displayText
     End Sub
 
     Public Sub clearUndoRedo()

@@ -192,26 +192,26 @@ Partial Public Class frmTables
         End Try
     End Sub
 
-    Public Sub addUndo(ByVal itable As String, ByVal inum As Integer, ByVal ival As String, ByVal idisplay As String)
+    Public Sub addUndo(ByVal tableName As String, ByVal cellCount As Integer, ByVal cellData As String, ByVal displayText As String)
         UndoToolStripMenuItem.Enabled = True
-        Dim TBtemp As New ToolStripMenuItem
-        TBtemp.Name = itable & ";" & inum & ";" & ival
-        TBtemp.Text = idisplay
-        TBtemp.Enabled = False
+        Dim undoItem As New ToolStripMenuItem
+        undoItem.Name = tableName & ";" & cellCount & ";" & cellData
+        undoItem.Text = displayText
+        undoItem.Enabled = False
         ' The newest entry goes to index 0. Entries are disabled, so they act as a list and cannot
         ' be clicked.
-        UndoToolStripMenuItem.DropDownItems.Insert(0, TBtemp)
-        UndoToolStripMenuItem.ToolTipText = idisplay
+        UndoToolStripMenuItem.DropDownItems.Insert(0, undoItem)
+        UndoToolStripMenuItem.ToolTipText = displayText
     End Sub
 
-    Public Sub addRedo(ByVal itable As String, ByVal inum As Integer, ByVal ival As String, ByVal idisplay As String)
+    Public Sub addRedo(ByVal tableName As String, ByVal cellCount As Integer, ByVal cellData As String, ByVal displayText As String)
         RedoToolStripMenuItem.Enabled = True
-        Dim TBtemp As New ToolStripMenuItem
-        TBtemp.Name = itable & ";" & inum & ";" & ival
-        TBtemp.Text = idisplay
-        TBtemp.Enabled = False
-        RedoToolStripMenuItem.DropDownItems.Insert(0, TBtemp)
-        RedoToolStripMenuItem.ToolTipText = idisplay
+        Dim redoItem As New ToolStripMenuItem
+        redoItem.Name = tableName & ";" & cellCount & ";" & cellData
+        redoItem.Text = displayText
+        redoItem.Enabled = False
+        RedoToolStripMenuItem.DropDownItems.Insert(0, redoItem)
+        RedoToolStripMenuItem.ToolTipText = displayText
     End Sub
 
     Public Sub clearUndoRedo()
