@@ -18,7 +18,7 @@ Public Class frmRS232
     ''' The script hosted by frmMain must define the functions RS232_Tx and RS232_Rx, which are
     ''' called by name.
     ''' </summary>
-    Dim SC = frmMain.ScriptControl1
+    Dim handlerScript = frmMain.ScriptControl1
     Dim returnStr As String = ""
     Dim ascStr As String = ""
     Public cls As New clsScript
@@ -246,7 +246,7 @@ Public Class frmRS232
         Dim data As String
         Try
             If Not (Me.RS232Port1.IsOpen) Then Exit Sub
-            data = SC.Run("RS232_Tx")
+            data = handlerScript.Run("RS232_Tx")
             ' A script result of Nothing or "False" means there is nothing to send. Send_Data is
             ' queued again on a pool thread, so polling continues until the script returns data or
             ' the port closes.
@@ -317,7 +317,7 @@ Public Class frmRS232
 
             'Call the ScriptControl.Run method to execute the function defined
             'in the script, passing the received data
-            SC.Run("RS232_Rx", ascStr)
+            handlerScript.Run("RS232_Rx", ascStr)
             Rx_Count = 0 'reset data timeout counter
             ' Each reply queues the next transmit, so the exchange runs as request, reply, request
             ' for as long as the port is open.
