@@ -150,11 +150,11 @@ Partial Public Class frmTables
 
     End Sub
     Private Sub Chart1_AxisViewChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataVisualization.Charting.ViewEventArgs) Handles Chart1.AxisViewChanged
-        Dim defaultprecesion As Double
+        Dim maxLabelDecimals As Double
 
         Dim zoomedRange As Double
         Try
-            defaultprecesion = 2
+            maxLabelDecimals = 2
             If Chart1.ChartAreas(0).AxisX.ScaleView.IsZoomed = True Then
                 zoomedRange = Chart1.ChartAreas(0).AxisX.ScaleView.ViewMaximum - Chart1.ChartAreas(0).AxisX.ScaleView.ViewMinimum
                 ' Decimal places come from the visible width. Width 5 gives |0.699-0.5| = 0.2,
@@ -162,7 +162,7 @@ Partial Public Class frmTables
                 ' then +1 = F2. Width 0 gives Log10 = -Infinity, and ToInt32 throws.
                 zoomedRange = Convert.ToInt32(Abs(Log10(zoomedRange) - 0.5)) + 1
                 ' With the +1 and this cap, zoomed labels always use F1 or F2.
-                If zoomedRange > defaultprecesion Then zoomedRange = defaultprecesion
+                If zoomedRange > maxLabelDecimals Then zoomedRange = maxLabelDecimals
                 Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "F" + CStr(zoomedRange)
             Else
                 ' An empty format gives the chart's default labels when not zoomed.
@@ -172,7 +172,7 @@ Partial Public Class frmTables
             If Chart1.ChartAreas(0).AxisY.ScaleView.IsZoomed = True Then
                 zoomedRange = Chart1.ChartAreas(0).AxisY.ScaleView.ViewMaximum - Chart1.ChartAreas(0).AxisY.ScaleView.ViewMinimum
                 zoomedRange = Convert.ToInt32(Abs(Log10(zoomedRange) - 0.5)) + 1
-                If zoomedRange > defaultprecesion Then zoomedRange = defaultprecesion
+                If zoomedRange > maxLabelDecimals Then zoomedRange = maxLabelDecimals
                 Chart1.ChartAreas(0).AxisY.LabelStyle.Format = "F" + CStr(zoomedRange)
             Else
                 Chart1.ChartAreas(0).AxisY.LabelStyle.Format = ""
@@ -183,15 +183,15 @@ Partial Public Class frmTables
     End Sub
     Private Sub Chart1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
         Dim zoomedRange As Double
-        Dim defaultprecesion As Double
+        Dim maxLabelDecimals As Double
         Try
             ' Labels are not reformatted while a table or its values are being swapped.
             If changingTables = True Or changingValues = True Then Exit Sub
-            defaultprecesion = 2
+            maxLabelDecimals = 2
             If Chart1.ChartAreas(0).AxisX.ScaleView.IsZoomed = True Then
                 zoomedRange = Chart1.ChartAreas(0).AxisX.ScaleView.ViewMaximum - Chart1.ChartAreas(0).AxisX.ScaleView.ViewMinimum
                 zoomedRange = Convert.ToInt32(Abs(Log10(zoomedRange) - 0.5)) + 1
-                If zoomedRange > defaultprecesion Then zoomedRange = defaultprecesion
+                If zoomedRange > maxLabelDecimals Then zoomedRange = maxLabelDecimals
                 Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "F" + CStr(zoomedRange)
             Else
                 Chart1.ChartAreas(0).AxisX.LabelStyle.Format = ""
@@ -200,7 +200,7 @@ Partial Public Class frmTables
             If Chart1.ChartAreas(0).AxisY.ScaleView.IsZoomed = True Then
                 zoomedRange = Chart1.ChartAreas(0).AxisY.ScaleView.ViewMaximum - Chart1.ChartAreas(0).AxisY.ScaleView.ViewMinimum
                 zoomedRange = Convert.ToInt32(Abs(Log10(zoomedRange) - 0.5)) + 1
-                If zoomedRange > defaultprecesion Then zoomedRange = defaultprecesion
+                If zoomedRange > maxLabelDecimals Then zoomedRange = maxLabelDecimals
                 Chart1.ChartAreas(0).AxisY.LabelStyle.Format = "F" + CStr(zoomedRange)
             Else
                 Chart1.ChartAreas(0).AxisY.LabelStyle.Format = ""
