@@ -114,9 +114,8 @@ Partial Public Class frmMain
     ''' Only the two exact item texts below trigger a datalogger button; any other item is ignored.
     ''' </summary>
     Private Sub shortcut_click(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles GlobalShortcutsToolStripMenuItem.DropDownItemClicked
-        Dim tempString As String = e.ClickedItem.Text
 
-        Select Case tempString
+        Select Case e.ClickedItem.Text
             Case "frmDatalogger.Scan"
                 frmDatalogger.PerformToolClick(frmDatalogger.ConnectToolStripButton)
             Case "frmDatalogger.Record"

@@ -546,7 +546,6 @@ Save_Recent_Files:
         Next
 
         If iWindowCount > 0 Then
-            Dim I As Integer = 1
             For Each frm As Form In MdiChildren
                 If frm.Visible Then
                     Dim menuItem As New ToolStripMenuItem
@@ -559,7 +558,6 @@ Save_Recent_Files:
                     AddHandler menuItem.Click, AddressOf WindowMenuItemClicked
 
                     WindowToolStripMenuItem.DropDownItems.Insert(WindowToolStripMenuItem.DropDownItems.Count, menuItem)
-                    I += 1
 
                 End If
             Next

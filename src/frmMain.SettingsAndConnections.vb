@@ -118,11 +118,8 @@ Partial Public Class frmMain
         'load the last known size and state and location
         Me.Size = My.Settings.ParentSize
 
-        Dim ParentLocation As New Point
-        ParentLocation = My.Settings.ParentLocation
-
         'if and only if the location is > 0, then load the location 
-        If My.Settings.ParentLocation.X > 0 And ParentLocation.Y > 0 Then
+        If My.Settings.ParentLocation.X > 0 And My.Settings.ParentLocation.Y > 0 Then
             Me.Location = My.Settings.ParentLocation
         Else
             'use the default setup (generic code gets screen res and sets to location on screen
@@ -132,7 +129,6 @@ Partial Public Class frmMain
         Try
             Dim sLine As String
             Dim LineArray As String()
-            Dim UpperH As Integer = 0
             Dim RSMenuItem As ToolStripMenuItem
 
             LineArray = Split(My.Settings.RecentFiles, vbNewLine)
@@ -161,7 +157,6 @@ Partial Public Class frmMain
         Try
             Dim sLine As String
             Dim LineArray As String()
-            Dim UpperH As Integer = 0
             Dim RSMenuItem As ToolStripMenuItem
 
             LineArray = Split(My.Settings.RecentHandlers, vbNewLine)
