@@ -332,7 +332,6 @@ Partial Public Class frmTables
                     TraceType = "Selection"
 
             End Select
-            Dim d As Integer = DataGridView1.DisplayedRowCount(False)
             ' Scrolls only when the row is outside the view. With first row 0, 10 rows shown and
             ' iRow 14, the first row becomes 5.
             If DataGridView1.FirstDisplayedScrollingRowIndex + DataGridView1.DisplayedRowCount(False) - 1 < iRow Then
@@ -341,7 +340,6 @@ Partial Public Class frmTables
             If DataGridView1.FirstDisplayedScrollingRowIndex > iRow Then
                 DataGridView1.FirstDisplayedScrollingRowIndex = iRow
             End If
-            d = DataGridView1.DisplayedColumnCount(False)
             If DataGridView1.FirstDisplayedScrollingColumnIndex + DataGridView1.DisplayedColumnCount(False) - 1 < iCol Then
                 DataGridView1.FirstDisplayedScrollingColumnIndex = iCol - DataGridView1.DisplayedColumnCount(False) + 1
             End If
@@ -350,14 +348,12 @@ Partial Public Class frmTables
             End If
 
             If frmDatalogger.AvgDataGridView.RowCount > 0 Then
-                d = frmDatalogger.AvgDataGridView.DisplayedRowCount(False)
                 If frmDatalogger.AvgDataGridView.FirstDisplayedScrollingRowIndex + frmDatalogger.AvgDataGridView.DisplayedRowCount(False) - 1 < iRow Then
                     frmDatalogger.AvgDataGridView.FirstDisplayedScrollingRowIndex = iRow - frmDatalogger.AvgDataGridView.DisplayedRowCount(False) + 1
                 End If
                 If frmDatalogger.AvgDataGridView.FirstDisplayedScrollingRowIndex > iRow Then
                     frmDatalogger.AvgDataGridView.FirstDisplayedScrollingRowIndex = iRow
                 End If
-                d = frmDatalogger.AvgDataGridView.DisplayedColumnCount(False)
                 If frmDatalogger.AvgDataGridView.FirstDisplayedScrollingColumnIndex + frmDatalogger.AvgDataGridView.DisplayedColumnCount(False) - 1 < iCol Then
                     frmDatalogger.AvgDataGridView.FirstDisplayedScrollingColumnIndex = iCol - frmDatalogger.AvgDataGridView.DisplayedColumnCount(False) + 1
                 End If
