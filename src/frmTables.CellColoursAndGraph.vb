@@ -216,7 +216,6 @@ Partial Public Class frmTables
         Dim x As Integer
         Dim y As Integer
         Dim vXbyvals() As Double
-        Dim vLabels() As String
         Dim vZvals() As Double
         Dim sXbyType As String
         Dim sYbyType As String
@@ -232,7 +231,6 @@ Partial Public Class frmTables
             End If
             'Add all data in table to the list,
             ReDim vXbyvals(255)
-            ReDim vLabels(255)
             ReDim vZvals(255)
             x = DataGridView1.ColumnCount - 1
             y = DataGridView1.RowCount - 1
