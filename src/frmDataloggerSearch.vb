@@ -1,6 +1,6 @@
 ''' <summary>
-''' Filter Manager. Filters are kept one per line in iHardwareFile as "name;" followed by one
-''' "logic;channel;condition;value;" group per condition, the form loadSearch and the Go to
+''' Filter Manager. Filters are kept one per line in filterFile as "name;" followed by one
+''' "logic;channel;condition;value;" group per condition, the form LoadFilterMenu and the Go to
 ''' Next/Previous searches read.
 ''' </summary>
 Public Class frmDataloggerSearch
@@ -13,11 +13,11 @@ Public Class frmDataloggerSearch
     ''' </summary>
     Private currentTreeView As Integer = 0
     Private iFileArray() As String
-    Public iHardwareFile As String = frmMain.userFolder & "\User Files\Search.dsm"
+    Public filterFile As String = frmMain.userFolder & "\User Files\Search.dsm"
 
     Private Sub frmDataloggerSearch_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
         ' Rebuilds the datalogger's filter menu from the file as saved here.
-        frmDatalogger.loadSearch()
+        frmDatalogger.LoadFilterMenu()
     End Sub
 
     Private Sub frmDataloggerSearch_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -29,7 +29,7 @@ Public Class frmDataloggerSearch
             Next
             DataGridView1.Rows.Clear()
             NumLoaded = 0
-            iFileArray = IO.File.ReadAllLines(iHardwareFile)
+            iFileArray = IO.File.ReadAllLines(filterFile)
             TreeView1.Nodes.Clear()
             For Each element In iFileArray
                 TreeView1.Nodes.Add(Split(element, ";")(0))
@@ -55,15 +55,15 @@ Public Class frmDataloggerSearch
 
     Private Sub bAdd_Click(sender As Object, e As EventArgs) Handles bAdd.Click
         Try
-            Dim iFileName As String = InputBox("Please Name the new Filter.", "Filter Manager", "Filter" & NumLoaded)
+            Dim filterName As String = InputBox("Please Name the new Filter.", "Filter Manager", "Filter" & NumLoaded)
             ' Cancel and an empty name both return "", so nothing is added.
-            If iFileName = "" Then Exit Sub
-            TreeView1.Nodes.Add(iFileName)
+            If filterName = "" Then Exit Sub
+            TreeView1.Nodes.Add(filterName)
             ReDim Preserve iFileArray(NumLoaded)
-            iFileArray(NumLoaded) = filterLine(iFileName)
+            iFileArray(NumLoaded) = filterLine(filterName)
             NumLoaded = NumLoaded + 1
-            IO.File.WriteAllLines(iHardwareFile, iFileArray)
-            iFileArray = IO.File.ReadAllLines(iHardwareFile)
+            IO.File.WriteAllLines(filterFile, iFileArray)
+            iFileArray = IO.File.ReadAllLines(filterFile)
             NotificationManager.Show(Me, "Addition Saved Successfully", Color.Blue, 800)
         Catch ex As Exception
             MessageBox.Show("Error adding Filter: " & vbCrLf & ex.Message, "Filter Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -89,8 +89,8 @@ Public Class frmDataloggerSearch
                 bRename.Enabled = False
                 bSave.Enabled = False
             End If
-            IO.File.WriteAllLines(iHardwareFile, NewStrArray)
-            iFileArray = IO.File.ReadAllLines(iHardwareFile)
+            IO.File.WriteAllLines(filterFile, NewStrArray)
+            iFileArray = IO.File.ReadAllLines(filterFile)
             NotificationManager.Show(Me, "Removed Successfully", Color.Blue, 800)
         Catch ex As Exception
             MessageBox.Show("Error removing Filter: " & vbCrLf & ex.Message, "Filter Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -99,14 +99,14 @@ Public Class frmDataloggerSearch
 
     Private Sub bRename_Click(sender As Object, e As EventArgs) Handles bRename.Click
         Try
-            Dim iHolder As String = Split(iFileArray(currentTreeView), ";")(0)
-            Dim iFileName As String = InputBox("Please enter a new Filter Name.", "Filter Manager", iHolder)
-            If iFileName = iHolder Or iFileName = "" Then Exit Sub
+            Dim oldName As String = Split(iFileArray(currentTreeView), ";")(0)
+            Dim newName As String = InputBox("Please enter a new Filter Name.", "Filter Manager", oldName)
+            If newName = oldName Or newName = "" Then Exit Sub
             ' Only the name before the first ";" changes.
-            iFileArray(currentTreeView) = iFileName & Mid(iFileArray(currentTreeView), Len(iHolder) + 1)
-            TreeView1.SelectedNode.Text = iFileName
-            IO.File.WriteAllLines(iHardwareFile, iFileArray)
-            iFileArray = IO.File.ReadAllLines(iHardwareFile)
+            iFileArray(currentTreeView) = newName & Mid(iFileArray(currentTreeView), Len(oldName) + 1)
+            TreeView1.SelectedNode.Text = newName
+            IO.File.WriteAllLines(filterFile, iFileArray)
+            iFileArray = IO.File.ReadAllLines(filterFile)
             NotificationManager.Show(Me, "Rename Saved Successfully", Color.Blue, 800)
         Catch ex As Exception
             MessageBox.Show("Error renaming Filter: " & vbCrLf & ex.Message, "Filter Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -117,8 +117,8 @@ Public Class frmDataloggerSearch
         Try
             ' The name is kept; the conditions are rebuilt from the grid.
             iFileArray(currentTreeView) = filterLine(Split(iFileArray(currentTreeView), ";")(0))
-            IO.File.WriteAllLines(iHardwareFile, iFileArray)
-            iFileArray = IO.File.ReadAllLines(iHardwareFile)
+            IO.File.WriteAllLines(filterFile, iFileArray)
+            iFileArray = IO.File.ReadAllLines(filterFile)
             NotificationManager.Show(Me, "Updates Saved Successfully", Color.Blue, 800)
         Catch ex As Exception
             MessageBox.Show("Error updating Filter: " & vbCrLf & ex.Message, "Filter Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -67,7 +67,7 @@ Public Class frmInnovate
         PortList.SelectedIndex = 0
 
     End Sub
-    Private Sub Form_Load() Handles Me.Load
+    Private Sub frmInnovate_Load() Handles Me.Load
 
         Dim myNewRow As DataGridViewRow
         Dim cell As DataGridViewTextBoxCell
@@ -82,7 +82,7 @@ Public Class frmInnovate
 
         setup_Port_List()
     End Sub
-    Private Sub frmInnovate_VisibleChanged1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+    Private Sub frmInnovate_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         If Me.Visible Then
             ' A disabled Connect button marks an earlier scan that found no ports. Showing the
             ' panel again retries the scan.
@@ -126,7 +126,7 @@ Public Class frmInnovate
         End If
 
     End Sub
-    Private Sub ConnectButton_Click()
+    Private Sub ConnectMts()
         Dim SearchingName As String = ""
         Dim blFound As Boolean = False
         Try
@@ -182,7 +182,7 @@ Public Class frmInnovate
         End Try
 
     End Sub
-    Private Sub DisconButton_Click()
+    Private Sub DisconnectMts()
 
         MTS1.Disconnect()
         PortLabel.Text = "Not Connected"
@@ -190,7 +190,7 @@ Public Class frmInnovate
     End Sub
     Private Sub MTS1_ConnectionError() Handles MTS1.ConnectionError
         MsgBox("Connection Timeout")
-        DisconButton_Click()
+        DisconnectMts()
     End Sub
     ''' <summary>
     ''' 0 means connected: rows are rebuilt, the sample count resets and streaming starts. -1 means
@@ -206,10 +206,10 @@ Public Class frmInnovate
             ElseIf Result = -1 Then
 
                 MsgBox("No MTS Data detected")
-                DisconButton_Click()
+                DisconnectMts()
             Else
                 MsgBox("Connect Error: " & Format(Result))
-                DisconButton_Click()
+                DisconnectMts()
             End If
 
         Catch ex As Exception
@@ -230,7 +230,7 @@ Public Class frmInnovate
                 ' 0 after each update and on every successful connect.
                 If SampleCount >= 3 Then
 
-                    ' The grid has exactly eight rows, added in Form_Load, so an input index above
+                    ' The grid has exactly eight rows, added in frmInnovate_Load, so an input index above
                     ' 7 would fall outside DataGridView1.
                     If icount > 8 Then icount = 8 'Ensure count limited to 8 inputs
 
@@ -316,10 +316,10 @@ Public Class frmInnovate
         ' CheckOnClick flips Checked before Click fires, so Checked already holds the requested
         ' state.
         If ConnectToolStripButton.Checked = False Then
-            DisconButton_Click()
+            DisconnectMts()
             frmMain.InnovateMotorsportsToolStripMenuItem.ForeColor = Color.Red
         ElseIf ConnectToolStripButton.Checked = True Then
-            ConnectButton_Click()
+            ConnectMts()
             frmMain.InnovateMotorsportsToolStripMenuItem.ForeColor = Color.Lime
         End If
 

@@ -84,7 +84,7 @@ Partial Public Class frmOptions
 
             CurrentTable = CStr(OptionsComboBox.SelectedItem)
             frmMain.CurrentParameter = CurrentTable
-            frmMain.OptionID = GetTableID(OptionsComboBox.Tag, OptionsComboBox.SelectedIndex)
+            frmMain.OptionID = SplitField(OptionsComboBox.Tag, OptionsComboBox.SelectedIndex)
             frmMain.lastParameter = OptionsComboBox.SelectedIndex
             CreateOptionTable()
         Catch ex As Exception
@@ -125,8 +125,8 @@ Partial Public Class frmOptions
             DataGridView1.Rows.Clear()
             For row As Integer = 0 To frmMain.TableRow(frmMain.OptionID) - 1
                 cVal = frmMain.ScriptControl1.Run("DisplayData", CurrentTable, row, 0)
-                DataGridView1.Rows.Add(GetTableID(cVal, 0))
-                DataGridView1.Item(0, row).ToolTipText = GetTableID(cVal, 1)
+                DataGridView1.Rows.Add(SplitField(cVal, 0))
+                DataGridView1.Item(0, row).ToolTipText = SplitField(cVal, 1)
 
                 If frmMain.OptionTextData(row) <> "" Then
                     DataGridView1.Item(1, row) = New DataGridViewButtonCell
@@ -159,21 +159,21 @@ Partial Public Class frmOptions
     Private Sub ShowValue(ByVal iRow As Integer, ByVal iCol As Integer, ByVal cVal As String)
         If frmMain.OptionTextData(iRow) <> "" Then Exit Sub
         If frmMain.CheckBoxData(iRow) Then
-            DataGridView1.Item(iCol, iRow).Value = CBool(GetTableID(cVal, 0))
+            DataGridView1.Item(iCol, iRow).Value = CBool(SplitField(cVal, 0))
         Else
-            DataGridView1.Item(iCol, iRow).Value = GetTableID(cVal, 0)
+            DataGridView1.Item(iCol, iRow).Value = SplitField(cVal, 0)
         End If
-        DataGridView1.Item(iCol, iRow).ToolTipText = GetTableID(cVal, 1)
+        DataGridView1.Item(iCol, iRow).ToolTipText = SplitField(cVal, 1)
     End Sub
 
     ''' <summary>
-    ''' Splits a "value;text" string and returns the part at iPosition, "" for a missing text part
+    ''' Splits a "value;text" string and returns the part at index, "" for a missing text part
     ''' and "?" past the last part.
     ''' </summary>
-    Private Function GetTableID(ByVal iValue As String, ByVal iPosition As Integer) As String
+    Private Function SplitField(ByVal fields As String, ByVal index As Integer) As String
         Try
-            If InStr(iValue, ";") = 0 And iPosition > 0 Then Return ""
-            Return Split(iValue, ";")(iPosition)
+            If InStr(fields, ";") = 0 And index > 0 Then Return ""
+            Return Split(fields, ";")(index)
         Catch ex As Exception
             Return "?"
         End Try
@@ -184,18 +184,18 @@ Partial Public Class frmOptions
     ''' </summary>
     Private Function OptionValue(ByVal iRow As Integer, ByVal iCol As Integer) As String
         OptionValue = frmMain.ScriptControl1.Run("DisplayData", CurrentTable, iRow, iCol)
-        If frmMain.OptionTextData(iRow) = "" Then OptionValue = GetTableID(OptionValue, 0)
+        If frmMain.OptionTextData(iRow) = "" Then OptionValue = SplitField(OptionValue, 0)
     End Function
 
     ''' <summary>
     ''' Sends the value to the handler's ChangeData for the current parameter, row and column. The
     ''' returned "value;tooltip" goes into the cell; a "?" (refused) shows the data's old value again.
     ''' </summary>
-    Public Sub SetExtraTables(ByVal iVal As Object)
+    Public Sub WriteCurrentCell(ByVal iVal As Object)
         Dim fileLine As String
         Try
             fileLine = frmMain.ScriptControl1.Run("ChangeData", CurrentTable, CurrentRow, CurrentCol, iVal, False)
-            If GetTableID(fileLine, 0) = "?" Then
+            If SplitField(fileLine, 0) = "?" Then
                 fileLine = frmMain.ScriptControl1.Run("DisplayData", CurrentTable, CurrentRow, CurrentCol)
             ElseIf My.Settings.OptionSoundMute = False Then
                 My.Computer.Audio.Play(My.Resources.click1, AudioPlayMode.Background)
@@ -214,7 +214,7 @@ Partial Public Class frmOptions
     ''' </summary>
     Private Sub ChangeOption(ByVal iVal As Object, ByVal oldVal As String)
         addUndo(OptionsComboBox.SelectedItem, 1, CurrentRow & ";" & CurrentCol & ";" & oldVal, "Parameter Edit @ " & DataGridView1.Item(0, CurrentRow).Value)
-        SetExtraTables(iVal)
+        WriteCurrentCell(iVal)
     End Sub
 
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
@@ -239,7 +239,7 @@ Partial Public Class frmOptions
             If TypeOf DataGridView1.Item(CurrentCol, CurrentRow) Is DataGridViewCheckBoxCell Then
                 ChangeOption(Not DataGridView1.Item(CurrentCol, CurrentRow).Value, OptionValue(CurrentRow, CurrentCol))
             ElseIf TypeOf DataGridView1.Item(CurrentCol, CurrentRow) Is DataGridViewButtonCell Then
-                ' The View/Edit... button opens the text in frmCommentBox, whose OK calls SetExtraTables.
+                ' The View/Edit... button opens the text in frmCommentBox, whose OK calls WriteCurrentCell.
                 Dim oldVal As String = OptionValue(CurrentRow, CurrentCol)
                 frmCommentBox.commentSender = "frmOptions"
                 If frmCommentBox.ShowDialog() = DialogResult.OK Then
@@ -300,7 +300,7 @@ Partial Public Class frmOptions
             CurrentRow = CInt(undoSplit(index * 3 - 1))
             CurrentCol = CInt(undoSplit(index * 3))
             coordsString = coordsString & CurrentRow & ";" & CurrentCol & ";" & OptionValue(CurrentRow, CurrentCol) & ";"
-            SetExtraTables(undoSplit(index * 3 + 1))
+            WriteCurrentCell(undoSplit(index * 3 + 1))
         Next
         If toUndo Then
             addUndo(undoSplit(0), CInt(undoSplit(1)), coordsString, fromList.DropDownItems(0).Text)
@@ -318,24 +318,24 @@ Partial Public Class frmOptions
         fromList.HideDropDown()
     End Sub
 
-    Private Sub addUndo(ByVal itable As String, ByVal inum As Integer, ByVal ival As String, ByVal idisplay As String)
+    Private Sub addUndo(ByVal tableName As String, ByVal cellCount As Integer, ByVal cellData As String, ByVal displayText As String)
         UndoToolStripMenuItem.Enabled = True
-        Dim TBtemp As New ToolStripMenuItem
-        TBtemp.Name = itable & ";" & inum & ";" & ival
-        TBtemp.Text = idisplay
-        TBtemp.Enabled = False
-        UndoToolStripMenuItem.DropDownItems.Insert(0, TBtemp)
-        UndoToolStripMenuItem.ToolTipText = idisplay
+        Dim undoItem As New ToolStripMenuItem
+        undoItem.Name = tableName & ";" & cellCount & ";" & cellData
+        undoItem.Text = displayText
+        undoItem.Enabled = False
+        UndoToolStripMenuItem.DropDownItems.Insert(0, undoItem)
+        UndoToolStripMenuItem.ToolTipText = displayText
     End Sub
 
-    Private Sub addRedo(ByVal itable As String, ByVal inum As Integer, ByVal ival As String, ByVal idisplay As String)
+    Private Sub addRedo(ByVal tableName As String, ByVal cellCount As Integer, ByVal cellData As String, ByVal displayText As String)
         RedoToolStripMenuItem.Enabled = True
-        Dim TBtemp As New ToolStripMenuItem
-        TBtemp.Name = itable & ";" & inum & ";" & ival
-        TBtemp.Text = idisplay
-        TBtemp.Enabled = False
-        RedoToolStripMenuItem.DropDownItems.Insert(0, TBtemp)
-        RedoToolStripMenuItem.ToolTipText = idisplay
+        Dim redoItem As New ToolStripMenuItem
+        redoItem.Name = tableName & ";" & cellCount & ";" & cellData
+        redoItem.Text = displayText
+        redoItem.Enabled = False
+        RedoToolStripMenuItem.DropDownItems.Insert(0, redoItem)
+        RedoToolStripMenuItem.ToolTipText = displayText
     End Sub
 
     Public Sub clearUndoRedo()

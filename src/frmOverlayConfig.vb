@@ -66,14 +66,14 @@ Public Class frmOverlayConfig
             cbTarget.Items.Add("{none}")
             cbTarget.Text = "{none}"
             For i = 0 To frmTables.TablesComboBox.Items.Count - 1 'Fill dgvTable
-                Dim dgvRow As New DataGridViewRow
+                Dim newRow As New DataGridViewRow
                 Dim c1 As New DataGridViewTextBoxCell
                 Dim c2 As New DataGridViewTextBoxCell
                 c1.Value = dataTemp(i)
-                dgvRow.Cells.Add(c1)
+                newRow.Cells.Add(c1)
                 c2.Value = frmTables.TablesComboBox.Items(i).ToString
-                dgvRow.Cells.Add(c2)
-                dgvTable.Rows.Add(dgvRow)
+                newRow.Cells.Add(c2)
+                dgvTable.Rows.Add(newRow)
                 cbTarget.Items.Add(c2.Value)
             Next
             TreeView1.Nodes.Clear()
@@ -95,14 +95,14 @@ Public Class frmOverlayConfig
             If frmDatalogger.DataGridViewLiveData.RowCount < 2 Then
                 NotificationManager.Show(Me, "Please load channels into the Trending Template prior to seting up an Overlay.", Color.Red, 800)
             Else
-                Me.sensor_display(dgvData, "Trending Template") 'populate Data datagridview
-                Me.sensor_display(dgvColumn, "Trending Template") 'populate column datagridview 
-                Me.sensor_display(dgvRow, "Trending Template") 'populate row datagridview 
+                Me.ShowSensors(dgvData, "Trending Template") 'populate Data datagridview
+                Me.ShowSensors(dgvColumn, "Trending Template") 'populate column datagridview 
+                Me.ShowSensors(dgvRow, "Trending Template") 'populate row datagridview 
             End If
 
             If chartTemplateLoaded > 0 Then
                 TreeView1.SelectedNode = TreeView1.Nodes(0)
-                treeview_select()
+                ShowSelectedOverlay()
             End If
             If frmDatalogger.defFileLocation = "" Then
                 NotificationManager.Show(Me, "Please load a Trending Definition Template first!", Color.Red, 4000)
@@ -112,14 +112,14 @@ Public Class frmOverlayConfig
         End Try
     End Sub
 
-    Private Sub sensor_display(ByVal dgv As DataGridView, ByVal ihost As String)
+    Private Sub ShowSensors(ByVal grid As DataGridView, ByVal hostName As String)
         Try
-            dgv.Rows.Clear()
-            Select Case ihost
+            grid.Rows.Clear()
+            Select Case hostName
                 Case "Trending Template"
                     If frmDatalogger.DataGridViewLiveData.RowCount < 2 Then Exit Sub 'if no data in live data chart nothing to show
                     For i = 0 To frmDatalogger.channelCount - 1
-                        Dim dgvRow As New DataGridViewRow 'Create a new row for Datagridview
+                        Dim newRow As New DataGridViewRow 'Create a new row for Datagridview
                         Dim c0 As New DataGridViewTextBoxCell
                         Dim c1 As New DataGridViewTextBoxCell
                         Dim c2 As New DataGridViewTextBoxCell
@@ -127,25 +127,25 @@ Public Class frmOverlayConfig
                         c1.Value = frmDatalogger.channelName(i)
                         c2.Value = frmDatalogger.channelNumb(i)
                         ' Cell order is channel name, hardware name, channel number.
-                        ' treeview_select matches column 0 against the stored channel.
-                        dgvRow.Cells.Add(c1)
-                        dgvRow.Cells.Add(c0)
-                        dgvRow.Cells.Add(c2)
-                        dgv.Rows.Add(dgvRow)
+                        ' ShowSelectedOverlay matches column 0 against the stored channel.
+                        newRow.Cells.Add(c1)
+                        newRow.Cells.Add(c0)
+                        newRow.Cells.Add(c2)
+                        grid.Rows.Add(newRow)
                     Next
 
                 Case "RS-232"
                     If frmRS232.DataGridView1.RowCount = 0 Then Exit Sub
                     For i = 0 To frmRS232.DataGridView1.RowCount - 1
-                        Dim dgvRow As New DataGridViewRow 'Create a new row for Datagridview  
+                        Dim newRow As New DataGridViewRow 'Create a new row for Datagridview  
                         Dim c1 As New DataGridViewTextBoxCell
                         Dim c2 As New DataGridViewTextBoxCell
                         c1.Value = i
-                        dgvRow.Cells.Add(c1)
+                        newRow.Cells.Add(c1)
                         c2.Value = frmRS232.DataGridView1.Item(0, i).Value
-                        dgvRow.Cells.Add(c2)
-                        dgv.Rows.Add(dgvRow)
-                        dgvRow.Dispose()
+                        newRow.Cells.Add(c2)
+                        grid.Rows.Add(newRow)
+                        newRow.Dispose()
                         c1.Dispose()
                         c2.Dispose()
                     Next
@@ -154,17 +154,17 @@ Public Class frmOverlayConfig
                 Case "Innovate"
                     If frmInnovate.DataGridView1.RowCount = 0 Then Exit Sub
                     For i = 0 To frmInnovate.DataGridView1.RowCount - 1
-                        Dim dgvRow As New DataGridViewRow 'Create a new row for Datagridview  
+                        Dim newRow As New DataGridViewRow 'Create a new row for Datagridview  
                         Dim c1 As New DataGridViewTextBoxCell
                         Dim c2 As New DataGridViewTextBoxCell
                         c1.Value = i
-                        dgvRow.Cells.Add(c1)
+                        newRow.Cells.Add(c1)
                         c2.Value = frmInnovate.DataGridView1.Item(0, i).Value
 
-                        dgvRow.Cells.Add(c2)
-                        dgvRow.HeaderCell.Value = i
-                        dgv.Rows.Add(dgvRow)
-                        dgvRow.Dispose()
+                        newRow.Cells.Add(c2)
+                        newRow.HeaderCell.Value = i
+                        grid.Rows.Add(newRow)
+                        newRow.Dispose()
                         c1.Dispose()
                         c2.Dispose()
                     Next
@@ -218,7 +218,6 @@ Public Class frmOverlayConfig
             If result = DialogResult.No Then
                 Exit Sub
             End If
-            currentTreeView = currentTreeView
 
             ' Rows after the removed one shift down by one. The last row keeps a stale copy that
             ' lies outside the count.
@@ -243,7 +242,7 @@ Public Class frmOverlayConfig
         End Try
     End Sub
 
-    Private Sub treeview_select()
+    Private Sub ShowSelectedOverlay()
         Try
 
             bRemove.Enabled = True
@@ -364,7 +363,7 @@ Public Class frmOverlayConfig
     End Sub
 
     Private Sub TreeView1_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect
-        treeview_select()
+        ShowSelectedOverlay()
 
     End Sub
 
@@ -382,8 +381,6 @@ Public Class frmOverlayConfig
             chartTemplate(selectedNode, 1) = dgvRow.SelectedCells(1).Value & ";" & dgvRow.SelectedCells(0).Value & ";" & dgvRow.SelectedCells(2).Value & ";" & ComboBox1.Text
             chartTemplate(selectedNode, 2) = dgvColumn.SelectedCells(1).Value & ";" & dgvColumn.SelectedCells(0).Value & ";" & dgvColumn.SelectedCells(2).Value & ";" & ComboBox2.Text
 
-            Dim dataTemp As String() = Split(chartTemplate(selectedNode, 3), ";")
-            Dim tempData As String = ""
             ' Min and max are stored as typed, with no check that they are numbers or that min is
             ' below max.
             chartTemplate(selectedNode, 3) = dgvData.SelectedCells(1).Value & ";" & dgvData.SelectedCells(0).Value & ";" & dgvData.SelectedCells(2).Value & ";" & dataMin.Text & ";" & dataMax.Text

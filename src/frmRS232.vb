@@ -18,7 +18,7 @@ Public Class frmRS232
     ''' The script hosted by frmMain must define the functions RS232_Tx and RS232_Rx, which are
     ''' called by name.
     ''' </summary>
-    Dim SC = frmMain.ScriptControl1
+    Dim handlerScript = frmMain.ScriptControl1
     Dim returnStr As String = ""
     Dim ascStr As String = ""
     Public cls As New clsScript
@@ -47,7 +47,7 @@ Public Class frmRS232
         RichTextBox1.Text = "Device Messages:"
     End Sub
 
-    Private Sub frmECUData_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmRS232_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             randomTest = False
             ' The data grid gets 60% of the split height, for example 185 * 0.6 = 111 px.
@@ -69,7 +69,7 @@ Public Class frmRS232
     Private Sub ToolStrip1_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ToolStrip1.ItemClicked
         Select Case e.ClickedItem.Text
             Case "C" 'Connect/Disconnect
-                ' Grid rows define the channels, and DoStuff indexes the frmMain arrays by row, so
+                ' Grid rows define the channels, and RefreshChannelGrid indexes the frmMain arrays by row, so
                 ' at least one row must exist before connecting.
                 If DataGridView1.RowCount = 0 Then 'no channels are defined
                     MessageBox.Show("No Channels have been defined!", "RS-232 Error", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
@@ -215,11 +215,11 @@ Public Class frmRS232
         frmAppOptions.ShowDialog()
     End Sub
 
-    Private Delegate Sub DoStuffDelegate()
-    Private Sub DoStuff()
+    Private Delegate Sub RefreshChannelGridDelegate()
+    Private Sub RefreshChannelGrid()
         ' This sub is executed in the main thread
         If Me.InvokeRequired Then
-            Dim d As New DoStuffDelegate(AddressOf DoStuff)
+            Dim d As New RefreshChannelGridDelegate(AddressOf RefreshChannelGrid)
             Me.Invoke(d)
         Else
             ' Row n shows element n of ECU_Data, ECU_Unit and ECU_Data_Raw, so each array needs at
@@ -234,10 +234,10 @@ Public Class frmRS232
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         If Me.Visible Then
-            ' The tick runs on the UI thread. DoStuff is started on a pool thread and marshals
+            ' The tick runs on the UI thread. RefreshChannelGrid is started on a pool thread and marshals
             ' itself back through Invoke. An interval of 83 ms gives about 12 refreshes per
             ' second.
-            Dim t As New TaskDelegate(AddressOf DoStuff)
+            Dim t As New TaskDelegate(AddressOf RefreshChannelGrid)
             t.BeginInvoke(Nothing, Nothing)
         End If
     End Sub
@@ -246,7 +246,7 @@ Public Class frmRS232
         Dim data As String
         Try
             If Not (Me.RS232Port1.IsOpen) Then Exit Sub
-            data = SC.Run("RS232_Tx")
+            data = handlerScript.Run("RS232_Tx")
             ' A script result of Nothing or "False" means there is nothing to send. Send_Data is
             ' queued again on a pool thread, so polling continues until the script returns data or
             ' the port closes.
@@ -294,7 +294,7 @@ Public Class frmRS232
     ''' <summary>
     ''' SerialPort raises DataReceived on a secondary thread, not the UI thread.
     ''' </summary>
-    Private Sub ECUPort_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles RS232Port1.DataReceived
+    Private Sub RS232Port1_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles RS232Port1.DataReceived
         Dim i As Integer
         Try
             returnStr = ""
@@ -317,7 +317,7 @@ Public Class frmRS232
 
             'Call the ScriptControl.Run method to execute the function defined
             'in the script, passing the received data
-            SC.Run("RS232_Rx", ascStr)
+            handlerScript.Run("RS232_Rx", ascStr)
             Rx_Count = 0 'reset data timeout counter
             ' Each reply queues the next transmit, so the exchange runs as request, reply, request
             ' for as long as the port is open.
