@@ -76,11 +76,7 @@ Partial Public Class frmBelrivo
                         Send_Location = 0
                         ' A setting made only of digits is used as a decimal number. Anything
                         ' else, such as text with hex letters, is passed to cls.Hex2Dec.
-                        If Not IsNumeric(My.Settings.BelrivoWriteOffset) OrElse InStr(My.Settings.BelrivoWriteOffset, "E", CompareMethod.Text) > 0 Then
-                            Belrivo_Offset = cls.Hex2Dec(My.Settings.BelrivoWriteOffset)
-                        Else
-                            Belrivo_Offset = My.Settings.BelrivoWriteOffset
-                        End If
+                        Belrivo_Offset = SettingValue(My.Settings.BelrivoWriteOffset)
 
                         ' The offset is split into two address bytes by the length of its hex
                         ' text. For example, 0x8000 gives "8000", so MSB is 0x80 and LSB is 0x00.
@@ -182,11 +178,7 @@ Partial Public Class frmBelrivo
                         Command_Type = itype
                         Read_Packet = 0
                         Read_Location = 0
-                        If Not IsNumeric(My.Settings.BelrivoReadOffset) OrElse InStr(My.Settings.BelrivoReadOffset, "E", CompareMethod.Text) > 0 Then
-                            Belrivo_Offset = cls.Hex2Dec(My.Settings.BelrivoReadOffset)
-                        Else
-                            Belrivo_Offset = My.Settings.BelrivoReadOffset
-                        End If
+                        Belrivo_Offset = SettingValue(My.Settings.BelrivoReadOffset)
 
 
                         Prepare_Transfer("Downloading...", 0, 65536 - Belrivo_Offset)
@@ -246,11 +238,7 @@ Partial Public Class frmBelrivo
 
                         Read_Packet = 0
                         Read_Location = 0
-                        If Not IsNumeric(My.Settings.BelrivoReadOffset) OrElse InStr(My.Settings.BelrivoReadOffset, "E", CompareMethod.Text) > 0 Then
-                            Belrivo_Offset = cls.Hex2Dec(My.Settings.BelrivoReadOffset)
-                        Else
-                            Belrivo_Offset = My.Settings.BelrivoReadOffset
-                        End If
+                        Belrivo_Offset = SettingValue(My.Settings.BelrivoReadOffset)
                         Prepare_Transfer("Downloading...", 0, 65536 - Belrivo_Offset)
                         strlen = Len(Hex(Belrivo_Offset))
                         If strlen <= 2 Then

@@ -126,25 +126,11 @@ Partial Public Class frmBelrivo
                     ' before the trace command is sent.
                     Send_Buffer(5) = CByte(My.Settings.BelrivoTracePackets)
 
-                    ' A setting made only of digits, such as "8000", is taken as decimal 8000
-                    ' rather than hex. Anything else, such as "C000", goes through Hex2Dec.
-                    If Not IsNumeric(My.Settings.BelrivoWriteOffset) OrElse InStr(My.Settings.BelrivoWriteOffset, "E", CompareMethod.Text) > 0 Then
-                        Belrivo_Offset = cls.Hex2Dec(My.Settings.BelrivoWriteOffset)
-                    Else
-                        Belrivo_Offset = My.Settings.BelrivoWriteOffset
-                    End If
+                    Belrivo_Offset = SettingValue(My.Settings.BelrivoWriteOffset)
 
-                    If Not IsNumeric(My.Settings.BelrivoTraceStartWindow) OrElse InStr(My.Settings.BelrivoTraceStartWindow, "E", CompareMethod.Text) > 0 Then
-                        tmp_window_start = cls.Hex2Dec(My.Settings.BelrivoTraceStartWindow)
-                    Else
-                        tmp_window_start = My.Settings.BelrivoTraceStartWindow
-                    End If
+                    tmp_window_start = SettingValue(My.Settings.BelrivoTraceStartWindow)
 
-                    If Not IsNumeric(My.Settings.BelrivoTraceEndWindow) OrElse InStr(My.Settings.BelrivoTraceEndWindow, "E", CompareMethod.Text) > 0 Then
-                        tmp_window_end = cls.Hex2Dec(My.Settings.BelrivoTraceEndWindow)
-                    Else
-                        tmp_window_end = My.Settings.BelrivoTraceEndWindow
-                    End If
+                    tmp_window_end = SettingValue(My.Settings.BelrivoTraceEndWindow)
                     ' Window settings are relative to the emulation bank. For example, start &H100
                     ' with bank offset &H8000 gives &H8100, sent as MMSB, MSB, LSB.
                     window_start = tmp_window_start + Belrivo_Offset
@@ -176,11 +162,7 @@ Partial Public Class frmBelrivo
                     Write_Address = Write_Addr
                     Command_Type = itype
 
-                    If Not IsNumeric(My.Settings.BelrivoWriteOffset) OrElse InStr(My.Settings.BelrivoWriteOffset, "E", CompareMethod.Text) > 0 Then
-                        Belrivo_Offset = cls.Hex2Dec(My.Settings.BelrivoWriteOffset)
-                    Else
-                        Belrivo_Offset = My.Settings.BelrivoWriteOffset
-                    End If
+                    Belrivo_Offset = SettingValue(My.Settings.BelrivoWriteOffset)
 
                     ReDim Send_Buffer(5)
 
@@ -205,11 +187,7 @@ Partial Public Class frmBelrivo
                     Send_Packet = 0
                     Send_Location = 0
 
-                    If Not IsNumeric(My.Settings.BelrivoWriteOffset) OrElse InStr(My.Settings.BelrivoWriteOffset, "E", CompareMethod.Text) > 0 Then
-                        Belrivo_Offset = cls.Hex2Dec(My.Settings.BelrivoWriteOffset)
-                    Else
-                        Belrivo_Offset = My.Settings.BelrivoWriteOffset
-                    End If
+                    Belrivo_Offset = SettingValue(My.Settings.BelrivoWriteOffset)
 
                     ' The progress range covers offset to 64 KB, for example offset &H8000 gives
                     ' 32768.
@@ -271,11 +249,7 @@ Partial Public Class frmBelrivo
                     Read_Packet = 0
                     Read_Location = 0
 
-                    If Not IsNumeric(My.Settings.BelrivoReadOffset) OrElse InStr(My.Settings.BelrivoReadOffset, "E", CompareMethod.Text) > 0 Then
-                        Belrivo_Offset = cls.Hex2Dec(My.Settings.BelrivoReadOffset)
-                    Else
-                        Belrivo_Offset = My.Settings.BelrivoReadOffset
-                    End If
+                    Belrivo_Offset = SettingValue(My.Settings.BelrivoReadOffset)
 
                     Prepare_Transfer("Downloading...", 0, 65536 - Belrivo_Offset)
 
@@ -307,11 +281,7 @@ Partial Public Class frmBelrivo
 
                     Command_Type = itype
 
-                    If Not IsNumeric(My.Settings.BelrivoWriteOffset) OrElse InStr(My.Settings.BelrivoWriteOffset, "E", CompareMethod.Text) > 0 Then
-                        Belrivo_Offset = cls.Hex2Dec(My.Settings.BelrivoWriteOffset)
-                    Else
-                        Belrivo_Offset = My.Settings.BelrivoWriteOffset
-                    End If
+                    Belrivo_Offset = SettingValue(My.Settings.BelrivoWriteOffset)
 
                     Prepare_Transfer("Packaging...", 0, 65536 - Belrivo_Offset)
 
@@ -381,11 +351,7 @@ Partial Public Class frmBelrivo
 
                     Command_Type = itype
 
-                    If Not IsNumeric(My.Settings.BelrivoReadOffset) OrElse InStr(My.Settings.BelrivoReadOffset, "E", CompareMethod.Text) > 0 Then
-                        Belrivo_Offset = cls.Hex2Dec(My.Settings.BelrivoReadOffset)
-                    Else
-                        Belrivo_Offset = My.Settings.BelrivoReadOffset
-                    End If
+                    Belrivo_Offset = SettingValue(My.Settings.BelrivoReadOffset)
 
                     Prepare_Transfer("Downloading...", 0, 65536 - Belrivo_Offset)
 

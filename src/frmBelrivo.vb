@@ -153,4 +153,14 @@ Partial Public Class frmBelrivo
     Public Sub New()
         InitializeComponent()
     End Sub
+
+    ''' <summary>
+    ''' The number an offset or window setting holds, as text. A setting made only of digits, such
+    ''' as "8000", is taken as decimal 8000 rather than hex. Anything else, such as "C000" or "8E00"
+    ''' (which IsNumeric reads as 8), goes through Hex2Dec.
+    ''' </summary>
+    Private Function SettingValue(ByVal setting As String) As String
+        If Not IsNumeric(setting) OrElse InStr(setting, "E", CompareMethod.Text) > 0 Then Return cls.Hex2Dec(setting)
+        Return setting
+    End Function
 End Class
