@@ -185,10 +185,7 @@ Public Class frmOverlayConfig
                 Exit Sub
             End If
 
-            If dgvTable.SelectedCells.Count < 2 OrElse dgvRow.SelectedCells.Count < 3 OrElse dgvColumn.SelectedCells.Count < 3 OrElse dgvData.SelectedCells.Count < 3 Then
-                NotificationManager.Show(Me, "Please select a table, row, column and data channel before adding an Overlay.", Color.Red, 2000)
-                Exit Sub
-            End If
+            If Not SelectionComplete("adding") Then Exit Sub
 
             ' Table record layout is name;table name;ID;load flag;target. Field 1 is later matched
             ' against the Table Name column.
@@ -367,13 +364,22 @@ Public Class frmOverlayConfig
 
     End Sub
 
+    ''' <summary>
+    ''' True when a table, row, column and data channel are selected (all their cells, as the
+    ''' records read them); otherwise says so before the overlay is added or updated.
+    ''' </summary>
+    Private Function SelectionComplete(ByVal action As String) As Boolean
+        If dgvTable.SelectedCells.Count < 2 OrElse dgvRow.SelectedCells.Count < 3 OrElse dgvColumn.SelectedCells.Count < 3 OrElse dgvData.SelectedCells.Count < 3 Then
+            NotificationManager.Show(Me, "Please select a table, row, column and data channel before " & action & " an Overlay.", Color.Red, 2000)
+            Return False
+        End If
+        Return True
+    End Function
+
     Private Sub bUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bUpdate.Click
         Try
             If TreeView1.SelectedNode Is Nothing Then Exit Sub
-            If dgvTable.SelectedCells.Count < 2 OrElse dgvRow.SelectedCells.Count < 3 OrElse dgvColumn.SelectedCells.Count < 3 OrElse dgvData.SelectedCells.Count < 3 Then
-                NotificationManager.Show(Me, "Please select a table, row, column and data channel before updating an Overlay.", Color.Red, 2000)
-                Exit Sub
-            End If
+            If Not SelectionComplete("updating") Then Exit Sub
             Dim selectedNode As Integer = TreeView1.SelectedNode.Index
             ' The overlay name is taken from the node text, so an update keeps it. Line breaks are
             ' stripped from the target to keep the record on one line.
