@@ -225,12 +225,12 @@ Partial Public Class frmDatalogger
                     'Add Quantity to existing cell
                     'Determine Average grid location
                     Try
+                        If Not IsNumeric(valueFields(0)) Then GoTo skipmath1
                         'Filter Logic
                         If IsNumeric(minOverlay) And IsNumeric(maxOverlay) Then
                             ' Both filter bounds are inclusive.
-                            If Not IsNumeric(valueFields(0)) OrElse CDbl(valueFields(0)) > CDbl(maxOverlay) OrElse CDbl(valueFields(0)) < CDbl(minOverlay) Then GoTo skipmath1
+                            If CDbl(valueFields(0)) > CDbl(maxOverlay) OrElse CDbl(valueFields(0)) < CDbl(minOverlay) Then GoTo skipmath1
                         End If
-                        If Not IsNumeric(valueFields(0)) Then GoTo skipmath1
 
                         ' "Increment" treats the logged value as the index itself. Otherwise the
                         ' scan stops at the first header at or above the value. With headers 500,
@@ -276,11 +276,7 @@ Partial Public Class frmDatalogger
                         'Get From Existing Data Types
                         runningAverage = avgArray(iColIdx, iRowIdx)
                         pointCount = countArray(iColIdx, iRowIdx)
-                        If valueFields(0) = "" Or Not IsNumeric(valueFields(0)) Then
-                            sample = 1
-                        Else
-                            sample = valueFields(0)
-                        End If
+                        sample = valueFields(0)
                         ' The running mean is (old * (n - 1) + x) / n. With old 14.0, n = 3 and x
                         ' = 15.5, this gives (28 + 15.5) / 3 = 14.5. ySquare adds this point's
                         ' squared deviation from the previous mean, weighted by (n - 1) / n.
