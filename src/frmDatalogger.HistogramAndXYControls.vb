@@ -72,7 +72,7 @@ Partial Public Class frmDatalogger
             Next pnt
 
             ' Example: values from 12.3 to 87.9 give 7.56, which rounds to 10. The range becomes
-            ' 10 to 90. Columns start at 10, 20, ... 90 and are centered at 15 ... 95.
+            ' 10 to 90. Columns start at 10, 20, ... 80 and are centered at 15 ... 85.
             SegmentIntervalWidth = (maxVal - minVal) / SegmentIntervalNumber
             SegmentIntervalWidth = RoundInterval(SegmentIntervalWidth)
 
@@ -86,7 +86,7 @@ Partial Public Class frmDatalogger
 
             ' Add the points of the histogram, counting the points
             ' in each interval.
-            While (intervalMinVal <= maxVal)
+            While (intervalMinVal < maxVal)
                 '  Count the number of points in the interval.
                 Dim pntCntInInterval As Integer = 0
                 For Each pnt As DataPoint In chartControl.Series(dataSeriesName).Points

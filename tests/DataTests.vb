@@ -163,6 +163,18 @@ Public Class DataTests
         UI(Sub() Click(DL.XYOrderedDataToolStripMenuItem))
         Assert.Equal(rows, UI(Function() DL.Chart3.Series(0).Points.Count))
         UI(Sub() Click(DL.XYAveragedDataToolStripMenuItem))
+        ' Histogram of Aux 1 whose largest sample, 5.0 V, ends the last column: each sample is
+        ' counted once, so the columns add up to 100 %.
+        Dim tsv = TempCopy("Example.tsv")
+        File.WriteAllText(tsv, File.ReadAllText(tsv).Replace(vbTab & "4.9$Volts", vbTab & "5.0$Volts"))
+        UI(Sub()
+               DL.openTSVfile(tsv)
+               Click(DL.TabXY)
+               DL.X_ToolStripComboBox.SelectedIndex = 1
+               CType(DL.YAxisDataToolStripMenuItem.DropDownItems(0), ToolStripMenuItem).Checked = True
+               DL.XYToolStripComboBox.Text = "Histogram"
+           End Sub)
+        Assert.Equal(100, UI(Function() DL.Chart3.Series.Last().Points.Sum(Function(p) p.YValues(0))), 6)
     End Sub
 
     <Fact>
