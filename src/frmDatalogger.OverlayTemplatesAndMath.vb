@@ -122,8 +122,8 @@ Partial Public Class frmDatalogger
                         Case 8
                             tempstring = "Std Dev"
                         Case 9
-                            If Not IsDBNull(minArray(col, row)) Then
-                                tempstring = minArray(col, row)
+                            If Not IsDBNull(stdevArray(col, row)) Then
+                                tempstring = stdevArray(col, row)
                             End If
                         Case 10 'Target
                             tempstring = "Target"

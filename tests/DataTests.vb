@@ -583,6 +583,12 @@ Public Class DataTests
                Click(DL.TabOverlay)
                DL.TreeView1.SelectedNode = DL.TreeView1.Nodes(1)
                DL.OverlayToolStripComboBox.SelectedIndex = 5
+               DL.AvgDataGridView.ClearSelection()
+               DL.AvgDataGridView(0, 0).Selected = True
+           End Sub)
+        ' One cell shows its details: the Std Dev row holds its standard deviation (see above).
+        Assert.Equal("0.074", UI(Function() CStr(DL.DataGridView2(0, 9).Value)))
+        UI(Sub()
                DL.AvgDataGridView.SelectAll()
                Mouse(DL.AvgDataGridView, "OnMouseClick", MouseButtons.Right, 10, 10)
            End Sub)
