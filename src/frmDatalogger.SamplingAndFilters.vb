@@ -136,9 +136,14 @@ Partial Public Class frmDatalogger
 
     ''' <summary>
     ''' Loads a log file into dTable and the chart. Only the "tsv" type is parsed; any other
-    ''' extension falls through without loading rows, yet DataLoaded is still set.
+    ''' extension falls through without loading rows, yet DataLoaded is still set. Started on the
+    ''' worker's thread, it re-enters itself on the UI thread, which owns every control it fills.
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        If Me.InvokeRequired Then
+            Me.Invoke(New System.ComponentModel.DoWorkEventHandler(AddressOf BackgroundWorker1_DoWork), sender, e)
+            Exit Sub
+        End If
 
         Try
             LogFileName = OpenFileDialog1.FileName
