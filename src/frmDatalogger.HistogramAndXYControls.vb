@@ -559,6 +559,7 @@ Partial Public Class frmDatalogger
             Me.ResumeLayout()
 
         Catch ex As Exception
+            If holdXY Then holdXY = False : Me.ResumeLayout()
             MsgBox("Error loading XY Data Items: " & Err.Description)
         End Try
     End Sub

@@ -851,6 +851,17 @@ Public Class DataTests
         Assert.Equal("LM-2 Lambda", UI(Function() DL.Chart3.Series(0).Name))
         Dim rows = UI(Function() Field(Of DataTable)("dTable").Rows.Count)
         Assert.InRange(UI(Function() DL.Chart3.Series(0).Points.Count), rows - 1, rows)
+        ' A template whose check states are not numbers is reported, and a later X change redraws.
+        UI(Sub()
+               File.AppendAllLines(Frm.frmXYManager.iXYFile, {"Broken;LM-2 Aux 1;LM-2 Lambda;Point Chart;x;x"})
+               DL.LoadXY_Data()
+           End Sub)
+        Assert.StartsWith("Error loading XY Data Items", Answer(Sub() Pick(DL.SelectXYTemplateToolStripMenuItem, "Broken")))
+        UI(Sub()
+               DL.Chart3.Series.Clear()
+               DL.X_ToolStripComboBox.SelectedIndex = 0
+           End Sub)
+        Assert.NotEmpty(UI(Function() DL.Chart3.Series))
     End Sub
 
     <Fact>
