@@ -286,12 +286,12 @@ Partial Public Class frmBelrivo
                     Prepare_Transfer("Packaging...", 0, 65536 - Belrivo_Offset)
 
                     ' Number of 256-byte blocks from the offset to the 64 KB top, for example
-                    ' offset &H8000 gives 32768 / 256 = 128. Offset 0 gives 256, which CByte
-                    ' cannot hold, so the overflow lands in the Catch. An offset that is not a
-                    ' multiple of 256 gives a fractional quotient that CByte rounds.
-                    Command_n = CByte((65536 - Belrivo_Offset) / 256)
+                    ' offset &H8000 gives 32768 / 256 = 128. Offset 0 gives 256, which is sent
+                    ' as 0, as a full 256-byte packet is. An offset that is not a multiple of
+                    ' 256 gives a fractional quotient that CInt rounds.
+                    Command_n = CByte(CInt((65536 - Belrivo_Offset) / 256) Mod 256)
 
-                    Dim packet_length As Long = Command_n * 256
+                    Dim packet_length As Long = If(Command_n = 0, 256, Command_n) * 256
 
                     ' The layout is Z, W, n, MMSB, MSB, then n*256 data bytes, then one element
                     ' for CS.
@@ -358,7 +358,7 @@ Partial Public Class frmBelrivo
                     'Retrieve ROM Pollcmds
                     ReDim Send_Buffer(5)
 
-                    Command_n = CByte((65536 - Belrivo_Offset) / 256)
+                    Command_n = CByte(CInt((65536 - Belrivo_Offset) / 256) Mod 256)
 
                     Send_Buffer(0) = &H5A               'Request Legacy Commands... Custom CMDs will be more efficient but becase
                     Send_Buffer(1) = &H52               'Custom Commands are not yet final, we will use the exsiting ones to
@@ -367,7 +367,7 @@ Partial Public Class frmBelrivo
                     Send_Buffer(4) = Address_To_Bytes(Belrivo_Offset, "MSB")
 
                     ' For example, 128 blocks give 128 * 256 = 32768 reply bytes.
-                    Belrivo_Response_Length = Command_n * 256
+                    Belrivo_Response_Length = If(Command_n = 0, 256, Command_n) * 256
                     Post_Message("Command: Z+R+n+MMSB+MSB+CS", "Blue")
                     Belrivo_SendData(Nothing, False)
 

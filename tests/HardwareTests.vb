@@ -214,6 +214,17 @@ Public Class HardwareTests
     End Sub
 
     <Fact>
+    Public Sub BelrivoReadFromOffset0_AsksForAll256Blocks()
+        UI(Sub() Main.BelrivoProductsToolStripMenuItem.PerformClick())
+        UI(Sub() Global.Tuner_Express.My.Settings.BelrivoReadOffset = "0")
+        Answer(Sub() Frm.frmBelrivo.Emulation("Open File from Memory"))
+        UI(Sub() Global.Tuner_Express.My.Settings.BelrivoReadOffset = "0x8000")
+        ' 256 blocks are sent as 0, and the whole 64 KB is awaited.
+        Assert.Equal(0, UI(Function() CInt(Frm.frmBelrivo.Send_Buffer(2))))
+        Assert.Equal(65536L, UI(Function() Frm.frmBelrivo.Belrivo_Response_Length))
+    End Sub
+
+    <Fact>
     Public Sub LoopbackTest_ShowsItsPortSettings_AndTestReportsThePortFailure()
         Dim page As Object = Nothing
         AppHost.LastMessage = ""
