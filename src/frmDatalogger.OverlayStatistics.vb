@@ -11,6 +11,8 @@ Partial Public Class frmDatalogger
         Dim i As Integer
         Dim iDig As Integer
         Dim runningAverage As Double
+        ' The running mean of each cell at full precision; avgArray holds it rounded for display.
+        Dim meanArray(,) As Double
         Dim sVal() As String
         Dim valueFields() As Object
         Dim rowFields() As Object
@@ -64,6 +66,7 @@ Partial Public Class frmDatalogger
             ' (column, row) shape.
             ReDim countArray(iColNum, iRowNum)
             ReDim avgArray(iColNum, iRowNum)
+            ReDim meanArray(iColNum, iRowNum)
             ReDim minArray(iColNum, iRowNum)
             ReDim maxArray(iColNum, iRowNum)
             ReDim squareArray(iColNum, iRowNum)
@@ -274,7 +277,7 @@ Partial Public Class frmDatalogger
                             iDig = Len(valueFields(0)) - InStr(valueFields(0), ".")
                         End If
                         'Get From Existing Data Types
-                        runningAverage = avgArray(iColIdx, iRowIdx)
+                        runningAverage = meanArray(iColIdx, iRowIdx)
                         pointCount = countArray(iColIdx, iRowIdx)
                         sample = valueFields(0)
                         ' The running mean is (old * (n - 1) + x) / n. With old 14.0, n = 3 and x
@@ -283,6 +286,7 @@ Partial Public Class frmDatalogger
                         ySquare = squareArray(iColIdx, iRowIdx) + ((sample - runningAverage) ^ 2) * (pointCount - 1) / pointCount
                         'Find average
                         runningAverage = ((runningAverage * (pointCount - 1) + sample) / pointCount)
+                        meanArray(iColIdx, iRowIdx) = runningAverage
                         'Update Table and find StDev
                         avgArray(iColIdx, iRowIdx) = FormatNumber(runningAverage, iDig)
                         ' The accumulated squared deviation includes this point, and the

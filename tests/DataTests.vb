@@ -940,6 +940,18 @@ Public Class DataTests
         Assert.Equal("3", UI(Function() DL.AvgDataGridView(0, 0).Value.ToString))
         UI(Sub() DL.OverlayToolStripComboBox.SelectedIndex = 0)
         Assert.Equal(0.93, UI(Function() CDbl(DL.AvgDataGridView(0, 0).Value)), 2)
+        ' Readings of one decimal there (1.0, 1.1, 1.0) average to 1.0, not to the 1.1 that
+        ' rounding the mean at each step gives.
+        lines(32) = lines(32).Replace("0.968$", "1.0$")
+        lines(33) = lines(33).Replace("0.931$", "1.1$")
+        lines(34) = lines(34).Replace("0.895$", "1.0$")
+        File.WriteAllLines(tsv, lines)
+        UI(Sub()
+               DL.openTSVfile(tsv)
+               DL.TreeView1.SelectedNode = DL.TreeView1.Nodes(2)
+               DL.OverlayToolStripComboBox.SelectedIndex = 0
+           End Sub)
+        Assert.Equal("1.0", UI(Function() DL.AvgDataGridView(0, 0).Value.ToString))
     End Sub
 
     <Fact>
