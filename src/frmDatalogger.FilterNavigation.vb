@@ -83,11 +83,14 @@ Partial Public Class frmDatalogger
                                 Exit For
                             End If
                         Next ii
+                        ' A channel that this log lacks keeps its condition's place with an empty
+                        ' entry, and that condition never holds.
+                        If ii > DataGridViewLiveData.RowCount - 2 Then channelIndexText = channelIndexText & ";"
                     Next i
 
                     ' channelIndexText always ends in ";", so Split leaves an empty last element. For
                     ' example, "3;7;" gives {"3","7",""}, and the loop below stops at UBound - 1.
-                    ' If channelIndexText is empty, no condition runs and checkAll stays True.
+                    ' If the line has no condition, none runs and checkAll stays True.
                     channelList = Split(channelIndexText, ";")     ' array now contains the values we want to look at each line for
 
                     Dim cursorTableLocation As Integer
@@ -112,11 +115,11 @@ Partial Public Class frmDatalogger
                         For ii = 0 To UBound(channelList) - 1
                             ' Column 0 holds the row time, so channel ii is read from column
                             ' channelList(ii)+1. Only the text before the first "$" is compared.
-                            sampleFields = Split(r(channelList(ii) + 1), "$")  ' search portion of r
+                            sampleFields = Split(If(channelList(ii) = "", "", r(channelList(ii) + 1)), "$")  ' search portion of r
                             checkOK = True      'reset
                             '======if search equation matches break out of for and exit....
 
-                            Select Case filterFields(ii * 4 + 3)   ' conditional inside each added condition
+                            Select Case If(channelList(ii) = "", "", filterFields(ii * 4 + 3))   ' conditional inside each added condition
                                 ' checkOK is cleared when "row value OP saved value" does not hold.
                                 ' With ">" and 50, a row value of 50 clears it and 60 leaves it True.
                                 Case "equals =", "="
@@ -216,6 +219,9 @@ Partial Public Class frmDatalogger
                                 Exit For
                             End If
                         Next ii
+                        ' A channel that this log lacks keeps its condition's place with an empty
+                        ' entry, and that condition never holds.
+                        If ii > DataGridViewLiveData.RowCount - 2 Then channelIndexText = channelIndexText & ";"
                     Next i
 
                     channelList = Split(channelIndexText, ";")     ' array now contains the values we want to look at each line for
@@ -239,11 +245,11 @@ Partial Public Class frmDatalogger
                         r = dTable.Rows(i).ItemArray   ' use the row at the cursor as template
 
                         For ii = 0 To UBound(channelList) - 1
-                            sampleFields = Split(r(channelList(ii) + 1), "$")  ' search portion of r
+                            sampleFields = Split(If(channelList(ii) = "", "", r(channelList(ii) + 1)), "$")  ' search portion of r
                             checkOK = True      'reset
                             '======if search equation matches break out of for and exit....
 
-                            Select Case filterFields(ii * 4 + 3)   ' conditional inside each added condition
+                            Select Case If(channelList(ii) = "", "", filterFields(ii * 4 + 3))   ' conditional inside each added condition
                                 Case "equals =", "="
                                     ' "8" (equal to eight)
                                     If CDbl(filterFields(ii * 4 + 4)) <> CDbl(sampleFields(0)) Then

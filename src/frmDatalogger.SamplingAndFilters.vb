@@ -359,12 +359,13 @@ Partial Public Class frmDatalogger
             For filterNumb = 1 To UBound(logicfilter) - 1 Step 4
                 For channelNumb = 0 To DataGridViewLiveData.RowCount - 2
                     ' Channels are matched by the name in grid column 1. A name with no match adds
-                    ' nothing to channelIndex.
+                    ' an empty entry, and its condition never holds.
                     If DataGridViewLiveData.Item(1, channelNumb).Value = logicfilter(filterNumb + 1) Then
                         channelIndex = channelIndex & channelNumb & ";"
                         Exit For
                     End If
                 Next
+                If channelNumb > DataGridViewLiveData.RowCount - 2 Then channelIndex = channelIndex & ";"
 
             Next
             Dim channelList() As String
@@ -379,8 +380,8 @@ Partial Public Class frmDatalogger
                 ' channelIndex ends with ";", so its last split element is empty and is skipped.
                 For channels = 0 To UBound(channelList) - 1
                     Dim m() As Object
-                    m = Split(ItemList(channelList(channels) + 1), "$")
-                    operatorText = logicFilter1((channels * 4) + 3)
+                    m = Split(If(channelList(channels) = "", "", ItemList(channelList(channels) + 1)), "$")
+                    operatorText = If(channelList(channels) = "", "", logicFilter1((channels * 4) + 3))
                     Result = True
                     Select Case operatorText
                         ' Result is cleared when "sample op saved value" does not hold; e.g. ">"

@@ -735,6 +735,20 @@ Public Class DataTests
                Click(DL.GoToPreviousToolStripMenuItem)
            End Sub)
         Assert.Equal(UI(Function() RowTime(0)), UI(Function() DL.Chart1.ChartAreas(0).CursorX.Position), 8)
+        ' A condition on a channel that this log lacks never holds, and the "or" after it still
+        ' reads lambda against its own operator and value: the filter acts as Lean does.
+        UI(Sub()
+               File.AppendAllLines(Frm.frmDataloggerSearch.filterFile, {"Either;;LM-2 Aux 9;is greater than >;0;or;LM-2 Lambda;is greater than >;1.2;"})
+               DL.LoadFilterMenu()
+               Pick(DL.SearchToolStripMenuItem, "Either")
+           End Sub)
+        lean = UI(Function() Field(Of DataTable)("dTable").Rows.Cast(Of DataRow).Count(Function(r) CDbl(Split(r(1), "$")(0)) > 1.2))
+        Assert.Equal(UI(Function() DL.Chart1.Series("S0").Points.Count) - lean, UI(Function() EmptyPoints()))
+        UI(Sub()
+               DL.Chart1.ChartAreas(0).CursorX.Position = 0
+               Click(DL.GoToNextToolStripMenuItem)
+           End Sub)
+        Assert.Equal(UI(Function() RowTime(5)), UI(Function() DL.Chart1.ChartAreas(0).CursorX.Position), 8)
     End Sub
 
     <Fact>
