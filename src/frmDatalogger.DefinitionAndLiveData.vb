@@ -136,7 +136,7 @@ Partial Public Class frmDatalogger
         Do
             Thread.Sleep(My.Settings.DataloggerInvoke)
             Try
-                Me.Invoke(addGridDataDel)
+                If Not addGridDataPaused Then Me.Invoke(addGridDataDel)
             Catch ex As Exception
             End Try
         Loop

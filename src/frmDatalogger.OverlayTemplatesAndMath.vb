@@ -189,11 +189,7 @@ Partial Public Class frmDatalogger
         e.Cancel = False
 
         'Pause datalogger live data thread
-        If addGridDataRunner.IsAlive Then
-            ' Suspend is only called on a live thread; on a thread that has not started or has
-            ' ended it throws.
-            addGridDataRunner.Suspend()
-        End If
+        addGridDataPaused = True
 
         'Save MDI settings for to restore at open
         My.Settings.DataloggerSplitContainer1 = SplitContainer1.SplitterDistance

@@ -372,7 +372,8 @@ Partial Public Class frmDatalogger
                             ' Start may be called only once per Thread object, so a thread that is
                             ' still alive from an earlier connect is resumed instead. If Start
                             ' throws, the Catch below shows the error and unchecks Connect.
-                            If addGridDataRunner.IsAlive Then addGridDataRunner.Resume() Else addGridDataRunner.Start()
+                            addGridDataPaused = False
+                            If Not addGridDataRunner.IsAlive Then addGridDataRunner.Start()
 
                             ' Missing hardware only produces a warning; capture still starts and
                             ' waits for data.
@@ -388,9 +389,9 @@ Partial Public Class frmDatalogger
 
                     Else
                         ' The data thread is paused before Stop is clicked, so any autosave that
-                        ' Stop triggers writes dTable while that thread is suspended. The thread
+                        ' Stop triggers writes dTable while that thread adds no rows. The thread
                         ' is kept alive so the next connect can resume it.
-                        If addGridDataRunner.IsAlive Then addGridDataRunner.Suspend()
+                        addGridDataPaused = True
                         If RecordToolStripButton.Checked = True Then PerformToolClick(StopToolStripButton)
 
                         RecordToolStripButton.Enabled = False

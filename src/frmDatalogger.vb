@@ -119,6 +119,8 @@ Partial Public Class frmDatalogger
 
     'Member of the AddGrid Thread
     Dim addGridDataRunner As Thread
+    ' Set while the live data is paused (disconnected or closing); the thread then skips its updates.
+    Dim addGridDataPaused As Boolean
     Public addGridDataDel As AddGridDataDelegate
 
     'Member of the AddChart Thread
