@@ -242,13 +242,14 @@ Public Class clsScript
             ' "a,b,c,d" gives 2.
             ColumnCnt = UBound(values) - 1
             ' When no name matches, the loop ends with LineNo = ParentNum + 1. That is the slot
-            ' and node key the new parent receives below.
+            ' and node key the new parent receives below. A parent that is known but has no node
+            ' under Tables yet gets one there.
             For LineNo = 0 To ParentNum
                 If Parent = ParentNode(LineNo) Then Exit For
             Next
+            If Not frmNavigation.TreeView1.Nodes("NodeTables").Nodes.ContainsKey("Parent" & LineNo) Then frmNavigation.TreeView1.Nodes("NodeTables").Nodes.Add("Parent" & LineNo, Parent)
             If LineNo = ParentNum + 1 Then
                 ' Add New Parent
-                frmNavigation.TreeView1.Nodes("NodeTables").Nodes.Add("P" & LineNo, Parent)
                 ParentNum = ParentNum + 1
                 ParentNode(ParentNum) = Parent
             End If
@@ -259,9 +260,8 @@ Public Class clsScript
                 frmOptions.OptionsComboBox.Tag = ""
                 frmTables.TablesComboBox.Tag = ""
             End If
-            ' The parent is found by its "P" key, so the key prefix must match the one used when
-            ' that parent node was added.
-            frmNavigation.TreeView1.Nodes("NodeTables").Nodes("P" & LineNo).Nodes.Add("C" & ChildNum, st)
+            ' The parent is found by its "Parent" key, the one every add function uses.
+            frmNavigation.TreeView1.Nodes("NodeTables").Nodes("Parent" & LineNo).Nodes.Add("^&Table^&" & ChildNum, st)
             frmTables.TablesComboBox.Items.Add(st)
             ' The Tag lists the global child numbers of the combo items in order. For example,
             ' tables 0 and 2 with parameter 1 give "0;2;" here and "1;" on OptionsComboBox.
@@ -283,13 +283,13 @@ Public Class clsScript
     Public Function addTables(ByVal Parent As String, ByVal Child As String, ByVal setrow As Integer, ByVal setcol As Integer, ByVal graph As String, Optional ByVal Row_index As String = "", Optional ByVal Col_index As String = "") As Integer
         Dim LineNo As Integer
 
-        ' Same lookup rule as addCSVTables, but parents added here use the "Parent" key prefix.
+        ' Same lookup rule and node keys as addCSVTables.
         For LineNo = 0 To ParentNum
             If Parent = ParentNode(LineNo) Then Exit For
         Next
+        If Not frmNavigation.TreeView1.Nodes("NodeTables").Nodes.ContainsKey("Parent" & LineNo) Then frmNavigation.TreeView1.Nodes("NodeTables").Nodes.Add("Parent" & LineNo, Parent)
         If LineNo = ParentNum + 1 Then
             ' Add New Parent
-            frmNavigation.TreeView1.Nodes("NodeTables").Nodes.Add("Parent" & LineNo, Parent)
             ParentNum = ParentNum + 1
             ParentNode(ParentNum) = Parent
         End If
@@ -327,9 +327,10 @@ Public Class clsScript
         For LineNo = 0 To ParentNum
             If Parent = ParentNode(LineNo) Then Exit For
         Next
+        ' A parent that is known but has no node under Parameters yet gets one there.
+        If Not frmNavigation.TreeView1.Nodes("NodeParameters").Nodes.ContainsKey("Parent" & LineNo) Then frmNavigation.TreeView1.Nodes("NodeParameters").Nodes.Add("Parent" & LineNo, Parent)
         If LineNo = ParentNum + 1 Then
             ' Add New Parent
-            frmNavigation.TreeView1.Nodes("NodeParameters").Nodes.Add("Parent" & LineNo, Parent)
             ParentNum = ParentNum + 1
             ParentNode(ParentNum) = Parent
         End If
@@ -367,8 +368,7 @@ Public Class clsScript
 
         ' Add New Table and set configuration
         frmTables.TablesComboBox.Items.Add(Child)
-        ' Unlike the other add functions, no ";" separator is appended here.
-        frmTables.TablesComboBox.Tag = frmTables.TablesComboBox.Tag & ChildNum
+        frmTables.TablesComboBox.Tag = frmTables.TablesComboBox.Tag & ChildNum & ";"
         frmMain.TableName(ChildNum) = Child
         frmMain.TableRow(ChildNum) = setrow
         frmMain.TableColumn(ChildNum) = setcol

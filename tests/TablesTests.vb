@@ -116,6 +116,33 @@ Public Class TablesTests
     End Sub
 
     <Fact>
+    Public Sub ParentsSharedByTablesAndParametersEachHoldTheirItems()
+        ' A CSV table and a parameter under a table's parent; a table under the parent of a table
+        ' added by addTables2 (which adds no node), after that table.
+        Dim bin = TempCopy("Example.bin")
+        Dim vdh = Path.Combine(Path.GetDirectoryName(bin), "Example.vdh")
+        File.WriteAllText(vdh, File.ReadAllText(vdh).Replace("addCSVTables(""CSV Tables""", "addCSVTables(""Fuel""").Replace("addParameters(""Settings"", ""Limits""", "addParameters(""Fuel"", ""Limits""").Replace(
+            "Call File.addTables(""Fuel"", ""Lambda Target""", "Call File.addTables2(""Extra"", ""Spare"", """", """", """", 1, 1, ""Row"")" & vbLf & "Call File.addTables(""Extra"", ""Lambda Target"""))
+        AppHost.OpenExample(bin)
+        WaitForTable("Fuel Map")
+        Dim children = Function(root As String, parent As String) UI(Function() Forms.frmNavigation.TreeView1.Nodes(root).Nodes.Cast(Of TreeNode).Where(Function(p) p.Text = parent).SelectMany(Function(p) p.Nodes.Cast(Of TreeNode)).Select(Function(n) n.Text).ToList())
+        Assert.Equal({"Fuel Map", "Example Table"}, children("NodeTables", "Fuel"))
+        Assert.Equal({"Lambda Target"}, children("NodeTables", "Extra"))
+        Assert.Equal({"Limits"}, children("NodeParameters", "Fuel"))
+        ' Each opens from the tree as its own table.
+        For Each name In {"Example Table", "Lambda Target"}
+            UI(Sub()
+                   Dim tree = Forms.frmNavigation.TreeView1
+                   T.Text = ""
+                   tree.SelectedNode = tree.Nodes("NodeTables").Nodes.Cast(Of TreeNode).SelectMany(Function(p) p.Nodes.Cast(Of TreeNode)).First(Function(n) n.Text = name)
+               End Sub)
+            WaitForTable(name)
+        Next
+        Assert.Equal(1, UI(Function() T.DataGridView1.RowCount))
+        Assert.Equal(8, UI(Function() T.DataGridView1.ColumnCount))
+    End Sub
+
+    <Fact>
     Public Sub TypingAValueWritesItThroughChangeDataAndMarksTheFileModified()
         Pick("Fuel Map")
         TypeValue(2, 3, "77")
