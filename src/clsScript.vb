@@ -565,7 +565,7 @@ Public Class clsScript
     ''' <summary>
     ''' Sums the ROM bytes from start to end inclusive, skipping the checksum address when one is
     ''' given. The result is 256 minus the sum mod 256. For example, a sum of 4660 gives 4660 mod
-    ''' 256 = 52, so "204" is returned. A sum that is a multiple of 256 gives "256".
+    ''' 256 = 52, so "204" is returned. A sum that is a multiple of 256 gives "0".
     ''' </summary>
     Public Function Calculate_Checksum(ByVal iStartAddr As String, ByVal iEndAddr As String, Optional ByVal iCheckSumAddr As String = "None") As String
         Dim chksum As Integer
@@ -587,7 +587,7 @@ Public Class clsScript
                 End If
             Next
             chksum = chksum Mod 256
-            Return (256 - chksum)
+            Return ((256 - chksum) Mod 256)
         Catch ex As Exception
             ' On an error the function returns Nothing, not "?".
             Exit Function
@@ -838,7 +838,6 @@ L0:
     End Function
 
     Function romWriteByte(ByVal Address As String, ByVal Valu As String) As Integer
-        MsgBox("romwritebyte")
         On Error GoTo L0
         frmMain.ROMData(CInt(Hex2Dec(Address))) = CInt(Valu)
         frmMain.ROM_Modified = True
@@ -1211,7 +1210,7 @@ L0:
     Public Function OctToBin(ByVal OctNum As String) As String    'Octal to Binary
         On Error GoTo L0
         Dim i As Integer
-        Dim ReturnValue = "0"
+        Dim ReturnValue = ""
         Dim ndx, ChkVal As Long
         For i = 1 To Len(OctNum)   'loop through octal values
             If Asc(Mid(OctNum, i, 1)) < &H30 Or Asc(Mid(OctNum, i, 1)) > &H37 Then
@@ -1278,14 +1277,14 @@ L0:
   ''' <summary>
   ''' Callers throughout this class pass non-numeric address text here. For example, "1A" gives
   ''' "26", and an optional "0x" prefix is accepted. "FFFFFFFF" gives "-1". Invalid text shows a
-  ''' message and returns "0", which callers use as address 0.
+  ''' message and returns "?", which callers cannot use as a number.
   ''' </summary>
   Public Function Hex2Dec(ByVal HexNum As String) As String
     Try
       Return (Convert.ToInt32(HexNum, 16).ToString())
     Catch ex As Exception
       MsgBox("Error with Hex2Dec function: " & HexNum)
-      Return ("0")
+      Return ("?")
     End Try
 
   End Function

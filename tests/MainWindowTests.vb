@@ -150,6 +150,25 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub HandlerFunctions_WriteChecksumAndConvertRight()
+        OpenThroughMenu()
+        ' A mistyped hex address is reported and writes nothing; romWriteByte writes with no message.
+        Dim before = UI(Function() Main.ROMData.ToArray())
+        Dim result = 1
+        Assert.Equal("Error with Hex2Dec function: 1G", Answer(Sub() result = Main.cls.WriteByte("1G", "5")))
+        Assert.Equal(0, result)
+        Assert.Equal(before, UI(Function() Main.ROMData))
+        Assert.Equal("", Answer(Sub() Main.cls.romWriteByte("10", "0")))
+        Assert.Equal(0, UI(Function() CInt(Main.ROMData(&H10))))
+        ' Bytes whose sum is a multiple of 256 (the 0 just written) have the checksum 0.
+        Assert.Equal("0", UI(Function() Main.cls.Calculate_Checksum("16", "16")))
+        ' Octal 1 and 7 are binary 1 and 111.
+        Assert.Equal("1", UI(Function() Main.cls.OctToBin("1")))
+        Assert.Equal("111", UI(Function() Main.cls.OctToBin("7")))
+        CloseDataFile()
+    End Sub
+
+    <Fact>
     Public Sub ScriptEditor_SavesTheHandlerText_AndLoadsItAgain()
         Dim bin = OpenThroughMenu()
         Dim vdh = Path.Combine(Path.GetDirectoryName(bin), "Example.vdh")
