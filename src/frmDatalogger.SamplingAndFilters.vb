@@ -136,9 +136,14 @@ Partial Public Class frmDatalogger
 
     ''' <summary>
     ''' Loads a log file into dTable and the chart. Only the "tsv" type is parsed; any other
-    ''' extension falls through without loading rows, yet DataLoaded is still set.
+    ''' extension falls through without loading rows, yet DataLoaded is still set. Started on the
+    ''' worker's thread, it re-enters itself on the UI thread, which owns every control it fills.
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        If Me.InvokeRequired Then
+            Me.Invoke(New System.ComponentModel.DoWorkEventHandler(AddressOf BackgroundWorker1_DoWork), sender, e)
+            Exit Sub
+        End If
 
         Try
             LogFileName = OpenFileDialog1.FileName
@@ -354,12 +359,13 @@ Partial Public Class frmDatalogger
             For filterNumb = 1 To UBound(logicfilter) - 1 Step 4
                 For channelNumb = 0 To DataGridViewLiveData.RowCount - 2
                     ' Channels are matched by the name in grid column 1. A name with no match adds
-                    ' nothing to channelIndex.
+                    ' an empty entry, and its condition never holds.
                     If DataGridViewLiveData.Item(1, channelNumb).Value = logicfilter(filterNumb + 1) Then
                         channelIndex = channelIndex & channelNumb & ";"
                         Exit For
                     End If
                 Next
+                If channelNumb > DataGridViewLiveData.RowCount - 2 Then channelIndex = channelIndex & ";"
 
             Next
             Dim channelList() As String
@@ -374,8 +380,8 @@ Partial Public Class frmDatalogger
                 ' channelIndex ends with ";", so its last split element is empty and is skipped.
                 For channels = 0 To UBound(channelList) - 1
                     Dim m() As Object
-                    m = Split(ItemList(channelList(channels) + 1), "$")
-                    operatorText = logicFilter1((channels * 4) + 3)
+                    m = Split(If(channelList(channels) = "", "", ItemList(channelList(channels) + 1)), "$")
+                    operatorText = If(channelList(channels) = "", "", logicFilter1((channels * 4) + 3))
                     Result = True
                     Select Case operatorText
                         ' Result is cleared when "sample op saved value" does not hold; e.g. ">"

@@ -163,6 +163,18 @@ Public Class DataTests
         UI(Sub() Click(DL.XYOrderedDataToolStripMenuItem))
         Assert.Equal(rows, UI(Function() DL.Chart3.Series(0).Points.Count))
         UI(Sub() Click(DL.XYAveragedDataToolStripMenuItem))
+        ' Histogram of Aux 1 whose largest sample, 5.0 V, ends the last column: each sample is
+        ' counted once, so the columns add up to 100 %.
+        Dim tsv = TempCopy("Example.tsv")
+        File.WriteAllText(tsv, File.ReadAllText(tsv).Replace(vbTab & "4.9$Volts", vbTab & "5.0$Volts"))
+        UI(Sub()
+               DL.openTSVfile(tsv)
+               Click(DL.TabXY)
+               DL.X_ToolStripComboBox.SelectedIndex = 1
+               CType(DL.YAxisDataToolStripMenuItem.DropDownItems(0), ToolStripMenuItem).Checked = True
+               DL.XYToolStripComboBox.Text = "Histogram"
+           End Sub)
+        Assert.Equal(100, UI(Function() DL.Chart3.Series.Last().Points.Sum(Function(p) p.YValues(0))), 6)
     End Sub
 
     <Fact>
@@ -571,6 +583,12 @@ Public Class DataTests
                Click(DL.TabOverlay)
                DL.TreeView1.SelectedNode = DL.TreeView1.Nodes(1)
                DL.OverlayToolStripComboBox.SelectedIndex = 5
+               DL.AvgDataGridView.ClearSelection()
+               DL.AvgDataGridView(0, 0).Selected = True
+           End Sub)
+        ' One cell shows its details: the Std Dev row holds its standard deviation (see above).
+        Assert.Equal("0.074", UI(Function() CStr(DL.DataGridView2(0, 9).Value)))
+        UI(Sub()
                DL.AvgDataGridView.SelectAll()
                Mouse(DL.AvgDataGridView, "OnMouseClick", MouseButtons.Right, 10, 10)
            End Sub)
@@ -717,6 +735,20 @@ Public Class DataTests
                Click(DL.GoToPreviousToolStripMenuItem)
            End Sub)
         Assert.Equal(UI(Function() RowTime(0)), UI(Function() DL.Chart1.ChartAreas(0).CursorX.Position), 8)
+        ' A condition on a channel that this log lacks never holds, and the "or" after it still
+        ' reads lambda against its own operator and value: the filter acts as Lean does.
+        UI(Sub()
+               File.AppendAllLines(Frm.frmDataloggerSearch.filterFile, {"Either;;LM-2 Aux 9;is greater than >;0;or;LM-2 Lambda;is greater than >;1.2;"})
+               DL.LoadFilterMenu()
+               Pick(DL.SearchToolStripMenuItem, "Either")
+           End Sub)
+        lean = UI(Function() Field(Of DataTable)("dTable").Rows.Cast(Of DataRow).Count(Function(r) CDbl(Split(r(1), "$")(0)) > 1.2))
+        Assert.Equal(UI(Function() DL.Chart1.Series("S0").Points.Count) - lean, UI(Function() EmptyPoints()))
+        UI(Sub()
+               DL.Chart1.ChartAreas(0).CursorX.Position = 0
+               Click(DL.GoToNextToolStripMenuItem)
+           End Sub)
+        Assert.Equal(UI(Function() RowTime(5)), UI(Function() DL.Chart1.ChartAreas(0).CursorX.Position), 8)
     End Sub
 
     <Fact>
@@ -833,6 +865,17 @@ Public Class DataTests
         Assert.Equal("LM-2 Lambda", UI(Function() DL.Chart3.Series(0).Name))
         Dim rows = UI(Function() Field(Of DataTable)("dTable").Rows.Count)
         Assert.InRange(UI(Function() DL.Chart3.Series(0).Points.Count), rows - 1, rows)
+        ' A template whose check states are not numbers is reported, and a later X change redraws.
+        UI(Sub()
+               File.AppendAllLines(Frm.frmXYManager.iXYFile, {"Broken;LM-2 Aux 1;LM-2 Lambda;Point Chart;x;x"})
+               DL.LoadXY_Data()
+           End Sub)
+        Assert.StartsWith("Error loading XY Data Items", Answer(Sub() Pick(DL.SelectXYTemplateToolStripMenuItem, "Broken")))
+        UI(Sub()
+               DL.Chart3.Series.Clear()
+               DL.X_ToolStripComboBox.SelectedIndex = 0
+           End Sub)
+        Assert.NotEmpty(UI(Function() DL.Chart3.Series))
     End Sub
 
     <Fact>
@@ -911,6 +954,18 @@ Public Class DataTests
         Assert.Equal("3", UI(Function() DL.AvgDataGridView(0, 0).Value.ToString))
         UI(Sub() DL.OverlayToolStripComboBox.SelectedIndex = 0)
         Assert.Equal(0.93, UI(Function() CDbl(DL.AvgDataGridView(0, 0).Value)), 2)
+        ' Readings of one decimal there (1.0, 1.1, 1.0) average to 1.0, not to the 1.1 that
+        ' rounding the mean at each step gives.
+        lines(32) = lines(32).Replace("0.968$", "1.0$")
+        lines(33) = lines(33).Replace("0.931$", "1.1$")
+        lines(34) = lines(34).Replace("0.895$", "1.0$")
+        File.WriteAllLines(tsv, lines)
+        UI(Sub()
+               DL.openTSVfile(tsv)
+               DL.TreeView1.SelectedNode = DL.TreeView1.Nodes(2)
+               DL.OverlayToolStripComboBox.SelectedIndex = 0
+           End Sub)
+        Assert.Equal("1.0", UI(Function() DL.AvgDataGridView(0, 0).Value.ToString))
     End Sub
 
     <Fact>
